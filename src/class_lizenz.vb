@@ -89,7 +89,7 @@ Public Class class_lizenz
             End If
         Else
             Try
-                rückmeldung = webclient.DownloadString("http://licensing.example/regserver.php?id=" & id & "&product=" & product & "&version=" & version & "&computer=" & GetDriveSerialNumber())
+                rückmeldung = webclient.DownloadString(My.Settings.lizenzserver & "?id=" & id & "&product=" & product & "&version=" & version & "&computer=" & GetDriveSerialNumber())
             Catch ex As Exception
             End Try
             Select Case rückmeldung

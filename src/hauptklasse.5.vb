@@ -258,17 +258,17 @@ Partial Public Class hauptklasse
 
     ''' <summary>
     ''' Attaches whatever file dlg_save_einstellungen last named, so it only makes sense right after
-    ''' a save. Any send error is caught and dropped, and the user gets no feedback.
+    ''' a save. Any send error, a missing file among them, is caught and dropped, and the user gets no feedback.
     ''' </summary>
     Public Sub sende_nc_einstellungen(mailtext As String)
         Dim w As System.Net.WebClient = New System.Net.WebClient()
         Dim message As System.Net.Mail.MailMessage
         message = New System.Net.Mail.MailMessage("einstellungen@mail.example", "einstellungen@mail.example", "Calleza Einstellungen", mailtext)
-        Dim client As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient("smtp.1und1.com")
+        Dim client As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient(My.Settings.smtpserver)
         Dim basicAuthenticationInfo As System.Net.NetworkCredential = New System.Net.NetworkCredential("einstellungen@mail.example", "<SMTP_PASSWORD>")
-        message.Attachments.Add(New System.Net.Mail.Attachment(dlg_save_einstellungen.FileName))
         client.Credentials = basicAuthenticationInfo
         Try
+            message.Attachments.Add(New System.Net.Mail.Attachment(dlg_save_einstellungen.FileName))
             client.Send(message)
         Catch ex As Exception
         End Try

@@ -42,6 +42,24 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("smtp.1und1.com")>  _
+        Public ReadOnly Property smtpserver() As String
+            Get
+                Return CType(Me("smtpserver"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://licensing.example/regserver.php")>  _
+        Public ReadOnly Property lizenzserver() As String
+            Get
+                Return CType(Me("lizenzserver"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
