@@ -327,7 +327,7 @@ Public Class class_dxf
 		' entity) is reached.
 		Do While Not dxf_file(i).Trim = tag
 			i = i + 2
-			If dxf_file(i) = "0" Then
+			If dxf_file(i).Trim = "0" Then
 				Exit Function
 			End If
 		Loop
@@ -370,6 +370,9 @@ Public Class class_dxf
 		minpunktzahl = string_2_single(hauptklasse.edt_minkreispunkte.Text, 20)
 		maxpunktzahl = string_2_single(hauptklasse.edt_maxkreispunkte.Text, 100)
 
+		unuse_all()
+		undelete_all()
+		unselect_all()
 		linienzeiger = 0
 		fräsobjekte.konturenzeiger = 0
 
@@ -493,7 +496,7 @@ Public Class class_dxf
 		Dim line_nr As Integer
 		For k = 0 To lwpolycounter - 1
 			' Group 90 is the vertex count, so laenge vertices give laenge-1 segments. The closing
-			' segment is added only when group 70 is exactly 1.
+			' segment is added when bit 1 of group 70 is set.
 			laenge = get_dxf_tag("90", lwpolynum(k), 0)
 			flags = get_dxf_tag("70", lwpolynum(k), 0)
 			l = lwpolynum(k) + 1
@@ -520,7 +523,7 @@ Public Class class_dxf
 				linie.p1 = linie.p2
 			Next
 
-			If flags = 1 Then
+			If (flags And 1) = 1 Then
 				linie.p2 = pos_null_punkt
 				dxf.addline(linie, False)
 			End If
@@ -633,7 +636,7 @@ Public Class class_dxf
 
 	End Sub
 	''' <summary>
-	''' Takes the last three space-separated tokens as x, y, z, and negates y. The trimmed string is
+	''' Takes the last three space-separated tokens as x, y, z. The trimmed string is
 	''' written back to the caller through ByRef.
 	''' </summary>
 	Public Function extrahierekoordinaten(ByRef s As String) As punktstruktur3d
@@ -645,7 +648,7 @@ Public Class class_dxf
 		punkte = s.Split(" ")
 		anzahl = punkte.GetUpperBound(0)
 		pos.x = string_2_single(punkte(anzahl - 2), 0)
-		pos.y = -string_2_single(punkte(anzahl - 1), 0)
+		pos.y = string_2_single(punkte(anzahl - 1), 0)
 		pos.z = string_2_single(punkte(anzahl - 0), 0)
 
 		extrahierekoordinaten = pos

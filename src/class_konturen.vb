@@ -982,7 +982,7 @@ Public Class class_konturen
         If has_anfahrpunkt Then
             schreibekoordinaten(sw, anfahrpunkt.x, anfahrpunkt.y, sicherheitshöhe, 0, False, True, aktwerkzeug.drehzahl)
             schreibekoordinaten(sw, anfahrpunkt.x, anfahrpunkt.y, akt_L, 0, False, True, aktwerkzeug.drehzahl)
-            schreibekoordinaten(sw, anfahrpunkt.x, anfahrpunkt.y, tiefe + aktwerkzeug.zustellung, aktwerkzeug.zvorschub, False, False, aktwerkzeug.drehzahl)
+            schreibekoordinaten(sw, anfahrpunkt.x, anfahrpunkt.y, Math.Min(tiefe + aktwerkzeug.zustellung, zieltiefe), aktwerkzeug.zvorschub, False, False, aktwerkzeug.drehzahl)
         Else
             'messerbeide tiefenseitig anfahren
             schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, sicherheitshöhe, 0, False, True, aktwerkzeug.drehzahl)

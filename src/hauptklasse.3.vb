@@ -311,6 +311,14 @@ Partial Public Class hauptklasse
         initialisiert = True
     End Sub
 
+    ''' <summary>
+    ''' Repaints the drawing area too, which under Mono the form's own Refresh does not reach.
+    ''' </summary>
+    Public Overrides Sub Refresh()
+        MyBase.Refresh()
+        Anzeige.Refresh()
+    End Sub
+
     Public Sub windowresize()
         anzeigemittelpunktx = Anzeige.Width / 2
         anzeigemittelpunkty = Anzeige.Height / 2

@@ -423,9 +423,8 @@ Partial Public Class hauptklasse
             Select Case arbeitsmodus
                 Case 1
                     If Not maus_bereichausgewählt() Then
-                        ' GetAsyncKeyState is negative while Shift is held, so a Shift-click adds
-                        ' to the selection instead of replacing it.
-                        If GetAsyncKeyState(Keys.ShiftKey) >= 0 Then
+                        ' A Shift-click adds to the selection instead of replacing it.
+                        If (Control.ModifierKeys And Keys.Shift) = 0 Then
                             fräsobjekte.deselect_all()
                         End If
                         ' The click tolerance is in screen pixels, and dividing by zoom turns it

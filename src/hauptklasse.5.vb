@@ -62,7 +62,7 @@ Partial Public Class hauptklasse
             ' contours.
             edt_reihenfolge.Text = fräsobjekte.maxreihenfolge + am_räuminsel
         End If
-        edt_tiefe.SelectAll()
+        edt_reihenfolge.SelectAll()
     End Sub
     Private Sub edt_reihenfolge_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles edt_reihenfolge.TextChanged
         ' TextChanged also fires when the text is set while the box is hidden. Those changes must

@@ -56,15 +56,15 @@ Module modul_nc
         drehzahls = ""
         'x:
         If x <> g_code_last_x Then
-            ' The output is relative to nullpunkt and always has three decimals. Both ',' and '.'
-            ' are replaced, so the text does not depend on the current culture. Example: x 12.5,
-            ' nullpunkt.x 2, xrichtung 1 gives 10.500.
-            xs = xstring & Format(x - hauptklasse.nullpunkt.x * xrichtung, "0.000").Replace(",", dezimaltrennzeichen).Replace(".", dezimaltrennzeichen)
+            ' The output is relative to nullpunkt, times xrichtung, and always has three decimals.
+            ' Both ',' and '.' are replaced, so the text does not depend on the current culture.
+            ' Example: x 12.5, nullpunkt.x 2, xrichtung -1 gives -10.500.
+            xs = xstring & Format((x - hauptklasse.nullpunkt.x) * xrichtung, "0.000").Replace(",", dezimaltrennzeichen).Replace(".", dezimaltrennzeichen)
             g_code_last_x = x
         End If
         'y:
         If y <> g_code_last_y Then
-            ys = ystring & Format(y - hauptklasse.nullpunkt.y * yrichtung, "0.000").Replace(",", dezimaltrennzeichen).Replace(".", dezimaltrennzeichen)
+            ys = ystring & Format((y - hauptklasse.nullpunkt.y) * yrichtung, "0.000").Replace(",", dezimaltrennzeichen).Replace(".", dezimaltrennzeichen)
             g_code_last_y = y
         End If
         'z:
@@ -171,43 +171,41 @@ Module modul_nc
         End If
     End Sub
     Public Sub toolchange(ByVal sw As StreamWriter, ByVal werkzeug As String)
-        ' With tool changes switched off, neither g_code_last_tool nor the tool diameter is
-        ' updated here.
-        If My.Forms.hauptklasse.chk_werkzeugwechsel.Checked Then
-            ' The first tool gets the program start commands instead of the tool change text,
-            ' followed by a rapid move to the origin at safety height.
-            If ersteswerkzeug Then
-                ersteswerkzeug = False
+        ' The first tool gets the program start commands instead of the tool change text,
+        ' followed by a rapid move to the origin at safety height, with or without tool changes.
+        If ersteswerkzeug Then
+            ersteswerkzeug = False
+            g_code_last_tool = werkzeug
+            Dim wz As werkzeugstruktur
+            wz = modul_werkzeuge.werkzeuginfo(werkzeug)
+            g_code_last_tool_diameter = wz.durchmesser
+            nc_programmstartbefehle(sw)
+            schreibekoordinaten(sw, hauptklasse.nullpunkt.x, hauptklasse.nullpunkt.y, sicherheitshöhe(), 0, False, True, 0)
+        ElseIf My.Forms.hauptklasse.chk_werkzeugwechsel.Checked Then
+            ' With tool changes switched off, later tools update neither g_code_last_tool nor
+            ' the tool diameter.
+            ' A tool change is written only when the tool name differs from the last one.
+            If (werkzeug <> g_code_last_tool) Then
                 g_code_last_tool = werkzeug
                 Dim wz As werkzeugstruktur
                 wz = modul_werkzeuge.werkzeuginfo(werkzeug)
                 g_code_last_tool_diameter = wz.durchmesser
-                nc_programmstartbefehle(sw)
-                schreibekoordinaten(sw, hauptklasse.nullpunkt.x, hauptklasse.nullpunkt.y, sicherheitshöhe(), 0, False, True, 0)
-            Else
-                ' A tool change is written only when the tool name differs from the last one.
-                If (werkzeug <> g_code_last_tool) Then
-                    g_code_last_tool = werkzeug
-                    Dim wz As werkzeugstruktur
-                    wz = modul_werkzeuge.werkzeuginfo(werkzeug)
-                    g_code_last_tool_diameter = wz.durchmesser
-                    Dim s As String
-                    s = My.Forms.hauptklasse.edt_werkzeugwechsel.Text
-                    s = sonderzeichenersetzen(s)
-                    s = s.Replace("<werkzeugnummer>", CStr(wz.nummer))
-                    s = s.Replace("<werkzeugname>", sonderzeichenersetzen(werkzeug))
-                    s = s.Replace("<durchmesser>", Format(wz.durchmesser, "0.00").Replace(",", dezimaltrennzeichen).Replace(".", dezimaltrennzeichen))
-                    s = s.Replace("<drehzahl>", Format(wz.drehzahl, "0"))
+                Dim s As String
+                s = My.Forms.hauptklasse.edt_werkzeugwechsel.Text
+                s = sonderzeichenersetzen(s)
+                s = s.Replace("<werkzeugnummer>", CStr(wz.nummer))
+                s = s.Replace("<werkzeugname>", sonderzeichenersetzen(werkzeug))
+                s = s.Replace("<durchmesser>", Format(wz.durchmesser, "0.00").Replace(",", dezimaltrennzeichen).Replace(".", dezimaltrennzeichen))
+                s = s.Replace("<drehzahl>", Format(wz.drehzahl, "0"))
 
-                    s = s.Replace("<toolnumber>", CStr(wz.nummer))
-                    s = s.Replace("<toolname>", sonderzeichenersetzen(werkzeug))
-                    s = s.Replace("<diameter>", Format(wz.durchmesser, "0.00").Replace(",", dezimaltrennzeichen).Replace(".", dezimaltrennzeichen))
-                    s = s.Replace("<speed>", Format(wz.drehzahl, "0"))
+                s = s.Replace("<toolnumber>", CStr(wz.nummer))
+                s = s.Replace("<toolname>", sonderzeichenersetzen(werkzeug))
+                s = s.Replace("<diameter>", Format(wz.durchmesser, "0.00").Replace(",", dezimaltrennzeichen).Replace(".", dezimaltrennzeichen))
+                s = s.Replace("<speed>", Format(wz.drehzahl, "0"))
 
-                    sw.WriteLine(s)
-                End If
-
+                sw.WriteLine(s)
             End If
+
         End If
     End Sub
     Public Function sicherheitshöhe() As Single

@@ -224,7 +224,7 @@ Module modul_open_save
                 hauptklasse.fräsobjekte.konturen(i).has_startpunkt = dateireader.ReadBoolean()
                 hauptklasse.fräsobjekte.konturen(i).has_anfahrpunkt = dateireader.ReadBoolean()
                 hauptklasse.fräsobjekte.konturen(i).anfahrpunkt.x = dateireader.ReadSingle()
-                hauptklasse.fräsobjekte.konturen(i).anfahrpunkt.y = dateireader.ReadSingle()
+                hauptklasse.fräsobjekte.konturen(i).anfahrpunkt.y = dateireader.ReadSingle() + line_delta_y
             Next
 
             If hinzufügen = False Then
@@ -350,7 +350,7 @@ Module modul_open_save
                         drehzahl = dateireader.ReadSingle
                     End If
 
-                    For j = 1 To werkzeuglistenzeiger - 1
+                    For j = 0 To werkzeuglistenzeiger - 1
                         If werkzeugliste(j).name.ToLower(New System.Globalization.CultureInfo("en-US", False)) = string_temp.ToLower(New System.Globalization.CultureInfo("en-US", False)) Then
                             neues_werkzeug = True
                             k = j
