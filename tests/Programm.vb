@@ -5,15 +5,27 @@
 Public Module Programm
     Private anker As Control
     Private antworten As New Queue(Of Action(Of Form))
-    ''' <summary>The captions and texts of the dialogs that were answered, newest last.</summary>
+    Private beantwortet As New HashSet(Of Form)
+    ''' <summary>The captions and texts of the dialogs answered during the last im_programm call.</summary>
     Public gezeigt As New List(Of String)
+    ''' <summary>Those answered while the program started.</summary>
+    Public beim_start_gezeigt As New List(Of String)
     Public ReadOnly datenordner As String = Path.Combine(Path.GetTempPath(), "ixrefen-tests-" & Guid.NewGuid().ToString("N"))
 
     ''' <summary>Runs body on the program's UI thread; the program is started on the first call.</summary>
     Public Sub im_programm(ByVal body As Action)
         SyncLock antworten
-            If anker Is Nothing Then starten()
+            If anker Is Nothing Then
+                starten()
+                auf_ui(Sub() haupt.Show())
+                beim_start_gezeigt.AddRange(gezeigt)
+            End If
         End SyncLock
+        gezeigt.Clear()
+        auf_ui(body)
+    End Sub
+
+    Private Sub auf_ui(ByVal body As Action)
         Dim fehler As Exception = Nothing
         anker.Invoke(New MethodInvoker(Sub()
                                            Try
@@ -43,7 +55,6 @@ Public Module Programm
         t.SetApartmentState(Threading.ApartmentState.STA)
         t.Start()
         bereit.WaitOne()
-        im_programm(Sub() haupt.Show())
     End Sub
 
     ''' <summary>The program's main form, its default instance.</summary>
@@ -83,11 +94,14 @@ Public Module Programm
 
     Private Sub dialog_beantworten(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms
-            If f.Modal AndAlso f.Visible Then
+            If f.Modal AndAlso f.Visible AndAlso beantwortet.Add(f) Then
                 Dim texte As String = f.Text
                 For Each k As Control In f.Controls
                     If TypeOf k Is Label Then texte &= " " & k.Text
                 Next
+                ' Mono's message box draws its text itself and keeps it in a private field.
+                Dim meldung = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                If meldung IsNot Nothing Then texte &= " " & meldung.GetValue(f)
                 gezeigt.Add(texte)
                 If antworten.Count > 0 Then
                     antworten.Dequeue()(f)

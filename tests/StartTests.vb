@@ -21,4 +21,15 @@ Public Class StartTests
                         Assert.EndsWith("platte", h.projektname)
                     End Sub)
     End Sub
+
+    <Fact>
+    Public Sub unbekannte_endung_meldet_und_laesst_die_zeichnung()
+        Dim p = datei("platte.dxf", dxf_linien({0, 0, 10, 0}, {10, 0, 10, 10}))
+        Dim q = datei("bild.abc", "nix")
+        im_programm(Sub() haupt().open_file(p))
+        im_programm(Sub() haupt().open_file(q))
+        Assert.Equal(1, gezeigt.Count)
+        Assert.Contains(languagestring(4), gezeigt(0))
+        im_programm(Sub() Assert.Equal(2, haupt().dxf.linienzeiger))
+    End Sub
 End Class
