@@ -93,6 +93,8 @@ Public Module Programm
     End Sub
 
     Private Sub dialog_beantworten(ByVal sender As Object, ByVal e As EventArgs)
+        ' A dialog shown again (Mono reuses file dialogs and default instances) is answered again.
+        beantwortet.RemoveWhere(Function(g) Not g.Visible)
         For Each f As Form In Application.OpenForms
             If f.Modal AndAlso f.Visible AndAlso beantwortet.Add(f) Then
                 Dim texte As String = f.Text
