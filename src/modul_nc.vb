@@ -235,7 +235,7 @@ Module modul_nc
         drehzahlstring = " " & My.Forms.hauptklasse.edt_drehzahlbefehl.Text
 
         dezimaltrennzeichen = My.Forms.hauptklasse.edt_dezimaltrennzeichen.Text
-        ' Origin offsets are multiplied by these signs in schreibekoordinaten.
+        ' schreibekoordinaten multiplies the coordinates relative to the origin by these signs.
         If My.Forms.hauptklasse.chk_xumdrehen.Checked = True Then
             xrichtung = -1
         Else
