@@ -1,16 +1,7 @@
 ''' <summary>
 ''' Helpers for the view, tool and settings tests: the program's dialogs, keys, clicks and picture.
 ''' </summary>
-Public MustInherit Class Bedienung
-    ''' <summary>
-    ''' The test helper answers a dialog instance only once, but default instances and file dialogs
-    ''' come back as the same form; forgetting the answered ones lets them be answered again.
-    ''' </summary>
-    Protected Shared Sub neu_antworten()
-        Dim feld = GetType(Programm).GetField("beantwortet", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
-        If feld IsNot Nothing Then CType(feld.GetValue(Nothing), HashSet(Of Form)).Clear()
-    End Sub
-
+Public MustInherit Class Ansichtbedienung
     ''' <summary>The next file dialog gets this path typed into its name field and is confirmed.</summary>
     Protected Shared Sub datei_waehlen(ByVal pfad As String)
         bei_dialog(Sub(f)
@@ -40,13 +31,6 @@ Public MustInherit Class Bedienung
         pkt.y = y
     End Function
 
-    ''' <summary>A left click in the drawing area at drawing point x, y.</summary>
-    Protected Shared Sub klick(ByVal x As Single, ByVal y As Single)
-        Dim m As New MouseEventArgs(MouseButtons.Left, 1, x2screen(x), y2screen(y), 0)
-        haupt().Anzeige_MouseDown(haupt().Anzeige, m)
-        haupt().Anzeige_MouseUp(haupt().Anzeige, m)
-    End Sub
-
     ''' <summary>What the drawing area's Paint handler draws, on white.</summary>
     Protected Shared Function bild() As Bitmap
         Dim a = haupt().Anzeige
@@ -67,7 +51,7 @@ Public MustInherit Class Bedienung
 End Class
 
 Public Class AnsichtTests
-    Inherits Bedienung
+    Inherits Ansichtbedienung
 
     <Fact>
     Public Sub zoom_plus_und_minus_zoomen_um_die_mitte()
@@ -90,7 +74,6 @@ Public Class AnsichtTests
                         Try
                             quadrat_oeffnen()
                             Dim eingabe = Sub(x As String, y As String, k As Keys)
-                                              neu_antworten()
                                               bei_dialog(Sub(f)
                                                              Dim d = CType(f, dialog_raster)
                                                              d.edt_rasterx.Text = x
@@ -125,7 +108,6 @@ Public Class AnsichtTests
                         Try
                             quadrat_oeffnen()
                             Dim eingabe = Sub(breite As String, länge As String, k As Keys)
-                                              neu_antworten()
                                               bei_dialog(Sub(f)
                                                              Dim d = CType(f, dialog_rohmaterial)
                                                              d.edt_breite.Text = breite

@@ -1,5 +1,5 @@
 Public Class EinstellungenTests
-    Inherits Bedienung
+    Inherits Ansichtbedienung
 
     ''' <summary>The NC settings fields: every text box and check box on the NC group.</summary>
     Private Shared Function nc_felder() As List(Of Control)
@@ -31,11 +31,9 @@ Public Class EinstellungenTests
                             Assert.Equal(24, nc_felder().Count)
                             nc_setzen("a", True)
                             Dim soll = nc_werte()
-                            neu_antworten()
                             datei_waehlen(p)
                             h.btn_einstellungenspeichern.PerformClick()
                             nc_setzen("b", False)
-                            neu_antworten()
                             datei_waehlen(p)
                             h.btn_einstellungenladen.PerformClick()
                             Assert.Equal(soll, nc_werte())
@@ -46,7 +44,6 @@ Public Class EinstellungenTests
                             File.WriteAllBytes(q, bytes)
                             nc_setzen("c", False)
                             soll = nc_werte()
-                            neu_antworten()
                             datei_waehlen(q)
                             h.btn_einstellungenladen.PerformClick()
                             Assert.Equal(soll, nc_werte())
@@ -80,7 +77,6 @@ Public Class EinstellungenTests
                             werkzeuglistenzeiger = 0
                             hauptklasse.rasterx = 10
                             hauptklasse.grundkonfigurationabgefragt = False
-                            neu_antworten()
                             haupt().Show()
                             Assert.NotSame(alt, haupt())
                             Assert.Equal({"Fraeser 6,0mm", "Neustart"}, werkzeugliste.Take(werkzeuglistenzeiger).Select(Function(w) w.name))

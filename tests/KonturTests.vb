@@ -2,13 +2,6 @@
 
 ''' <summary>Mouse, keys and the NC program as the running program gets them.</summary>
 Public Module Bedienung
-    ''' <summary>A left click on the drawing point x, y through the view's mouse handlers.</summary>
-    Public Sub klick(ByVal x As Single, ByVal y As Single)
-        Dim e As New MouseEventArgs(MouseButtons.Left, 1, x2screen(x), y2screen(y), 0)
-        haupt().Anzeige_MouseDown(haupt().Anzeige, e)
-        haupt().Anzeige_MouseUp(haupt().Anzeige, e)
-    End Sub
-
     Public Sub enter_druecken()
         haupt().mainwindow_KeyDown(haupt().Anzeige, New KeyEventArgs(Keys.Enter))
     End Sub

@@ -5,7 +5,7 @@ Public Class KonturfelderTests
                         Dim h = haupt()
                         zeichnung({0, 0, 40, 30}, {100, 0, 140, 30}, {200, 0, 240, 30})
                         For Each x In {20, 120, 220}
-                            kontur(h.btn_teil, x, 0)
+                            kontur_machen(h.btn_teil, x, 0)
                         Next
                         wähle(20, -3)
                         h.edt_konturname.Text = "Links"
@@ -31,7 +31,7 @@ Public Class KonturfelderTests
         im_programm(Sub()
                         Dim h = haupt()
                         zeichnung({0, 0, 100, 50})
-                        kontur(h.btn_teil, 50, 0)
+                        kontur_machen(h.btn_teil, 50, 0)
                         wähle(50, -3)
                         h.edt_tiefe.Text = "2"
                         ' A tab set by click in the middle of the lower side.

@@ -1,12 +1,5 @@
 ' Mouse and keyboard through the program's own handlers and the X server, for the tests.
 Public Module Maus
-    ' A left click on the drawing through the form's own handlers, at a drawing point.
-    Public Sub klick(ByVal h As hauptklasse, ByVal x As Single, ByVal y As Single)
-        Dim e As New MouseEventArgs(MouseButtons.Left, 1, x2screen(x), y2screen(y), 0)
-        h.Anzeige_MouseDown(h.Anzeige, e)
-        h.Anzeige_MouseUp(h.Anzeige, e)
-    End Sub
-
     ' Presses or releases Shift on the main window through the X server; the program reads it
     ' from its own key events.
     Public Sub shift(ByVal h As hauptklasse, ByVal aktion As String)
@@ -27,15 +20,15 @@ Public Module Maus
     Public Sub platte(ByVal h As hauptklasse)
         h.open_file(datei("platte.dxf", dxf_linien({0, 0, 40, 0}, {40, 0, 40, 30}, {40, 30, 0, 30}, {0, 30, 0, 0})))
         h.btn_zauberstab.PerformClick()
-        klick(h, -3, 15)
+        klick(-3, 15)
     End Sub
 
     ' Gives the selected plate contour a start point on its lower path and an approach point
     ' 10 below the plate, by the button and two clicks.
     Public Sub anfahrpunkt(ByVal h As hauptklasse)
         h.btn_anfahrpunkt.PerformClick()
-        klick(h, 20, -3)
-        klick(h, 20, -10)
+        klick(20, -3)
+        klick(20, -10)
         Assert.True(h.fräsobjekte.konturen(0).has_anfahrpunkt)
     End Sub
 End Module
@@ -64,14 +57,14 @@ Public Class MausTests
                         h.btn_zauberstab.PerformClick()
                         Assert.Equal(2, h.fräsobjekte.konturenzeiger)
                         ' Clicks go on the offset paths, 3 outside the rectangles.
-                        klick(h, -3, 15)
+                        klick(-3, 15)
                         Assert.Equal("L", gewählt(h))
-                        klick(h, 103, 15)
+                        klick(103, 15)
                         Assert.Equal("R", gewählt(h))
                         Assert.True(h.edt_tiefe.Visible)
                         shift(h, "keydown")
                         Try
-                            klick(h, -3, 15)
+                            klick(-3, 15)
                         Finally
                             shift(h, "keyup")
                         End Try

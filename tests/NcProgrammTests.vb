@@ -37,15 +37,8 @@ Public Module NcHilfe
         End With
     End Sub
 
-    ''' <summary>A left click in the view at drawing coordinates x, y.</summary>
-    Public Sub klick(ByVal x As Single, ByVal y As Single)
-        Dim e As New MouseEventArgs(MouseButtons.Left, 1, x2screen(x), y2screen(y), 0)
-        haupt().Anzeige_MouseDown(haupt().Anzeige, e)
-        haupt().Anzeige_MouseUp(haupt().Anzeige, e)
-    End Sub
-
     ''' <summary>Makes a contour with the mode button knopf and a click on the drawn line at x, y.</summary>
-    Public Sub kontur(ByVal knopf As Button, ByVal x As Single, ByVal y As Single)
+    Public Sub kontur_machen(ByVal knopf As Button, ByVal x As Single, ByVal y As Single)
         knopf.PerformClick()
         klick(x, y)
     End Sub
@@ -159,8 +152,8 @@ Public Class NcProgrammTests
             Next
         End Using
         werkzeugliste_öffnen(p, False)
-        kontur(haupt().btn_teil, 20, 0)
-        kontur(haupt().btn_teil, 120, 0)
+        kontur_machen(haupt().btn_teil, 20, 0)
+        kontur_machen(haupt().btn_teil, 120, 0)
         wähle(120, -3)
         GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(haupt().dg_werkzeuge, {New DataGridViewCellEventArgs(0, 1)})
         antworte("2")
@@ -224,7 +217,7 @@ Public Class NcProgrammTests
         im_programm(Sub()
                         Try
                             zeichnung({0, 0, 40, 30})
-                            kontur(haupt().btn_teil, 20, 0)
+                            kontur_machen(haupt().btn_teil, 20, 0)
                             haupt().edt_dateiendung.Text = "tap"
                             ' Mono's save dialog: the file name box is the empty combo box.
                             bei_dialog(Sub(f)
@@ -248,11 +241,11 @@ Public Class NcProgrammTests
                         Try
                             Dim h = haupt()
                             zeichnung({0, 0, 40, 30}, {100, 0, 140, 30})
-                            kontur(h.btn_teil, 20, 0)
+                            kontur_machen(h.btn_teil, 20, 0)
                             antworte("2")
                             Dim gegen = umlauf(block(nc(), "(Part 1)"))
                             h.chk_gleichlauf.PerformClick()
-                            kontur(h.btn_teil, 120, 0)
+                            kontur_machen(h.btn_teil, 120, 0)
                             antworte("2")
                             Dim z = nc()
                             Dim gleich = block(z, "(Part 1)")
@@ -270,8 +263,8 @@ Public Class NcProgrammTests
     Public Sub vorschau_zeigt_bis_zur_position_des_schiebers()
         im_programm(Sub()
                         zeichnung({0, 0, 40, 30}, {100, 0, 140, 30})
-                        kontur(haupt().btn_teil, 20, 0)
-                        kontur(haupt().btn_teil, 120, 0)
+                        kontur_machen(haupt().btn_teil, 20, 0)
+                        kontur_machen(haupt().btn_teil, 120, 0)
                         antworte("2")
                         nc()
                         Dim bahn = Function(c As Color) c.R = 0 And c.G > 60

@@ -27,13 +27,15 @@ Public Module Programm
 
     Private Sub auf_ui(ByVal body As Action)
         Dim fehler As Exception = Nothing
-        anker.Invoke(New MethodInvoker(Sub()
-                                           Try
-                                               body()
-                                           Catch ex As Exception
-                                               fehler = ex
-                                           End Try
-                                       End Sub))
+        Dim lauf = anker.BeginInvoke(New MethodInvoker(Sub()
+                                                           Try
+                                                               body()
+                                                           Catch ex As Exception
+                                                               fehler = ex
+                                                           End Try
+                                                       End Sub))
+        ' A dialog nobody answers would hold the whole run; it fails the test instead.
+        If Not lauf.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("Das Programm antwortet nicht; offen: " & String.Join(", ", gezeigt))
         If fehler IsNot Nothing Then Throw New Exception(fehler.Message, fehler)
     End Sub
 
@@ -93,10 +95,11 @@ Public Module Programm
     End Sub
 
     Private Sub dialog_beantworten(ByVal sender As Object, ByVal e As EventArgs)
-        ' A dialog shown again (Mono reuses file dialogs and default instances) is answered again.
-        beantwortet.RemoveWhere(Function(g) Not g.Visible)
         For Each f As Form In Application.OpenForms
             If f.Modal AndAlso f.Visible AndAlso beantwortet.Add(f) Then
+                ' A dialog shown again (Mono reuses file dialogs and default instances) is answered again.
+                Dim dialog = f
+                AddHandler f.VisibleChanged, Sub() If Not dialog.Visible Then beantwortet.Remove(dialog)
                 Dim texte As String = f.Text
                 For Each k As Control In f.Controls
                     If TypeOf k Is Label Then texte &= " " & k.Text
@@ -113,6 +116,13 @@ Public Module Programm
                 Exit For
             End If
         Next
+    End Sub
+
+    ''' <summary>A left click on the drawing point x, y through the view's own mouse handlers.</summary>
+    Public Sub klick(ByVal x As Single, ByVal y As Single)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, x2screen(x), y2screen(y), 0)
+        haupt().Anzeige_MouseDown(haupt().Anzeige, e)
+        haupt().Anzeige_MouseUp(haupt().Anzeige, e)
     End Sub
 
     ''' <summary>Writes a file into a fresh temporary folder and returns its path.</summary>

@@ -5,7 +5,7 @@ Public Class ReihenfolgeTests
                         Dim h = haupt()
                         zeichnung({0, 0, 40, 30}, {100, 0, 140, 30}, {200, 0, 240, 30})
                         For Each x In {20, 120, 220}
-                            kontur(h.btn_teil, x, 0)
+                            kontur_machen(h.btn_teil, x, 0)
                         Next
                         h.mnu_fräsreihenfolge.PerformClick()
                         klick(220, -3)

@@ -2,7 +2,7 @@ Public Class TaschenTests
     ''' <summary>A square hole 0 to 100, selected, cut 2 deep.</summary>
     Private Sub loch()
         zeichnung({0, 0, 100, 100}, {40, 40, 60, 60})
-        kontur(haupt().btn_loch, 50, 0)
+        kontur_machen(haupt().btn_loch, 50, 0)
         wähle(50, 3)
         haupt().edt_tiefe.Text = "2"
     End Sub
@@ -12,7 +12,7 @@ Public Class TaschenTests
         im_programm(Sub()
                         Dim h = haupt()
                         loch()
-                        kontur(h.btn_teil, 50, 40)
+                        kontur_machen(h.btn_teil, 50, 40)
                         wähle(50, 3)
                         h.btn_räumen.PerformClick()
                         h.btn_räuminsel.PerformClick()
@@ -46,7 +46,7 @@ Public Class TaschenTests
         im_programm(Sub()
                         Dim h = haupt()
                         zeichnung({0, 0, 100, 50})
-                        kontur(h.btn_teil, 50, 0)
+                        kontur_machen(h.btn_teil, 50, 0)
                         wähle(50, -3)
                         h.edt_tiefe.Text = "2"
                         bei_dialog(Sub(f)
@@ -65,8 +65,8 @@ Public Class TaschenTests
         im_programm(Sub()
                         Dim h = haupt()
                         zeichnung({0, 0, 40, 30}, {100, 0, 140, 30})
-                        kontur(h.btn_teil, 20, 0)
-                        kontur(h.btn_teil, 120, 0)
+                        kontur_machen(h.btn_teil, 20, 0)
+                        kontur_machen(h.btn_teil, 120, 0)
                         wähle(20, -3)
                         h.btn_Startpunkt.PerformClick()
                         klick(30, -3)

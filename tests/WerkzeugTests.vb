@@ -1,9 +1,8 @@
 Public Class WerkzeugTests
-    Inherits Bedienung
+    Inherits Ansichtbedienung
 
     ''' <summary>The square drawing and the default tool list, as at a first start.</summary>
     Private Shared Sub anfang()
-        neu_antworten()
         quadrat_oeffnen()
         werkzeugliste_öffnen(Path.Combine(datenordner, "keine.wzl"), False)
     End Sub
@@ -20,7 +19,6 @@ Public Class WerkzeugTests
     End Sub
 
     Private Shared Sub werkzeugdialog(ByVal name As String, ByVal durchmesser As String)
-        neu_antworten()
         bei_dialog(Sub(f)
                        Dim d = CType(f, dialog_werkzeugliste)
                        d.edt_name.Text = name
@@ -133,7 +131,6 @@ Public Class WerkzeugTests
                             werkzeuglistenupdate()
                             selectwerkzeug(1)
                             haupt().bohrung(pkt(0, 0))
-                            neu_antworten()
                             datei_waehlen(p)
                             haupt().mnu_werkzeuglisteöffnen.PerformClick()
                             Assert.Equal({"Benutzt", "Fraeser 6,0mm", "Schaft 3"}, werkzeugliste.Take(werkzeuglistenzeiger).Select(Function(w) w.name))
