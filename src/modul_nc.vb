@@ -183,8 +183,8 @@ Module modul_nc
             schreibekoordinaten(sw, hauptklasse.nullpunkt.x, hauptklasse.nullpunkt.y, sicherheitshöhe(), 0, False, True, 0)
         ElseIf My.Forms.hauptklasse.chk_werkzeugwechsel.Checked Then
             ' With tool changes switched off, later tools update neither g_code_last_tool nor
-            ' the tool diameter.
-            ' A tool change is written only when the tool name differs from the last one.
+            ' the tool diameter. A tool change is written only when the tool name differs from
+            ' the last one.
             If (werkzeug <> g_code_last_tool) Then
                 g_code_last_tool = werkzeug
                 Dim wz As werkzeugstruktur

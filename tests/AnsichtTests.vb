@@ -31,17 +31,6 @@ Public MustInherit Class Ansichtbedienung
         pkt.y = y
     End Function
 
-    ''' <summary>What the drawing area's Paint handler draws, on white.</summary>
-    Protected Shared Function bild() As Bitmap
-        Dim a = haupt().Anzeige
-        Dim b As New Bitmap(a.Width, a.Height)
-        Using g = Graphics.FromImage(b)
-            g.Clear(Color.White)
-            haupt().Anzeige_Paint(a, New PaintEventArgs(g, New Rectangle(0, 0, b.Width, b.Height)))
-        End Using
-        Return b
-    End Function
-
     ''' <summary>Opens a 100 x 100 square drawing; this resets drawing and contours.</summary>
     Protected Shared Sub quadrat_oeffnen()
         haupt().open_file(datei("quadrat.dxf", dxf_linien({0, 0, 100, 0}, {100, 0, 100, 100}, {100, 100, 0, 100}, {0, 100, 0, 0})))
@@ -118,12 +107,12 @@ Public Class AnsichtTests
                                           End Sub
                             ' The right edge at x 47 is red, at half the length; nothing is drawn at 57.
                             eingabe("47", "26", Keys.None)
-                            Dim b = bild()
+                            Dim b = malen()
                             Assert.Equal(Color.FromArgb(255, 127, 127).ToArgb(), b.GetPixel(x2screen(47), y2screen(13)).ToArgb())
                             Assert.Equal(Color.White.ToArgb(), b.GetPixel(x2screen(57), y2screen(13)).ToArgb())
                             ' Enter stores too; a block with no width is not drawn.
                             eingabe("0", "26", Keys.Enter)
-                            Assert.Equal(Color.White.ToArgb(), bild().GetPixel(x2screen(47), y2screen(13)).ToArgb())
+                            Assert.Equal(Color.White.ToArgb(), malen().GetPixel(x2screen(47), y2screen(13)).ToArgb())
                         Finally
                             hauptklasse.rohmaterialblockbreite = 0
                             hauptklasse.rohmaterialblocklänge = 0
@@ -136,11 +125,11 @@ Public Class AnsichtTests
         im_programm(Sub()
                         quadrat_oeffnen()
                         Dim grau = Color.DimGray.ToArgb()
-                        Assert.Equal(grau, bild().GetPixel(x2screen(63), y2screen(100)).ToArgb())
+                        Assert.Equal(grau, malen().GetPixel(x2screen(63), y2screen(100)).ToArgb())
                         haupt().mnu_dxfausblenden.PerformClick()
-                        Assert.NotEqual(grau, bild().GetPixel(x2screen(63), y2screen(100)).ToArgb())
+                        Assert.NotEqual(grau, malen().GetPixel(x2screen(63), y2screen(100)).ToArgb())
                         haupt().mnu_dxfausblenden.PerformClick()
-                        Assert.Equal(grau, bild().GetPixel(x2screen(63), y2screen(100)).ToArgb())
+                        Assert.Equal(grau, malen().GetPixel(x2screen(63), y2screen(100)).ToArgb())
                     End Sub)
     End Sub
 End Class
