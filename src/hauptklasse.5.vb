@@ -258,7 +258,8 @@ Partial Public Class hauptklasse
 
     ''' <summary>
     ''' Attaches whatever file dlg_save_einstellungen last named, so it only makes sense right after
-    ''' a save. Any send error, a missing file among them, is caught and dropped, and the user gets no feedback.
+    ''' a save. Any send error, a missing file among them, is caught and dropped, and the user gets
+    ''' no feedback.
     ''' </summary>
     Public Sub sende_nc_einstellungen(mailtext As String)
         Dim w As System.Net.WebClient = New System.Net.WebClient()
