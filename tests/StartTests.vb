@@ -4,10 +4,12 @@ Public Class StartTests
         im_programm(Sub()
                         Dim h = haupt()
                         Assert.True(h.initialisiert)
-                        Assert.Equal(Path.Combine(datenordner, "Ixrefen"), h.datenverzeichnis.Replace("\", "/"))
+                        Assert.Equal("Preview", Global.Ixrefen.My.MyProject.Forms.dialog_preview.Text)
+                        Assert.Equal(Path.Combine(datenordner, "Ixrefen"), hauptklasse.datenverzeichnis.Replace("\", "/"))
                         Assert.True(Directory.Exists(Path.Combine(datenordner, "Ixrefen")))
-                        Assert.True(h.lst_voreinstellungen.Items.Count = 10)
-                        Assert.True(h.schrift.buchstaben(Asc("A")).zeichenbreite > 0)
+                        Assert.True(werkzeuglistenzeiger > 0)
+                        Assert.Equal(10, h.lst_voreinstellungen.Items.Count)
+                        Assert.True(h.schrift.buchstaben(Asc("A")).linienzeiger > 0)
                     End Sub)
     End Sub
 
@@ -17,8 +19,8 @@ Public Class StartTests
         im_programm(Sub()
                         Dim h = haupt()
                         h.open_file(p)
-                        Assert.Equal(4, h.dxf.linienzeiger)
-                        Assert.EndsWith("platte", h.projektname)
+                        Assert.Equal(4, hauptklasse.dxf.linienzeiger)
+                        Assert.EndsWith("platte", hauptklasse.projektname)
                     End Sub)
     End Sub
 
@@ -30,6 +32,6 @@ Public Class StartTests
         im_programm(Sub() haupt().open_file(q))
         Assert.Equal(1, gezeigt.Count)
         Assert.Contains(languagestring(4), gezeigt(0))
-        im_programm(Sub() Assert.Equal(2, haupt().dxf.linienzeiger))
+        im_programm(Sub() Assert.Equal(2, hauptklasse.dxf.linienzeiger))
     End Sub
 End Class
