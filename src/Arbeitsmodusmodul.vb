@@ -351,6 +351,10 @@ Module Arbeitsmodusmodul
 
                 dialog_verschieben.Show()
 
+                ' The preview starts at zero offset, so OK without a move keeps the contours.
+                hauptklasse.zielpunkt = dialog_verschieben.bestimmebasispunkt()
+                Call dialog_verschieben.verschieben()
+
             Case 20 '(Objekt Kacheln)
                 hauptklasse.konturerzeugungsmodus = 0
                 hauptklasse.punktsetzmodus = 0

@@ -24,7 +24,7 @@ Public Class Dialog_Text
         End If
     End Sub
 
-    Private Sub input(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_kreisförmig.CheckedChanged, edt_text.TextChanged, edt_schriftgröße.TextChanged, edt_durchmesser.TextChanged, edt_startwinkel.TextChanged
+    Private Sub input(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_kreisförmig.CheckedChanged, edt_text.TextChanged, edt_schriftgröße.TextChanged, edt_durchmesser.TextChanged, edt_startwinkel.TextChanged, edt_frästiefe.TextChanged
         textausgeben()
     End Sub
 

@@ -1003,7 +1003,7 @@ Public Class class_konturen
                     If unterbrechungszeiger > 0 And Not inbewegung = True Then
                         If has_anfahrpunkt Then
                             schreibekoordinaten(sw, anfahrpunkt.x, anfahrpunkt.y, akt_L, 0, False, True, aktwerkzeug.drehzahl)
-                            schreibekoordinaten(sw, anfahrpunkt.x, anfahrpunkt.y, tiefe, 0, False, True, aktwerkzeug.drehzahl)
+                            schreibekoordinaten(sw, anfahrpunkt.x, anfahrpunkt.y, tiefe, aktwerkzeug.zvorschub, False, False, aktwerkzeug.drehzahl)
                         Else
                             schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, -0.5, 0, False, True, aktwerkzeug.drehzahl)
                             schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, akt_L, 0, False, True, aktwerkzeug.drehzahl)
@@ -1288,9 +1288,10 @@ Public Class class_konturen
         Dim spo As schnittpunktinfo
         Dim anzschnittpunkte As Integer
         For i = 1 To originalpunktzeiger - 1
-            ' For a horizontal line through a vertex, the edge starting there is skipped and the
-            ' edge ending there is counted, so the vertex counts once.
-            If Not schnittlinie.p1.y = originalpunkte(i - 1).y Then
+            ' An edge counts only when its end points lie on different sides of the line's y
+            ' (one at or below, one above), so a vertex on the line counts once and an edge
+            ' along the line not at all.
+            If (originalpunkte(i - 1).y > schnittlinie.p1.y) <> (originalpunkte(i).y > schnittlinie.p1.y) Then
                 spo = schnittpunkt_2er_linien(schnittlinie, convert2linie(originalpunkte(i - 1), originalpunkte(i)), 0)
                 If spo.schnittpunkt Then
                     anzschnittpunkte += 1

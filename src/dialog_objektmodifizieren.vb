@@ -164,6 +164,7 @@ Public Class dialog_objektmodifizieren
                 ' Mirroring exactly one axis reverses the winding of the contour, so its direction
                 ' is flipped. Mirroring both axes equals a 180° turn and keeps the winding.
                 If sply <> splx Then hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).richtungumdrehen()
+                hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).berechne_offsetkontur(1)
 
             End If
         Next j

@@ -151,10 +151,13 @@ Partial Public Class hauptklasse
                 opendxfdatei(dateiname)
             Case "stl"
                 dxf.stllesen(dateiname)
+                anzeige_skalieren()
             Case "plt"
                 dxf.hpgllesen(dateiname)
+                anzeige_skalieren()
             Case "txt"
                 dxf.txtlesen(dateiname)
+                anzeige_skalieren()
             Case "e25"
                 projektdatei_öffnen(dateiname, False)
             Case Else
@@ -469,6 +472,7 @@ Partial Public Class hauptklasse
             Next
 
             werkzeugliste_öffnen(dlg_toolopen.FileName, True)
+            allesneuberechnen()
         End If
     End Sub
 

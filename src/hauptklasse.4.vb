@@ -125,6 +125,7 @@ Partial Public Class hauptklasse
 
     Private Sub mnu_löschen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_löschen.Click
         fräsobjekte.delete_selected()
+        arbeitsmodusstarten(1)
     End Sub
 
     Private Sub mnu_skalieren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_ssd.Click

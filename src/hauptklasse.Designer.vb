@@ -1207,7 +1207,7 @@ Partial Class hauptklasse
         '
         'btn_einstellungenladen
         '
-        Me.btn_einstellungenladen.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+        Me.btn_einstellungenladen.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
         Me.btn_einstellungenladen.Location = New System.Drawing.Point(616, 24)
         Me.btn_einstellungenladen.Name = "btn_einstellungenladen"
         Me.btn_einstellungenladen.Size = New System.Drawing.Size(168, 24)
@@ -1217,7 +1217,7 @@ Partial Class hauptklasse
         '
         'btn_einstellungenspeichern
         '
-        Me.btn_einstellungenspeichern.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+        Me.btn_einstellungenspeichern.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
         Me.btn_einstellungenspeichern.Location = New System.Drawing.Point(432, 24)
         Me.btn_einstellungenspeichern.Name = "btn_einstellungenspeichern"
         Me.btn_einstellungenspeichern.Size = New System.Drawing.Size(176, 24)

@@ -37,7 +37,7 @@ Public Class schriftklasse
                 Next
 
                 verschiebungx = verschiebungx + buchstaben(buchstabe).zeichenbreite * höhe
-                If buchstabe = 13 Then
+                If buchstabe = 10 Then
                     verschiebungx = 0
                     verschiebungy = verschiebungy - höhe * 1.5 - werkzeugliste(aktuelleswerkzeug).durchmesser
                 End If

@@ -69,6 +69,18 @@ Public Class KonturTests
     End Sub
 
     <Fact>
+    Public Sub automatik_macht_teile_auf_gemeinsamer_grundlinie()
+        Dim p = datei("nebeneinander.dxf", dxf_linien({0, 0, 40, 0}, {40, 0, 40, 30}, {40, 30, 0, 30}, {0, 30, 0, 0},
+                                                      {50, 0, 90, 0}, {90, 0, 90, 30}, {90, 30, 50, 30}, {50, 30, 50, 0}))
+        im_programm(Sub()
+                        haupt().open_file(p)
+                        haupt().btn_zauberstab.PerformClick()
+                        Assert.Equal(2, hauptklasse.fräsobjekte.konturenzeiger)
+                        Assert.Equal({1, 1}, {kontur(0).typ, kontur(1).typ})
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub teil_loch_und_gravur_automatisch_per_klick()
         Dim p = datei("teile.dxf", dxf_linien({0, 0, 40, 0}, {40, 0, 40, 40}, {40, 40, 0, 40}, {0, 40, 0, 0},
                                                {60, 0, 100, 0}, {100, 0, 100, 40}, {100, 40, 60, 40}, {60, 40, 60, 0},

@@ -17,6 +17,9 @@ Public Class ModifizierenTests
                         Assert.Equal("50 5 60 15", umriss(0))
                         Assert.Equal("0 0 40 20", umriss(1))
                         Assert.False(hauptklasse.fräsobjekte.konturen(1).temporary)
+                        ' The tool path keeps the tool's radius; only the contour is scaled.
+                        Dim b = kontur(1).get_kontur_bereich(), r = radius(kontur(1))
+                        Assert.Equal({-r, -r, 40 + r, 20 + r}, {b.p1.x, b.p1.y, b.p2.x, b.p2.y})
                         Assert.Equal(2.0F, hauptklasse.standardskalierung)
                         hauptklasse.standardskalierung = 1
                     End Sub)

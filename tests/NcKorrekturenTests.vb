@@ -64,6 +64,19 @@ Public Class NcKorrekturenTests
     End Sub
 
     <Fact>
+    Public Sub anfahrpunkt_taucht_jede_zustellung_im_vorschub()
+        Dim tiefe As Single
+        Dim nc = nc_programm(Sub(h)
+                                 tiefe = werkzeuginfo(h.fräsobjekte.konturen(0).werkzeug).zustellung * 1.5F
+                                 h.edt_tiefe.Text = hauptklasse.single_2_string(tiefe)
+                                 anfahrpunkt(h)
+                             End Sub)
+        Dim eintauchen = nc.Split(vbLf).Where(Function(z) z.Contains("Z" & (-tiefe).ToString("0.000", Globalization.CultureInfo.InvariantCulture)))
+        Assert.NotEmpty(eintauchen)
+        Assert.All(eintauchen, Sub(z) Assert.StartsWith("G01", z))
+    End Sub
+
+    <Fact>
     Public Sub klick_ins_reihenfolgefeld_und_tippen_setzt_die_reihenfolge()
         im_programm(Sub()
                         Dim h = haupt()

@@ -1,24 +1,27 @@
 Public Class SchriftTests
-    ' Text mode: a click snaps the base point to the drawing's point (40, 30); Dialog_Text shows
-    ' the text as temporary engravings and OK keeps them. Returns the min/max distance of the
-    ' points from the base point along y (straight) or radially (circle), and min/max x.
+    ' Text mode: a click snaps the base point to the drawing's point (40, 30) and Dialog_Text shows
+    ' the text as temporary engravings.
+    Private Function textdialog(ByVal höhe As Integer, ByVal kreis As Boolean, ByVal text As String) As Dialog_Text
+        Dim h = haupt()
+        h.open_file(datei("platte.dxf", dxf_linien({0, 0, 100, 0}, {40, 30, 100, 30})))
+        h.btn_text.PerformClick()
+        Dim d = Global.Ixrefen.My.MyProject.Forms.Dialog_Text
+        d.chk_kreisförmig.Checked = kreis
+        d.edt_durchmesser.Text = "60"
+        d.edt_startwinkel.Text = "0"
+        d.edt_frästiefe.Text = "1"
+        d.edt_schriftgröße.Text = höhe.ToString()
+        d.edt_text.Text = text
+        klick(41, 31)
+        Return d
+    End Function
+
+    ' OK keeps the engravings. Returns the min/max distance of the points from the base point
+    ' along y (straight) or radially (circle), and min/max x.
     Private Function gravieren(ByVal höhe As Integer, ByVal kreis As Boolean) As Single()
-        Dim p = datei("platte.dxf", dxf_linien({0, 0, 100, 0}, {40, 30, 100, 30}))
         Dim r As Single() = {Single.MaxValue, Single.MinValue, Single.MaxValue, Single.MinValue}
         im_programm(Sub()
-                        Dim h = haupt()
-                        h.open_file(p)
-                        h.btn_text.PerformClick()
-                        Dim d = Global.Ixrefen.My.MyProject.Forms.Dialog_Text
-                        d.chk_kreisförmig.Checked = kreis
-                        d.edt_durchmesser.Text = "60"
-                        d.edt_startwinkel.Text = "0"
-                        d.edt_frästiefe.Text = "1"
-                        d.edt_schriftgröße.Text = höhe.ToString()
-                        d.edt_text.Text = "Ab1"
-                        Dim m As New MouseEventArgs(MouseButtons.Left, 1, x2screen(41), y2screen(31), 0)
-                        h.Anzeige_MouseDown(h.Anzeige, m)
-                        h.Anzeige_MouseUp(h.Anzeige, m)
+                        Dim d = textdialog(höhe, kreis, "Ab1")
                         d.btn_OK.PerformClick()
                         Dim f = hauptklasse.fräsobjekte
                         Assert.True(f.konturenzeiger >= 5)
@@ -53,5 +56,20 @@ Public Class SchriftTests
             Assert.InRange(k(1), 30 + höhe - 0.01, 30 + 1.1 * höhe)
             Assert.InRange(k(2), 0, 0.2 * höhe)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub tiefe_nach_dem_text_und_zeilenumbruch_gelten()
+        im_programm(Sub()
+                        ' Mono's multi-line text box ends a line with a line feed alone.
+                        Dim d = textdialog(10, False, "I" & vbLf & "I")
+                        d.edt_frästiefe.Text = "2"
+                        d.btn_OK.PerformClick()
+                        Dim f = hauptklasse.fräsobjekte
+                        Assert.Equal(2, f.konturenzeiger)
+                        Assert.Equal({2.0F, 2.0F}, {f.konturen(0).tiefe, f.konturen(1).tiefe})
+                        Assert.Equal(f.konturen(0).originalpunkte(0).x, f.konturen(1).originalpunkte(0).x)
+                        Assert.True(f.konturen(1).originalpunkte(0).y < f.konturen(0).originalpunkte(0).y - 10)
+                    End Sub)
     End Sub
 End Class

@@ -49,10 +49,13 @@ Public Class SelektionTests
         zwei_teile()
         im_programm(Sub()
                         Dim h = haupt()
+                        h.Tabs.SelectedTab = h.tab_teil_erstellen
                         klick_auf(0)
                         Assert.Equal("Part 1;", selektiert())
                         h.mnu_löschen.PerformClick()
                         Assert.Equal(1, hauptklasse.fräsobjekte.konturenzeiger)
+                        ' The deleted contour's fields and buttons go with it.
+                        Assert.False(h.edt_tiefe.Visible Or h.btn_Startpunkt.Visible)
                         Assert.Equal("Part 2", hauptklasse.fräsobjekte.konturen(0).name)
                         klick_auf(0)
                         Assert.True(h.Anzeige.Focused)

@@ -21,6 +21,18 @@ Public Class VerschiebenKachelnTests
     End Sub
 
     <Fact>
+    Public Sub verschieben_ok_ohne_bewegung_laesst_die_kontur()
+        zwei_teile()
+        im_programm(Sub()
+                        klick_auf(0)
+                        haupt().mnu_verschieben.PerformClick()
+                        verschieben().btn_OK.PerformClick()
+                        Assert.Equal(2, hauptklasse.fräsobjekte.konturenzeiger)
+                        Assert.Equal("0 0 20 10", umriss(1))
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub verschieben_von_basis_zu_zielpunkt_kopiert()
         zwei_teile()
         im_programm(Sub()

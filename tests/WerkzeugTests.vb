@@ -140,4 +140,28 @@ Public Class WerkzeugTests
                         End Try
                     End Sub)
     End Sub
+
+    <Fact>
+    Public Sub werkzeugliste_oeffnen_berechnet_die_konturen_neu()
+        Dim p = Path.Combine(datenordner, Guid.NewGuid().ToString("N") & ".wzl")
+        im_programm(Sub()
+                        Try
+                            anfang()
+                            selectwerkzeug(0)
+                            datei_waehlen(p)
+                            haupt().mnu_werkzeuglistespeichern.PerformClick()
+                            haupt().btn_zauberstab.PerformClick()
+                            Dim k = hauptklasse.fräsobjekte.konturen(0)
+                            Dim alt = k.get_kontur_bereich().p1.x
+                            werkzeugdialog(werkzeugliste(0).name, hauptklasse.single_2_string(-2 * alt - 2))
+                            haupt().btn_werkzeug_edit.PerformClick()
+                            Assert.Equal(alt + 1, k.get_kontur_bereich().p1.x)
+                            datei_waehlen(p)
+                            haupt().mnu_werkzeuglisteöffnen.PerformClick()
+                            Assert.Equal(alt, k.get_kontur_bereich().p1.x)
+                        Finally
+                            werkzeugliste_öffnen(Path.Combine(datenordner, "keine.wzl"), False)
+                        End Try
+                    End Sub)
+    End Sub
 End Class

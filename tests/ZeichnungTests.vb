@@ -5,6 +5,14 @@ Public Class ZeichnungTests
         Return d.linienzeiger & " " & Math.Round(d.max_x, 3) & " " & Math.Round(d.max_y, 3)
     End Function
 
+    ''' <summary>The view was zoomed far in; after opening, the whole drawing is in the view again.</summary>
+    Private Shared Sub eingepasst(ByVal öffnen As Action)
+        zoom *= 40
+        öffnen()
+        Dim a = haupt().Anzeige, d = hauptklasse.dxf
+        Assert.True(x2screen(0) >= 0 And x2screen(d.max_x) <= a.Width And y2screen(d.max_y) >= 0 And y2screen(0) <= a.Height)
+    End Sub
+
     <Fact>
     Public Sub hpgl_oeffnen_liest_die_stiftwege_in_millimetern()
         Dim alt = datei("platte.dxf", dxf_linien({0, 0, 10, 0}, {10, 0, 10, 10}, {10, 10, 0, 10}, {0, 10, 0, 0}))
@@ -14,7 +22,7 @@ Public Class ZeichnungTests
         im_programm(Sub()
                         haupt().open_file(alt)
                         haupt().btn_zauberstab.PerformClick()
-                        haupt().open_file(p)
+                        eingepasst(Sub() haupt().open_file(p))
                         Assert.Equal("4 100 50", groesse())
                         Assert.Equal(0, hauptklasse.fräsobjekte.konturenzeiger)
                     End Sub)
@@ -24,7 +32,7 @@ Public Class ZeichnungTests
     Public Sub punktliste_oeffnen_verbindet_die_punkte()
         Dim p = datei("punkte.txt", "0 0 0" & vbCrLf & "100 0 0" & vbCrLf & "100 50 0" & vbCrLf & "0 50 0" & vbCrLf & "0 0 0" & vbCrLf)
         im_programm(Sub()
-                        haupt().open_file(p)
+                        eingepasst(Sub() haupt().open_file(p))
                         Assert.Equal("4 100 50", groesse())
                         haupt().btn_zauberstab.PerformClick()
                         Assert.Equal(1, hauptklasse.fräsobjekte.konturenzeiger)
@@ -48,7 +56,7 @@ Public Class ZeichnungTests
         Dim p = datei("kiste.stl", s.ToString() & "endsolid" & vbLf)
         im_programm(Sub()
                         bei_dialog(Sub(f) CType(f, dialog_stl).btn_vorne.PerformClick())
-                        haupt().open_file(p)
+                        eingepasst(Sub() haupt().open_file(p))
                         Assert.Equal("4 10 30", groesse())
                     End Sub)
         Assert.Single(gezeigt)
