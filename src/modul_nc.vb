@@ -171,41 +171,43 @@ Module modul_nc
         End If
     End Sub
     Public Sub toolchange(ByVal sw As StreamWriter, ByVal werkzeug As String)
-        ' The first tool gets the program start commands instead of the tool change text,
-        ' followed by a rapid move to the origin at safety height, with or without tool changes.
-        If ersteswerkzeug Then
-            ersteswerkzeug = False
-            g_code_last_tool = werkzeug
-            Dim wz As werkzeugstruktur
-            wz = modul_werkzeuge.werkzeuginfo(werkzeug)
-            g_code_last_tool_diameter = wz.durchmesser
-            nc_programmstartbefehle(sw)
-            schreibekoordinaten(sw, hauptklasse.nullpunkt.x, hauptklasse.nullpunkt.y, sicherheitshöhe(), 0, False, True, 0)
-        ElseIf My.Forms.hauptklasse.chk_werkzeugwechsel.Checked Then
-            ' With tool changes switched off, later tools update neither g_code_last_tool nor
-            ' the tool diameter. A tool change is written only when the tool name differs from
-            ' the last one.
-            If (werkzeug <> g_code_last_tool) Then
+        ' With tool changes switched off, only the first tool passes here, so later tools update
+        ' neither g_code_last_tool nor the tool diameter.
+        If My.Forms.hauptklasse.chk_werkzeugwechsel.Checked Or ersteswerkzeug Then
+            ' The first tool gets the program start commands instead of the tool change text,
+            ' followed by a rapid move to the origin at safety height.
+            If ersteswerkzeug Then
+                ersteswerkzeug = False
                 g_code_last_tool = werkzeug
                 Dim wz As werkzeugstruktur
                 wz = modul_werkzeuge.werkzeuginfo(werkzeug)
                 g_code_last_tool_diameter = wz.durchmesser
-                Dim s As String
-                s = My.Forms.hauptklasse.edt_werkzeugwechsel.Text
-                s = sonderzeichenersetzen(s)
-                s = s.Replace("<werkzeugnummer>", CStr(wz.nummer))
-                s = s.Replace("<werkzeugname>", sonderzeichenersetzen(werkzeug))
-                s = s.Replace("<durchmesser>", Format(wz.durchmesser, "0.00").Replace(",", dezimaltrennzeichen).Replace(".", dezimaltrennzeichen))
-                s = s.Replace("<drehzahl>", Format(wz.drehzahl, "0"))
+                nc_programmstartbefehle(sw)
+                schreibekoordinaten(sw, hauptklasse.nullpunkt.x, hauptklasse.nullpunkt.y, sicherheitshöhe(), 0, False, True, 0)
+            Else
+                ' A tool change is written only when the tool name differs from the last one.
+                If (werkzeug <> g_code_last_tool) Then
+                    g_code_last_tool = werkzeug
+                    Dim wz As werkzeugstruktur
+                    wz = modul_werkzeuge.werkzeuginfo(werkzeug)
+                    g_code_last_tool_diameter = wz.durchmesser
+                    Dim s As String
+                    s = My.Forms.hauptklasse.edt_werkzeugwechsel.Text
+                    s = sonderzeichenersetzen(s)
+                    s = s.Replace("<werkzeugnummer>", CStr(wz.nummer))
+                    s = s.Replace("<werkzeugname>", sonderzeichenersetzen(werkzeug))
+                    s = s.Replace("<durchmesser>", Format(wz.durchmesser, "0.00").Replace(",", dezimaltrennzeichen).Replace(".", dezimaltrennzeichen))
+                    s = s.Replace("<drehzahl>", Format(wz.drehzahl, "0"))
 
-                s = s.Replace("<toolnumber>", CStr(wz.nummer))
-                s = s.Replace("<toolname>", sonderzeichenersetzen(werkzeug))
-                s = s.Replace("<diameter>", Format(wz.durchmesser, "0.00").Replace(",", dezimaltrennzeichen).Replace(".", dezimaltrennzeichen))
-                s = s.Replace("<speed>", Format(wz.drehzahl, "0"))
+                    s = s.Replace("<toolnumber>", CStr(wz.nummer))
+                    s = s.Replace("<toolname>", sonderzeichenersetzen(werkzeug))
+                    s = s.Replace("<diameter>", Format(wz.durchmesser, "0.00").Replace(",", dezimaltrennzeichen).Replace(".", dezimaltrennzeichen))
+                    s = s.Replace("<speed>", Format(wz.drehzahl, "0"))
 
-                sw.WriteLine(s)
+                    sw.WriteLine(s)
+                End If
+
             End If
-
         End If
     End Sub
     Public Function sicherheitshöhe() As Single
