@@ -142,8 +142,8 @@ Public Class class_dxf
 				j = j + 1
 			End If
 		Next
-		linienzeiger = j
 		undelete_all()
+		linienzeiger = j
 	End Sub
 	''' <summary>
 	''' Shifts the drawing so its lower-left bound is (0,0). Afterwards max_x and max_y hold its
@@ -645,7 +645,7 @@ Public Class class_dxf
 		Dim pos As punktstruktur3d
 
 		s = s.Trim
-		punkte = s.Split(" ")
+		punkte = s.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
 		anzahl = punkte.GetUpperBound(0)
 		pos.x = string_2_single(punkte(anzahl - 2), 0)
 		pos.y = string_2_single(punkte(anzahl - 1), 0)
@@ -828,6 +828,7 @@ Public Class class_dxf
 			' followed by 50 bytes per triangle: 12 singles and a 2-byte attribute. A length that
 			' does not fit this layout ends the import with no lines added.
 			If (str.Length - 84) Mod 50 <> 0 Then
+				reader.Close()
 				Exit Sub
 			End If
 			Dim reader2 As BinaryReader

@@ -986,9 +986,9 @@ skipnachsehen:
                 If abstand_punkt_punkt(punkt, hauptklasse.halbautomatikverzweigungen(counter).punkt) < abstand Then
                     abstand = abstand_punkt_punkt(punkt, hauptklasse.halbautomatikverzweigungen(counter).punkt)
                     nearest_branching = counter
-                    hauptklasse.dxf.used(hauptklasse.halbautomatikverzweigungen(counter).konturnummer) = True
                 End If
             Next
+            hauptklasse.dxf.used(hauptklasse.halbautomatikverzweigungen(nearest_branching).konturnummer) = True
 
             hauptklasse.tempkontur(hauptklasse.tempkonturzeiger).x = hauptklasse.halbautomatikverzweigungen(nearest_branching).punkt.x
             hauptklasse.tempkontur(hauptklasse.tempkonturzeiger).y = hauptklasse.halbautomatikverzweigungen(nearest_branching).punkt.y

@@ -695,7 +695,9 @@ Public Class class_konturen
         Dim abstandnachher As Single
         Dim kappradiusstartpunkt As punktstruktur
         Dim kappradiusendpunkt As punktstruktur
-        For i = 1 To offsetpunktzeiger - 2
+        ' A While loop, because each insertion moves the later points up by one.
+        i = 1
+        While i <= offsetpunktzeiger - 2
             abstand = abstand_punkt_kontur(offsetpunkte(i))
             ' A tip more than two radii from the drawn contour is a spike from a sharp outer
             ' corner and is replaced by two points. Points with originalpunkt 0, such as point 0,
@@ -727,7 +729,8 @@ Public Class class_konturen
                 offsetpunkte(i) = kappradiusstartpunkt
                 offsetpunkte(i + 1) = kappradiusendpunkt
             End If
-        Next
+            i += 1
+        End While
     End Sub
     ' -----------------Fräseckenfunktionen------------------------------------------------
     Public Function isfreifräspunkt(ByVal punkt As Integer) As freifräspunktstruktur
@@ -1232,7 +1235,7 @@ Public Class class_konturen
         Dim fertig As Boolean
         Dim aktwerkzeug As modul_werkzeuge.werkzeugstruktur = modul_werkzeuge.werkzeuginfo(werkzeug)
 
-        While True
+        While i < räumpunktzeiger
             ' Each run of z = 5 points between lift markers is ramped on its own.
             While räumpunkte(i).z = -5
                 i += 1

@@ -25,7 +25,7 @@ Public Class dialog_grundkonfiguration
     End Sub
 
     Private Sub dialog_grundkonfiguration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Starts empty so nothing carries over from an earlier setting.
-        hauptklasse.steuerung = ""
+        ' The field starts empty so nothing carries over from an earlier entry.
+        edt_steuerung.Text = ""
     End Sub
 End Class

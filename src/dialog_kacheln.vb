@@ -134,6 +134,14 @@ Public Class dialog_kacheln
 
     End Sub
 
+    Private Sub dialog_kacheln_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+
+        ' Closing by the title bar acts like Abbrechen. After OK no copy is temporary any more.
+        hauptklasse.fräsobjekte.delete_temporary()
+        Call arbeitsmodusstarten(1)
+
+    End Sub
+
     Private Sub dialog_kacheln_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         ' KeyPreview is set, so Enter and Escape reach the form even while a text box has focus.

@@ -267,10 +267,11 @@ Public Class dialog_objektmodifizieren
     End Sub
 
     ''' <summary>
-    ''' Every close path ends here, including the window close button, so aktiv is reset even when
-    ''' neither OK nor Cancel was used.
+    ''' Every close path ends here, including the window close button, so aktiv is reset and the
+    ''' preview copies are discarded even when neither OK nor Cancel was used.
     ''' </summary>
     Private Sub dialog_objektmodifizieren_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        hauptklasse.fräsobjekte.delete_temporary()
         aktiv = False
         arbeitsmodusstarten(1)
     End Sub

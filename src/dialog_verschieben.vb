@@ -212,6 +212,7 @@ Public Class dialog_verschieben
     End Sub
 
     Private Sub dialog_verschieben_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        hauptklasse.fräsobjekte.delete_temporary()
         arbeitsmodusstarten(1)
     End Sub
 

@@ -76,7 +76,7 @@ Partial Public Class hauptklasse
             End Select
         Next
 
-        If zahlen(0).Length > 0 Then
+        If zahlen(0).Length > 0 Or zahlen(1).Length > 0 Then
             If zahlen(0).IndexOf("-") > -1 Then
                 negativ = True
             End If
@@ -180,6 +180,7 @@ Partial Public Class hauptklasse
             dxf.import(dateiname)
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
         anzeige_skalieren()
@@ -550,8 +551,9 @@ Partial Public Class hauptklasse
 
         ' Only the first character of the input is kept.
         zeichen = InputBox("Schrifzeichen?", "Neues Schriftzeichen hinzufügen")
-        standardschrifthöhe = InputBox("Schrifthöhe? ", "Neues Schriftzeichen hinzufügen", standardschrifthöhe)
-        standardschriftbreite = InputBox("Zeichenbreite? ", "Neues Schriftzeichen hinzufügen", standardschriftbreite)
+        If zeichen = vbNullChar Then Exit Sub
+        standardschrifthöhe = string_2_single(InputBox("Schrifthöhe? ", "Neues Schriftzeichen hinzufügen", standardschrifthöhe), standardschrifthöhe)
+        standardschriftbreite = string_2_single(InputBox("Zeichenbreite? ", "Neues Schriftzeichen hinzufügen", standardschriftbreite), standardschriftbreite)
 
         schrift.addzeichen(zeichen, standardschrifthöhe, standardschriftbreite)
     End Sub

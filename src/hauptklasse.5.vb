@@ -273,6 +273,8 @@ Partial Public Class hauptklasse
             client.Send(message)
         Catch ex As Exception
         End Try
+        message.Dispose()
+        client.Dispose()
     End Sub
 
     Private Sub btn_einstellungenladen_Click(sender As Object, e As EventArgs) Handles btn_einstellungenladen.Click
@@ -281,9 +283,12 @@ Partial Public Class hauptklasse
         If dlg_open_einstellungen.ShowDialog() = Windows.Forms.DialogResult.OK Then
             fs = New System.IO.FileStream(dlg_open_einstellungen.FileName, System.IO.FileMode.Open)
             br = New System.IO.BinaryReader(fs)
-            load_nc_settings(br)
-            br.Close()
-            fs.Close()
+            Try
+                load_nc_settings(br)
+            Finally
+                br.Close()
+                fs.Close()
+            End Try
         End If
     End Sub
 

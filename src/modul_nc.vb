@@ -459,6 +459,7 @@ Module modul_nc
     Public Function automatiktiefe() As Single
         If My.Forms.hauptklasse.automatiktiefenichtabfragen Then
             automatiktiefenwert = 1
+            automatiktiefe = automatiktiefenwert
         Else
             If automatiktiefenwert = 100000000 Then
                 automatiktiefenwert = hauptklasse.string_2_single(InputBox(languagestring(7), "Calleza 2,5D", CStr(hauptklasse.standardautomatiktiefe)), 1)

@@ -122,8 +122,8 @@ Module modul_offsetberechnung
     End Function
 
     ''' <summary>
-    ''' Solves g1.p + z*g1.a = g2.p + w*g2.a for z by Cramer's rule. If either determinant is zero,
-    ''' g1.p + g1.a is returned.
+    ''' Solves g1.p + z*g1.a = g2.p + w*g2.a for z by Cramer's rule. If the directions are parallel
+    ''' (bz zero), g1.p + g1.a is returned.
     ''' </summary>
     Public Function schnittpunkt(ByVal g1 As geradenstruktur, ByVal g2 As geradenstruktur) As hauptklasse.punktstruktur
         Dim az, bz As Single
@@ -131,7 +131,7 @@ Module modul_offsetberechnung
 
         az = determinante(vec_subtraktion(g2.p, g1.p), vec_multiplikation(-1, g2.a))
         bz = determinante(g1.a, vec_multiplikation(-1, g2.a))
-        If (bz = 0) Or (az = 0) Then
+        If bz = 0 Then
             schnittpunkt.x = g1.a.x + g1.p.x
             schnittpunkt.y = g1.a.y + g1.p.y
         Else

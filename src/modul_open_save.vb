@@ -284,6 +284,8 @@ Module modul_open_save
             hauptklasse.anzeige_skalieren()
             hauptklasse.arbeitsmodus = 1
         Else
+            dateireader.Close()
+            stream.Close()
             If versionsnummer > c_aktuelledateiversion_projektdatei Then
                 hinweis(1)
             Else

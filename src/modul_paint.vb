@@ -286,6 +286,7 @@ Module modul_paint
         e.Graphics.FillEllipse(coloredbrush, x2screen(hauptklasse.fräsobjekte.konturen(konturnummer).originalpunkte(0).x) - durchmesser * zoom / 2, _
                                y2screen(hauptklasse.fräsobjekte.konturen(konturnummer).originalpunkte(0).y) - durchmesser * zoom / 2, _
                                durchmesser * zoom, durchmesser * zoom)
+        coloredbrush.Dispose()
     End Sub
 
     Public Sub paint_kontur(ByVal e As System.Windows.Forms.PaintEventArgs, ByVal konturnummer As Integer)
@@ -372,6 +373,7 @@ Module modul_paint
                                    x2screen(hauptklasse.fräsobjekte.konturen(konturnummer).räumpunkte(a).x), y2screen(hauptklasse.fräsobjekte.konturen(konturnummer).räumpunkte(a).y))
             End If
         Next
+        thickpen.Dispose()
     End Sub
 
     Public Sub paint_show_konturen(ByVal e As System.Windows.Forms.PaintEventArgs)
@@ -628,6 +630,7 @@ Module modul_paint
                 e.Graphics.FillRectangle(coloredbrush, 120, 20 + a * 25, 30, 20)
                 e.Graphics.DrawRectangle(Pens.Black, 120, 20 + a * 25, 30, 20)
                 e.Graphics.DrawString(Format(a / 10 * deepest_z_level, "0.00mm"), standardfont, Brushes.Black, 155, 20 + a * 25)
+                coloredbrush.Dispose()
             Next a
 
             If Not hauptklasse.simrotated Then
@@ -657,13 +660,15 @@ Module modul_paint
                             'selected Z-Ebene nur
                             If hauptklasse.fräsprogramm(a).reihenfolge <= zaehler Then
                                 If hauptklasse.fräsprogramm(a).z = z_level Then
-                                    If (x2screen(hauptklasse.fräsprogramm(a - 1).x) = x2screen(hauptklasse.fräsprogramm(a).x)) And (x2screen(hauptklasse.fräsprogramm(a - 1).y) = x2screen(hauptklasse.fräsprogramm(a).y)) Then
+                                    If (x2screen(hauptklasse.fräsprogramm(a - 1).x) = x2screen(hauptklasse.fräsprogramm(a).x)) And (y2screen(hauptklasse.fräsprogramm(a - 1).y) = y2screen(hauptklasse.fräsprogramm(a).y)) Then
                                         Dim coloredbrush As Brush = generatebrush(z_level, False, False)
                                         e.Graphics.FillEllipse(coloredbrush, x2screen(hauptklasse.fräsprogramm(a - 1).x) - hauptklasse.fräsprogramm(a).durchmesser / 2 * zoom, y2screen(hauptklasse.fräsprogramm(a - 1).y) - hauptklasse.fräsprogramm(a).durchmesser / 2 * zoom, _
                                                                hauptklasse.fräsprogramm(a).durchmesser * zoom, hauptklasse.fräsprogramm(a).durchmesser * zoom)
+                                        coloredbrush.Dispose()
                                     Else
                                         Dim coloredpen As Pen = generatepen(hauptklasse.fräsprogramm(a).durchmesser, z_level, False, False)
                                         e.Graphics.DrawLine(coloredpen, x2screen(hauptklasse.fräsprogramm(a - 1).x), y2screen(hauptklasse.fräsprogramm(a - 1).y), x2screen(hauptklasse.fräsprogramm(a).x), y2screen(hauptklasse.fräsprogramm(a).y))
+                                        coloredpen.Dispose()
                                     End If
                                 End If
                             End If

@@ -60,8 +60,9 @@ Public Class ImportKorrekturenTests
     <Fact>
     Public Sub ascii_und_binaere_stl_geben_dieselbe_draufsicht()
         ' One facet with its lower edge from (0,0) to (10,5) at z 0 and its tip at z 10; ASCII
-        ' STL needs more than five facets, so it holds the same one six times.
-        Dim facette = "facet normal 0 0 1" & vbLf & "outer loop" & vbLf & "vertex 0 0 0" & vbLf & "vertex 10 5 0" & vbLf & "vertex 0 0 10" & vbLf & "endloop" & vbLf & "endfacet" & vbLf
+        ' STL needs more than five facets, so it holds the same one six times. Numbers may stand
+        ' several spaces apart.
+        Dim facette = "facet normal 0 0 1" & vbLf & "outer loop" & vbLf & "vertex 0 0 0" & vbLf & "vertex  10  5  0" & vbLf & "vertex 0 0 10" & vbLf & "endloop" & vbLf & "endfacet" & vbLf
         Dim ascii = datei("a.stl", "solid s" & vbLf & String.Concat(Enumerable.Repeat(facette, 6)) & "endsolid s" & vbLf)
         Dim binär = Path.Combine(Path.GetDirectoryName(ascii), "b.stl")
         Using w As New BinaryWriter(File.Create(binär))

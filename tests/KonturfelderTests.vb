@@ -27,6 +27,17 @@ Public Class KonturfelderTests
     End Sub
 
     <Fact>
+    Public Sub tiefe_ohne_ziffer_vor_dem_komma()
+        im_programm(Sub()
+                        zeichnung({0, 0, 40, 30})
+                        kontur_machen(haupt().btn_teil, 20, 0)
+                        wähle(20, -3)
+                        haupt().edt_tiefe.Text = ".5"
+                        Assert.Contains(nc(), Function(l) l.StartsWith("G01 Z-0.500"))
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub anbindungslaenge_bestimmt_die_luecke()
         im_programm(Sub()
                         Dim h = haupt()

@@ -11,8 +11,9 @@ Public Class ReihenfolgeTests
                         klick(220, -3)
                         klick(20, -3)
                         h.mnu_fräsreihenfolgeanzeigen.PerformClick()
-                        ' Showing the order asks no depth.
+                        ' Showing the order asks no depth and cuts "Auto" 1 deep.
                         Assert.Empty(gezeigt)
+                        Assert.Contains("Z-1.000", File.ReadAllText(Path.Combine(datenordner, "Ixrefen", "temp.nc")))
                         Dim k = hauptklasse.fräsobjekte.konturen
                         Assert.Equal({2, 3, 1}, {k(0).tatsächlichereihenfolge, k(1).tatsächlichereihenfolge, k(2).tatsächlichereihenfolge})
                         ' The labels are painted in crimson at each contour's start.

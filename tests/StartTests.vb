@@ -14,6 +14,17 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub erstdialog_ohne_eingabe_laesst_die_steuerung()
+        im_programm(Sub()
+                        hauptklasse.steuerung = "Testfraese"
+                        hauptklasse.grundkonfigurationabgefragt = False
+                        haupt().check_erstaufruf()
+                        Assert.Single(gezeigt)
+                        Assert.Equal("Testfraese", hauptklasse.steuerung)
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub dxf_oeffnen_importiert_die_linien()
         Dim p = datei("platte.dxf", dxf_linien({0, 0, 100, 0}, {100, 0, 100, 50}, {100, 50, 0, 50}, {0, 50, 0, 0}))
         im_programm(Sub()

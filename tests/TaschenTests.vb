@@ -31,6 +31,28 @@ Public Class TaschenTests
     End Sub
 
     <Fact>
+    Public Sub rampe_raeumt_nur_die_neu_berechneten_punkte()
+        im_programm(Sub()
+                        Try
+                            loch()
+                            haupt().btn_räumen.PerformClick()
+                            werkzeugliste(0).senkrechteintauchen = False
+                            werkzeugliste(0).durchmesser = 2
+                            nc()
+                            ' The larger tool gives fewer clearing points than the last program.
+                            werkzeugliste(0).durchmesser = 8
+                            arbeitsmodusstarten(1)
+                            Dim s = block(nc(), "(Raeumen)")
+                            Dim k = hauptklasse.fräsobjekte.konturen(0)
+                            Dim punkte = k.räumpunkte.Take(k.räumpunktzeiger)
+                            Assert.All(s, Sub(p) Assert.Contains(punkte, Function(r) bei(p, r.x, r.y)))
+                        Finally
+                            werkzeugliste_öffnen(Path.Combine(datenordner, "keine.wzl"), False)
+                        End Try
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ecke_wird_freigefraest()
         im_programm(Sub()
                         loch()

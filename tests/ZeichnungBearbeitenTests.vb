@@ -23,4 +23,19 @@ Public Class ZeichnungBearbeitenTests
                         hauptklasse.standardskalierung = 1
                     End Sub)
     End Sub
+
+    <Fact>
+    Public Sub geloeschte_letzte_linie_nimmt_keine_neue_mit()
+        Dim p = datei("drei.dxf", dxf_linien({0, 0, 10, 0}, {10, 0, 10, 10}, {10, 10, 0, 10}))
+        im_programm(Sub()
+                        Dim d = hauptklasse.dxf
+                        haupt().open_file(p)
+                        ' The last line is marked as split marks a line it has cut.
+                        d.deleted(2) = True
+                        d.delete_selected()
+                        d.addline(convert2linie(convert2point(0, 10), convert2point(0, 0)), True)
+                        d.delete_selected()
+                        Assert.Equal(3, d.linienzeiger)
+                    End Sub)
+    End Sub
 End Class
