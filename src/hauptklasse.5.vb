@@ -285,6 +285,8 @@ Partial Public Class hauptklasse
             br = New System.IO.BinaryReader(fs)
             Try
                 load_nc_settings(br)
+            Catch ex As Exception
+                MsgBox(ex.Message)
             Finally
                 br.Close()
                 fs.Close()

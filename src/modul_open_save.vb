@@ -100,198 +100,203 @@ Module modul_open_save
         Dim integer_temp As Integer
         Dim gleichlauftemp As Boolean
 
-        versionsnummer = dateireader.ReadInt32
+        Try
+            versionsnummer = dateireader.ReadInt32
 
-        If versionsnummer >= c_mindestdateiversion_projektdatei And versionsnummer <= c_aktuelledateiversion_projektdatei Then
+            If versionsnummer >= c_mindestdateiversion_projektdatei And versionsnummer <= c_aktuelledateiversion_projektdatei Then
 
-            If hinzufügen = True Then
-                For i = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
+                If hinzufügen = True Then
+                    For i = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
+                        For j = 0 To hauptklasse.fräsobjekte.konturen(i).originalpunktzeiger - 1
+                            If hauptklasse.fräsobjekte.konturen(i).originalpunkte(j).y > line_delta_y Then
+                                line_delta_y = hauptklasse.fräsobjekte.konturen(i).originalpunkte(j).y
+                            End If
+                        Next
+                    Next
+                    line_delta_y += 10
+                End If
+
+                If hinzufügen = False Then
+                    hauptklasse.dxf.linienzeiger = anzahl_prüfen(dateireader.ReadInt32, 16, stream)
+
+                    ReDim hauptklasse.dxf.linien(hauptklasse.dxf.linienzeiger)
+                    ReDim hauptklasse.dxf.used(hauptklasse.dxf.linienzeiger)
+                    ReDim hauptklasse.dxf.deleted(hauptklasse.dxf.linienzeiger)
+                    ReDim hauptklasse.dxf.selected(hauptklasse.dxf.linienzeiger)
+
+                    hauptklasse.dxf.max_x = dateireader.ReadSingle
+
+                    hauptklasse.dxf.max_y = dateireader.ReadSingle
+                    If hauptklasse.dxf.max_x = 0 Then hauptklasse.dxf.max_x = 100
+                    If hauptklasse.dxf.max_y = 0 Then hauptklasse.dxf.max_y = 100
+
+                    For i = 0 To hauptklasse.dxf.linienzeiger - 1
+                        hauptklasse.dxf.linien(i).p1.x = dateireader.ReadSingle
+                        hauptklasse.dxf.linien(i).p1.y = dateireader.ReadSingle
+                        hauptklasse.dxf.linien(i).p2.x = dateireader.ReadSingle
+                        hauptklasse.dxf.linien(i).p2.y = dateireader.ReadSingle
+                        hauptklasse.dxf.deleted(i) = False
+                        hauptklasse.dxf.used(i) = False
+                        hauptklasse.dxf.selected(i) = False
+                    Next
+                Else
+                    länge = dateireader.ReadInt32 : single_temp = dateireader.ReadSingle : single_temp2 = dateireader.ReadSingle
+                    For i = 0 To länge - 1
+                        single_temp = dateireader.ReadSingle : single_temp = dateireader.ReadSingle
+                        single_temp = dateireader.ReadSingle : single_temp = dateireader.ReadSingle
+                    Next
+                End If
+
+                Dim objektoffset As Integer
+                If hinzufügen = False Then
+                    objektoffset = 0
+                    hauptklasse.fräsobjekte.konturenzeiger = anzahl_prüfen(dateireader.ReadInt32, 1, stream)
+                    ReDim hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger)
+                Else
+                    objektoffset = hauptklasse.fräsobjekte.konturenzeiger
+                    hauptklasse.fräsobjekte.konturenzeiger = hauptklasse.fräsobjekte.konturenzeiger + anzahl_prüfen(dateireader.ReadInt32, 1, stream)
+                    ReDim Preserve hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger)
+
+                End If
+
+                For i = objektoffset To hauptklasse.fräsobjekte.konturenzeiger - 1
+                    hauptklasse.fräsobjekte.konturen(i) = New class_konturen
+                    If versionsnummer < 1003 Then
+                        länge = dateireader.ReadInt32
+                    End If
+                    hauptklasse.fräsobjekte.konturen(i).name = dateireader.ReadString
+
+                    hauptklasse.fräsobjekte.konturen(i).originalpunktzeiger = anzahl_prüfen(dateireader.ReadInt32, 8, stream)
+                    ReDim hauptklasse.fräsobjekte.konturen(i).originalpunkte(hauptklasse.fräsobjekte.konturen(i).originalpunktzeiger + 100)
+                    ReDim hauptklasse.fräsobjekte.konturen(i).offsetpunkte(hauptklasse.fräsobjekte.konturen(i).originalpunktzeiger + 100)
                     For j = 0 To hauptklasse.fräsobjekte.konturen(i).originalpunktzeiger - 1
-                        If hauptklasse.fräsobjekte.konturen(i).originalpunkte(j).y > line_delta_y Then
-                            line_delta_y = hauptklasse.fräsobjekte.konturen(i).originalpunkte(j).y
+                        hauptklasse.fräsobjekte.konturen(i).originalpunkte(j).x = dateireader.ReadSingle
+                        hauptklasse.fräsobjekte.konturen(i).originalpunkte(j).y = dateireader.ReadSingle + line_delta_y
+                    Next
+
+                    hauptklasse.fräsobjekte.konturen(i).räumausschlussobjektzeiger = dateireader.ReadInt32
+                    For j = 0 To hauptklasse.fräsobjekte.konturen(i).räumausschlussobjektzeiger - 1
+                        hauptklasse.fräsobjekte.konturen(i).räumausschlussobjekte(j) = dateireader.ReadInt32 + objektoffset
+                    Next
+
+                    hauptklasse.fräsobjekte.konturen(i).räumen = dateireader.ReadBoolean
+                    hauptklasse.fräsobjekte.konturen(i).reihenfolge = dateireader.ReadInt32
+                    hauptklasse.fräsobjekte.konturen(i).tiefe = dateireader.ReadSingle
+                    hauptklasse.fräsobjekte.konturen(i).starttiefe = dateireader.ReadSingle
+
+                    If versionsnummer < 1003 Then
+                        string_temp = dateireader.ReadString
+                        Select Case string_temp
+                            Case "aussenkontur"
+                                hauptklasse.fräsobjekte.konturen(i).typ = 1
+                            Case "innenkontur"
+                                hauptklasse.fräsobjekte.konturen(i).typ = 2
+                            Case "gravur"
+                                hauptklasse.fräsobjekte.konturen(i).typ = 3
+                            Case "bohrung"
+                                hauptklasse.fräsobjekte.konturen(i).typ = 4
+                        End Select
+                    Else
+                        hauptklasse.fräsobjekte.konturen(i).typ = dateireader.ReadInt32
+                    End If
+
+                    hauptklasse.fräsobjekte.konturen(i).unterbrechungslänge = dateireader.ReadSingle
+                    hauptklasse.fräsobjekte.konturen(i).unterbrechungszeiger = dateireader.ReadInt32
+                    For j = 0 To hauptklasse.fräsobjekte.konturen(i).unterbrechungszeiger - 1
+                        hauptklasse.fräsobjekte.konturen(i).unterbrechungen(j) = dateireader.ReadSingle
+                        hauptklasse.fräsobjekte.konturen(i).berechneunterbrechungspunkt(j)
+                    Next
+                    hauptklasse.fräsobjekte.konturen(i).werkzeug = dateireader.ReadString
+
+                    hauptklasse.fräsobjekte.konturen(i).eckfreifräsungszeiger = dateireader.ReadInt32
+                    For j = 0 To hauptklasse.fräsobjekte.konturen(i).eckfreifräsungszeiger - 1
+                        hauptklasse.fräsobjekte.konturen(i).eckfreifräsungen(j) = dateireader.ReadInt32
+                    Next
+
+                    If versionsnummer < 1003 Then
+                        gleichlauftemp = dateireader.ReadBoolean()
+                    End If
+                    If versionsnummer < c_aktuelledateiversion_projektdatei Then
+                        single_temp = dateireader.ReadSingle()
+                    End If
+                    If versionsnummer > 1005 Then
+                        hauptklasse.fräsobjekte.konturen(i).gravuroffsetrichtung = dateireader.ReadInt32
+                    End If
+                    hauptklasse.fräsobjekte.konturen(i).has_startpunkt = dateireader.ReadBoolean()
+                    hauptklasse.fräsobjekte.konturen(i).has_anfahrpunkt = dateireader.ReadBoolean()
+                    hauptklasse.fräsobjekte.konturen(i).anfahrpunkt.x = dateireader.ReadSingle()
+                    hauptklasse.fräsobjekte.konturen(i).anfahrpunkt.y = dateireader.ReadSingle() + line_delta_y
+                Next
+
+                If hinzufügen = False Then
+                    werkzeuglistenzeiger = 0
+                End If
+                werkzeuge = dateireader.ReadInt32
+                For i = 0 To werkzeuge - 1
+                    werkzeugliste(werkzeuglistenzeiger).nummer = CInt(hauptklasse.string_2_single(dateireader.ReadString, 0))
+                    werkzeugliste(werkzeuglistenzeiger).name = dateireader.ReadString
+                    werkzeugliste(werkzeuglistenzeiger).durchmesser = hauptklasse.string_2_single(dateireader.ReadString, 1)
+                    werkzeugliste(werkzeuglistenzeiger).zustellung = hauptklasse.string_2_single(dateireader.ReadString, 0)
+                    werkzeugliste(werkzeuglistenzeiger).lvorschub = hauptklasse.string_2_single(dateireader.ReadString, 0)
+                    werkzeugliste(werkzeuglistenzeiger).zvorschub = hauptklasse.string_2_single(dateireader.ReadString, 0)
+                    If versionsnummer > 1003 Then
+                        werkzeugliste(werkzeuglistenzeiger).senkrechteintauchen = dateireader.ReadBoolean
+                    Else
+                        werkzeugliste(werkzeuglistenzeiger).senkrechteintauchen = True
+                    End If
+                    If versionsnummer > 1004 Then
+                        werkzeugliste(werkzeuglistenzeiger).drehzahl = dateireader.ReadSingle
+                    Else
+                        werkzeugliste(werkzeuglistenzeiger).drehzahl = 0
+                    End If
+
+                    Dim schon_dabei As Boolean = False
+                    For j = 0 To werkzeuglistenzeiger - 1
+                        If werkzeugliste(j).name.ToLower(New System.Globalization.CultureInfo("en-US", False)) = werkzeugliste(werkzeuglistenzeiger).name.ToLower(New System.Globalization.CultureInfo("en-US", False)) Then
+                            schon_dabei = True
                         End If
                     Next
-                Next
-                line_delta_y += 10
-            End If
-
-            If hinzufügen = False Then
-                hauptklasse.dxf.linienzeiger = anzahl_prüfen(dateireader.ReadInt32, 16, stream)
-
-                ReDim hauptklasse.dxf.linien(hauptklasse.dxf.linienzeiger)
-                ReDim hauptklasse.dxf.used(hauptklasse.dxf.linienzeiger)
-                ReDim hauptklasse.dxf.deleted(hauptklasse.dxf.linienzeiger)
-                ReDim hauptklasse.dxf.selected(hauptklasse.dxf.linienzeiger)
-
-                hauptklasse.dxf.max_x = dateireader.ReadSingle
-
-                hauptklasse.dxf.max_y = dateireader.ReadSingle
-                If hauptklasse.dxf.max_x = 0 Then hauptklasse.dxf.max_x = 100
-                If hauptklasse.dxf.max_y = 0 Then hauptklasse.dxf.max_y = 100
-
-                For i = 0 To hauptklasse.dxf.linienzeiger - 1
-                    hauptklasse.dxf.linien(i).p1.x = dateireader.ReadSingle
-                    hauptklasse.dxf.linien(i).p1.y = dateireader.ReadSingle
-                    hauptklasse.dxf.linien(i).p2.x = dateireader.ReadSingle
-                    hauptklasse.dxf.linien(i).p2.y = dateireader.ReadSingle
-                    hauptklasse.dxf.deleted(i) = False
-                    hauptklasse.dxf.used(i) = False
-                    hauptklasse.dxf.selected(i) = False
-                Next
-            Else
-                länge = dateireader.ReadInt32 : single_temp = dateireader.ReadSingle : single_temp2 = dateireader.ReadSingle
-                For i = 0 To länge - 1
-                    single_temp = dateireader.ReadSingle : single_temp = dateireader.ReadSingle
-                    single_temp = dateireader.ReadSingle : single_temp = dateireader.ReadSingle
-                Next
-            End If
-
-            Dim objektoffset As Integer
-            If hinzufügen = False Then
-                objektoffset = 0
-                hauptklasse.fräsobjekte.konturenzeiger = anzahl_prüfen(dateireader.ReadInt32, 1, stream)
-                ReDim hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger)
-            Else
-                objektoffset = hauptklasse.fräsobjekte.konturenzeiger
-                hauptklasse.fräsobjekte.konturenzeiger = hauptklasse.fräsobjekte.konturenzeiger + anzahl_prüfen(dateireader.ReadInt32, 1, stream)
-                ReDim Preserve hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger)
-
-            End If
-
-            For i = objektoffset To hauptklasse.fräsobjekte.konturenzeiger - 1
-                hauptklasse.fräsobjekte.konturen(i) = New class_konturen
-                If versionsnummer < 1003 Then
-                    länge = dateireader.ReadInt32
-                End If
-                hauptklasse.fräsobjekte.konturen(i).name = dateireader.ReadString
-
-                hauptklasse.fräsobjekte.konturen(i).originalpunktzeiger = anzahl_prüfen(dateireader.ReadInt32, 8, stream)
-                ReDim hauptklasse.fräsobjekte.konturen(i).originalpunkte(hauptklasse.fräsobjekte.konturen(i).originalpunktzeiger + 100)
-                ReDim hauptklasse.fräsobjekte.konturen(i).offsetpunkte(hauptklasse.fräsobjekte.konturen(i).originalpunktzeiger + 100)
-                For j = 0 To hauptklasse.fräsobjekte.konturen(i).originalpunktzeiger - 1
-                    hauptklasse.fräsobjekte.konturen(i).originalpunkte(j).x = dateireader.ReadSingle
-                    hauptklasse.fräsobjekte.konturen(i).originalpunkte(j).y = dateireader.ReadSingle + line_delta_y
-                Next
-
-                hauptklasse.fräsobjekte.konturen(i).räumausschlussobjektzeiger = dateireader.ReadInt32
-                For j = 0 To hauptklasse.fräsobjekte.konturen(i).räumausschlussobjektzeiger - 1
-                    hauptklasse.fräsobjekte.konturen(i).räumausschlussobjekte(j) = dateireader.ReadInt32 + objektoffset
-                Next
-
-                hauptklasse.fräsobjekte.konturen(i).räumen = dateireader.ReadBoolean
-                hauptklasse.fräsobjekte.konturen(i).reihenfolge = dateireader.ReadInt32
-                hauptklasse.fräsobjekte.konturen(i).tiefe = dateireader.ReadSingle
-                hauptklasse.fräsobjekte.konturen(i).starttiefe = dateireader.ReadSingle
-
-                If versionsnummer < 1003 Then
-                    string_temp = dateireader.ReadString
-                    Select Case string_temp
-                        Case "aussenkontur"
-                            hauptklasse.fräsobjekte.konturen(i).typ = 1
-                        Case "innenkontur"
-                            hauptklasse.fräsobjekte.konturen(i).typ = 2
-                        Case "gravur"
-                            hauptklasse.fräsobjekte.konturen(i).typ = 3
-                        Case "bohrung"
-                            hauptklasse.fräsobjekte.konturen(i).typ = 4
-                    End Select
-                Else
-                    hauptklasse.fräsobjekte.konturen(i).typ = dateireader.ReadInt32
-                End If
-
-                hauptklasse.fräsobjekte.konturen(i).unterbrechungslänge = dateireader.ReadSingle
-                hauptklasse.fräsobjekte.konturen(i).unterbrechungszeiger = dateireader.ReadInt32
-                For j = 0 To hauptklasse.fräsobjekte.konturen(i).unterbrechungszeiger - 1
-                    hauptklasse.fräsobjekte.konturen(i).unterbrechungen(j) = dateireader.ReadSingle
-                    hauptklasse.fräsobjekte.konturen(i).berechneunterbrechungspunkt(j)
-                Next
-                hauptklasse.fräsobjekte.konturen(i).werkzeug = dateireader.ReadString
-
-                hauptklasse.fräsobjekte.konturen(i).eckfreifräsungszeiger = dateireader.ReadInt32
-                For j = 0 To hauptklasse.fräsobjekte.konturen(i).eckfreifräsungszeiger - 1
-                    hauptklasse.fräsobjekte.konturen(i).eckfreifräsungen(j) = dateireader.ReadInt32
-                Next
-
-                If versionsnummer < 1003 Then
-                    gleichlauftemp = dateireader.ReadBoolean()
-                End If
-                If versionsnummer < c_aktuelledateiversion_projektdatei Then
-                    single_temp = dateireader.ReadSingle()
-                End If
-                If versionsnummer > 1005 Then
-                    hauptklasse.fräsobjekte.konturen(i).gravuroffsetrichtung = dateireader.ReadInt32
-                End If
-                hauptklasse.fräsobjekte.konturen(i).has_startpunkt = dateireader.ReadBoolean()
-                hauptklasse.fräsobjekte.konturen(i).has_anfahrpunkt = dateireader.ReadBoolean()
-                hauptklasse.fräsobjekte.konturen(i).anfahrpunkt.x = dateireader.ReadSingle()
-                hauptklasse.fräsobjekte.konturen(i).anfahrpunkt.y = dateireader.ReadSingle() + line_delta_y
-            Next
-
-            If hinzufügen = False Then
-                werkzeuglistenzeiger = 0
-            End If
-            werkzeuge = dateireader.ReadInt32
-            For i = 0 To werkzeuge - 1
-                werkzeugliste(werkzeuglistenzeiger).nummer = CInt(hauptklasse.string_2_single(dateireader.ReadString, 0))
-                werkzeugliste(werkzeuglistenzeiger).name = dateireader.ReadString
-                werkzeugliste(werkzeuglistenzeiger).durchmesser = hauptklasse.string_2_single(dateireader.ReadString, 1)
-                werkzeugliste(werkzeuglistenzeiger).zustellung = hauptklasse.string_2_single(dateireader.ReadString, 0)
-                werkzeugliste(werkzeuglistenzeiger).lvorschub = hauptklasse.string_2_single(dateireader.ReadString, 0)
-                werkzeugliste(werkzeuglistenzeiger).zvorschub = hauptklasse.string_2_single(dateireader.ReadString, 0)
-                If versionsnummer > 1003 Then
-                    werkzeugliste(werkzeuglistenzeiger).senkrechteintauchen = dateireader.ReadBoolean
-                Else
-                    werkzeugliste(werkzeuglistenzeiger).senkrechteintauchen = True
-                End If
-                If versionsnummer > 1004 Then
-                    werkzeugliste(werkzeuglistenzeiger).drehzahl = dateireader.ReadSingle
-                Else
-                    werkzeugliste(werkzeuglistenzeiger).drehzahl = 0
-                End If
-
-                Dim schon_dabei As Boolean = False
-                For j = 0 To werkzeuglistenzeiger - 1
-                    If werkzeugliste(j).name.ToLower(New System.Globalization.CultureInfo("en-US", False)) = werkzeugliste(werkzeuglistenzeiger).name.ToLower(New System.Globalization.CultureInfo("en-US", False)) Then
-                        schon_dabei = True
+                    If schon_dabei = False Then
+                        werkzeuglistenzeiger += 1
                     End If
                 Next
-                If schon_dabei = False Then
-                    werkzeuglistenzeiger += 1
+                werkzeuglistenupdate()
+                If versionsnummer < c_aktuelledateiversion_projektdatei Then
+                    integer_temp = dateireader.ReadInt32
+
+                    single_temp = dateireader.ReadSingle()
+                    single_temp = dateireader.ReadSingle()
+                    single_temp = dateireader.ReadSingle()
+                    single_temp = dateireader.ReadSingle()
+                    single_temp = dateireader.ReadSingle()
+                    single_temp = dateireader.ReadSingle()
                 End If
-            Next
-            werkzeuglistenupdate()
-            If versionsnummer < c_aktuelledateiversion_projektdatei Then
-                integer_temp = dateireader.ReadInt32
 
-                single_temp = dateireader.ReadSingle()
-                single_temp = dateireader.ReadSingle()
-                single_temp = dateireader.ReadSingle()
-                single_temp = dateireader.ReadSingle()
-                single_temp = dateireader.ReadSingle()
-                single_temp = dateireader.ReadSingle()
-            End If
+                If hinzufügen = False Then
+                    hauptklasse.chk_gegenlauf.Checked = dateireader.ReadBoolean
+                    hauptklasse.chk_gleichlauf.Checked = dateireader.ReadBoolean
+                    hauptklasse.nullpunkt.x = dateireader.ReadSingle
+                    hauptklasse.nullpunkt.y = dateireader.ReadSingle
+                End If
 
-            If hinzufügen = False Then
-                hauptklasse.chk_gegenlauf.Checked = dateireader.ReadBoolean
-                hauptklasse.chk_gleichlauf.Checked = dateireader.ReadBoolean
-                hauptklasse.nullpunkt.x = dateireader.ReadSingle
-                hauptklasse.nullpunkt.y = dateireader.ReadSingle
-            End If
-
-            dateireader.Close()
-            stream.Close()
-            hauptklasse.allesneuberechnen()
-            hauptklasse.anzeige_skalieren()
-            hauptklasse.arbeitsmodus = 1
-        Else
-            dateireader.Close()
-            stream.Close()
-            If versionsnummer > c_aktuelledateiversion_projektdatei Then
-                hinweis(1)
+                dateireader.Close()
+                stream.Close()
+                hauptklasse.allesneuberechnen()
+                hauptklasse.anzeige_skalieren()
+                hauptklasse.arbeitsmodus = 1
             Else
-                hinweis(0)
+                If versionsnummer > c_aktuelledateiversion_projektdatei Then
+                    hinweis(1)
+                Else
+                    hinweis(0)
+                End If
             End If
-        End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            dateireader.Close()
+            stream.Close()
+        End Try
     End Sub
 
     Public Sub werkzeugliste_speichern(ByVal dateiname As String)

@@ -47,6 +47,13 @@ Public Class EinstellungenTests
                             datei_waehlen(q)
                             h.btn_einstellungenladen.PerformClick()
                             Assert.Equal(soll, nc_werte())
+
+                            ' A cut-off file is reported, not thrown.
+                            File.WriteAllBytes(q, File.ReadAllBytes(p).Take(10).ToArray())
+                            Dim n = gezeigt.Count
+                            datei_waehlen(q)
+                            h.btn_einstellungenladen.PerformClick()
+                            Assert.Equal(n + 2, gezeigt.Count)
                         Finally
                             vorher.Position = 0
                             h.load_nc_settings(New BinaryReader(vorher))

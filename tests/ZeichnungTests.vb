@@ -74,5 +74,11 @@ Public Class ZeichnungTests
             Assert.Contains(languagestring(fall.Item2), gezeigt(0))
             im_programm(Sub() Assert.Equal(2, hauptklasse.dxf.linienzeiger))
         Next
+        ' A cut-off project is reported too.
+        Dim kurz = datei("kurz.e25", "")
+        File.WriteAllBytes(kurz, BitConverter.GetBytes(c_aktuelledateiversion_projektdatei).Concat(BitConverter.GetBytes(5)).ToArray())
+        im_programm(Sub() haupt().open_file(kurz))
+        Assert.Single(gezeigt)
+        im_programm(Sub() Assert.Equal(2, hauptklasse.dxf.linienzeiger))
     End Sub
 End Class
