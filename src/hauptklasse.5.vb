@@ -273,6 +273,7 @@ Partial Public Class hauptklasse
             client.Send(message)
         Catch ex As Exception
         End Try
+        message.Attachments.Dispose()
         message.Dispose()
         client.Dispose()
     End Sub

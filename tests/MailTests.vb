@@ -66,6 +66,8 @@ Public Class MailTests
         Assert.Contains("1234: Testfraese", mail)
         Assert.Contains("filename=steuerung.e2e", mail)
         Assert.Contains(Convert.ToBase64String(File.ReadAllBytes(p)), mail.Replace(vbCrLf, ""))
+        ' The sent file can be saved over again.
+        File.Open(p, FileMode.Create).Close()
     End Sub
 
     <Fact>
