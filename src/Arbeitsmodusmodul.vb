@@ -16,7 +16,7 @@ Module Arbeitsmodusmodul
     '9 - Anbinden
     '10 - Räuminsel
     '11 - Eckenfreifräsen
-    '14 - Verschieben
+    '14 - Reihenfolge anzeigen
     '16 - Objekt modifizieren
     '17 - Verschieben-Dialog
     '20 - Kacheln
@@ -48,9 +48,9 @@ Module Arbeitsmodusmodul
         ' below.
         Select Case hauptklasse.arbeitsmodus
 
-            Case 0 '(Selektierungsmodus)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_none '(Selektierungsmodus)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -63,9 +63,9 @@ Module Arbeitsmodusmodul
                 deactivate_bearbeitenmenü()
                 hide_offsettypbuttons()
 
-            Case 1 '(Aktionsmodus)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_selektieren '(Aktionsmodus)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -81,9 +81,9 @@ Module Arbeitsmodusmodul
                 deactivate_bearbeitenmenü()
                 hide_offsettypbuttons()
 
-            Case 2 '(Teilezeichnungsmodus)
-                hauptklasse.konturerzeugungsmodus = 1
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_teil '(Teilezeichnungsmodus)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_auto
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -97,11 +97,11 @@ Module Arbeitsmodusmodul
                 deactivate_bearbeitenmenü()
                 hide_offsettypbuttons()
 
-            Case 3 '(Lochzeichnungsmodus)
+            Case hauptklasse.am_loch '(Lochzeichnungsmodus)
                 ' Setting konturerzeugungsmodus to 1 marks the automatic button as active in
                 ' show_konturmodusbuttons.
-                hauptklasse.konturerzeugungsmodus = 1
-                hauptklasse.punktsetzmodus = 0
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_auto
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -115,11 +115,11 @@ Module Arbeitsmodusmodul
                 deactivate_bearbeitenmenü()
                 hide_offsettypbuttons()
 
-            Case 4 '(Graviermodus)
+            Case hauptklasse.am_gravur '(Graviermodus)
                 hauptklasse.Hinweislabel.Text = languagestring(5) 'Dies als Hinweis, der nicht einklappt
                 hauptklasse.Hinweislabel.Visible = True
-                hauptklasse.konturerzeugungsmodus = 1
-                hauptklasse.punktsetzmodus = 0
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_auto
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -133,11 +133,11 @@ Module Arbeitsmodusmodul
                 deactivate_bearbeitenmenü()
                 show_offsettypbuttons()
 
-            Case 5 '(Bohrungsmodus)
-                hauptklasse.konturerzeugungsmodus = 0
+            Case hauptklasse.am_bohrung '(Bohrungsmodus)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
                 ' With konturerzeugungsmodus 0, show_punktmodusbuttons passes its guard and shows
                 ' the snap buttons. Modes 12 and 8 rely on the same setting.
-                hauptklasse.punktsetzmodus = 1
+                hauptklasse.punktsetzmodus = hauptklasse.psm_punkt
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -151,9 +151,9 @@ Module Arbeitsmodusmodul
                 deactivate_bearbeitenmenü()
                 hide_offsettypbuttons()
 
-            Case 12 '(Textmodus)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 1
+            Case hauptklasse.am_text '(Textmodus)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_punkt
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -169,9 +169,9 @@ Module Arbeitsmodusmodul
 
                 Dialog_Text.Show()
 
-            Case 8 '(Nullpunktmodus)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 1
+            Case hauptklasse.am_nullpunkt '(Nullpunktmodus)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_punkt
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -185,9 +185,9 @@ Module Arbeitsmodusmodul
                 deactivate_bearbeitenmenü()
                 hide_offsettypbuttons()
 
-            Case 13 '(Vorschaumodus)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_vorschau '(Vorschaumodus)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -203,9 +203,9 @@ Module Arbeitsmodusmodul
 
             ' Modes 9, 22, 21, 11 and 10 do not call deselect_all. show_konturinfos fills the
             ' property fields and action buttons from the contours that are still selected.
-            Case 9 '(Anbindungsmodus) 
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_anbinden '(Anbindungsmodus) 
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -216,9 +216,9 @@ Module Arbeitsmodusmodul
                 hauptklasse.btn_anbinden.Enabled = False
                 hide_offsettypbuttons()
 
-            Case 22 '(Anfahrpunkt bestimmen, Schritt 1)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_anfahrpunkt1 '(Anfahrpunkt bestimmen, Schritt 1)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -234,13 +234,13 @@ Module Arbeitsmodusmodul
 
             ' This step changes only the hint. Creation modes, pointers, buttons and the selection
             ' are all left as step 1 (mode 22) set them.
-            Case 23 '(Anfahrpunkt bestimmen)
+            Case hauptklasse.am_anfahrpunkt2 '(Anfahrpunkt bestimmen)
                 hauptklasse.Hinweislabel.Text = "Schritt 2: Anfahrpunkt neben Kontur wählen"
                 hauptklasse.Hinweislabel.Visible = True
 
-            Case 21 '(Startpunktmodus)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_startpunkt '(Startpunktmodus)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -251,9 +251,9 @@ Module Arbeitsmodusmodul
                 hauptklasse.btn_Startpunkt.Enabled = False
                 hide_offsettypbuttons()
 
-            Case 11 '(Eckenfreifräsmodus)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_eckenfreifräsen '(Eckenfreifräsmodus)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -264,9 +264,9 @@ Module Arbeitsmodusmodul
                 hauptklasse.btn_eckenfreifräsen.Enabled = False
                 hide_offsettypbuttons()
 
-            Case 10 '(Räuminselmodus)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_räuminsel '(Räuminselmodus)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -284,9 +284,9 @@ Module Arbeitsmodusmodul
 
             ' Mode 15 is not in the list above. It resets like the selection mode but keeps the
             ' action buttons visible.
-            Case 15 '(Toolbeschriftung bzw. TOolbeschriftung positionieren)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_reihenfolgeändern '(Reihenfolge ändern)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -299,9 +299,9 @@ Module Arbeitsmodusmodul
                 deactivate_bearbeitenmenü()
                 hide_offsettypbuttons()
 
-            Case 14 '(Verschieben)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_reihenfolgezeigen '(Reihenfolge anzeigen)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.tempkonturzeiger = 0
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
@@ -315,9 +315,9 @@ Module Arbeitsmodusmodul
                 hide_offsettypbuttons()
 
             ' Modes 16, 17 and 20 keep both the current selection and tempkonturzeiger.
-            Case 16 '(Objekt modifizieren)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_objektbearbeiten '(Objekt modifizieren)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
                 show_aktionsbuttons()
@@ -337,9 +337,9 @@ Module Arbeitsmodusmodul
 
                 Call dialog_objektmodifizieren.objekt_transformation()
 
-            Case 17 '(Verschieben-Dialog)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_verschieben '(Verschieben-Dialog)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
                 show_aktionsbuttons()
@@ -355,9 +355,9 @@ Module Arbeitsmodusmodul
                 hauptklasse.zielpunkt = dialog_verschieben.bestimmebasispunkt()
                 Call dialog_verschieben.verschieben()
 
-            Case 20 '(Objekt Kacheln)
-                hauptklasse.konturerzeugungsmodus = 0
-                hauptklasse.punktsetzmodus = 0
+            Case hauptklasse.am_kacheln '(Objekt Kacheln)
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none
+                hauptklasse.punktsetzmodus = hauptklasse.psm_none
                 hauptklasse.halbautomatikverzweigungenzeiger = 0
 
                 show_aktionsbuttons()
@@ -443,7 +443,7 @@ Module Arbeitsmodusmodul
         Dim ypos As Integer
         ' Only mode 4 sets ypos. In any other mode it stays at the Integer default of 0.
         Select Case hauptklasse.arbeitsmodus
-            Case 4
+            Case hauptklasse.am_gravur
                 ypos = hauptklasse.btn_gravur.Location.Y
         End Select
 
@@ -462,11 +462,11 @@ Module Arbeitsmodusmodul
         ' The button for the current direction is disabled to mark it as active: 1 = left, 0 =
         ' none, -1 = right. Any other value leaves all three enabled.
         Select Case hauptklasse.offsetrichtung
-            Case 1
+            Case hauptklasse.otyp_links
                 hauptklasse.btn_links.Enabled = False
-            Case 0
+            Case hauptklasse.otyp_ohne
                 hauptklasse.btn_ohne.Enabled = False
-            Case -1
+            Case hauptklasse.otyp_rechts
                 hauptklasse.btn_rechts.Enabled = False
         End Select
 
@@ -491,13 +491,13 @@ Module Arbeitsmodusmodul
         ' btn_gravur at (10, 100) puts the buttons at x = 130, 210, 290 and y = 164. An unlisted
         ' mode leaves both coordinates at 0.
         Select Case hauptklasse.arbeitsmodus
-            Case 2
+            Case hauptklasse.am_teil
                 xpos = hauptklasse.btn_teil.Location.X
                 ypos = hauptklasse.btn_teil.Location.Y
-            Case 3
+            Case hauptklasse.am_loch
                 xpos = hauptklasse.btn_loch.Location.X
                 ypos = hauptklasse.btn_loch.Location.Y
-            Case 4
+            Case hauptklasse.am_gravur
                 xpos = hauptklasse.btn_gravur.Location.X + 40
                 ypos = hauptklasse.btn_gravur.Location.Y + 64
         End Select
@@ -519,11 +519,11 @@ Module Arbeitsmodusmodul
         ' Value 0 leaves all three buttons enabled.
         Select Case hauptklasse.konturerzeugungsmodus
 
-            Case 1 ' Automatik
+            Case hauptklasse.kem_auto ' Automatik
                 hauptklasse.btn_automatisch.Enabled = False
-            Case 2 ' Haslbautomatik
+            Case hauptklasse.kem_halbauto ' Haslbautomatik
                 hauptklasse.btn_halbautomatisch.Enabled = False
-            Case 3 ' Punktweise
+            Case hauptklasse.kem_punktweise ' Punktweise
                 hauptklasse.btn_punktweise.Enabled = False
 
         End Select
@@ -547,39 +547,39 @@ Module Arbeitsmodusmodul
 
         ' The snap buttons appear only for point-wise contour creation (3) or when no contour
         ' creation is active (0). Otherwise nothing is changed here, not even hidden.
-        If hauptklasse.konturerzeugungsmodus = 3 Or hauptklasse.konturerzeugungsmodus = 0 Then
+        If hauptklasse.konturerzeugungsmodus = hauptklasse.kem_punktweise Or hauptklasse.konturerzeugungsmodus = hauptklasse.kem_none Then
 
             Select Case hauptklasse.arbeitsmodus
-                Case 2
+                Case hauptklasse.am_teil
 
                     xpos = hauptklasse.btn_teil.Location.X + 40
                     ypos = hauptklasse.btn_teil.Location.Y + 64
 
-                Case 3
+                Case hauptklasse.am_loch
 
                     xpos = hauptklasse.btn_loch.Location.X + 40
                     ypos = hauptklasse.btn_loch.Location.Y + 64
 
                 ' In mode 4 this row sits below the contour row, at +128. Example: btn_gravur at
                 ' (10, 100) puts the buttons at x = 170, 250, 330 and y = 228.
-                Case 4
+                Case hauptklasse.am_gravur
 
                     xpos = hauptklasse.btn_gravur.Location.X + 80
                     ypos = hauptklasse.btn_gravur.Location.Y + 128
 
                 ' Modes 5, 12 and 8 place the row on the same line as their mode button, to its
                 ' right.
-                Case 5
+                Case hauptklasse.am_bohrung
 
                     xpos = hauptklasse.btn_bohrung.Location.X
                     ypos = hauptklasse.btn_bohrung.Location.Y
 
-                Case 12
+                Case hauptklasse.am_text
 
                     xpos = hauptklasse.btn_text.Location.X
                     ypos = hauptklasse.btn_text.Location.Y
 
-                Case 8
+                Case hauptklasse.am_nullpunkt
 
                     xpos = hauptklasse.btn_nullpunkt.Location.X
                     ypos = hauptklasse.btn_nullpunkt.Location.Y
@@ -601,11 +601,11 @@ Module Arbeitsmodusmodul
 
             Select Case hauptklasse.punktsetzmodus
 
-                Case 1 ' Automatisch auf vorhandene Punkte  
+                Case hauptklasse.psm_punkt ' Automatisch auf vorhandene Punkte  
                     hauptklasse.btn_auf_punkt.Enabled = False
-                Case 2 ' Automatisch auf das Raster fangen  
+                Case hauptklasse.psm_raster ' Automatisch auf das Raster fangen  
                     hauptklasse.btn_auf_raster.Enabled = False
-                Case 3 ' Punktwese, ohne Exatkheit vorzugeben 
+                Case hauptklasse.psm_frei ' Punktwese, ohne Exatkheit vorzugeben 
                     hauptklasse.btn_frei.Enabled = False
 
             End Select

@@ -33,7 +33,7 @@ Public Class Dialog_Text
     ''' dialog ends.
     ''' </summary>
     Private Sub Dialog_Text_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Arbeitsmodusmodul.arbeitsmodusstarten(1)
+        Arbeitsmodusmodul.arbeitsmodusstarten(hauptklasse.am_selektieren)
     End Sub
 
     Private Sub Dialog_Text_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

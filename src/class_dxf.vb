@@ -44,10 +44,10 @@ Public Class class_dxf
 		Dim miny As Single
 
 
-		minx = 100000000
-		maxx = -100000000
-		miny = 100000000
-		maxy = -100000000
+		minx = c_max
+		maxx = c_min
+		miny = c_max
+		maxy = c_min
 
 		For i = 0 To linienzeiger - 1
 			If linien(i).p1.x <> linien(i).p2.x Or linien(i).p1.y <> linien(i).p2.y Then
@@ -153,10 +153,10 @@ Public Class class_dxf
 		Dim i As Integer
 		Dim min_x, min_y As Single
 
-		max_x = -100000000
-		min_x = 100000000
-		max_y = -100000000
-		min_y = 100000000
+		max_x = c_min
+		min_x = c_max
+		max_y = c_min
+		min_y = c_max
 
 		For i = 0 To linienzeiger - 1
 			If linien(i).p1.x <> linien(i).p2.x Or linien(i).p1.y <> linien(i).p2.y Then
@@ -205,7 +205,7 @@ Public Class class_dxf
 		Dim dist As Single
 
 
-		dist = 100000000
+		dist = c_max
 
 		For i = 0 To linienzeiger - 1
 			If abstand_punkt_punkt(punkt, linien(i).p1) < dist Then
@@ -228,7 +228,7 @@ Public Class class_dxf
 		Dim i As Integer
 		Dim dist As Single
 
-		dist = 100000000
+		dist = c_max
 
 		For i = 0 To linienzeiger - 1
 			If abstand_punkt_linie(linien(i), punkt) < dist Then
@@ -271,7 +271,7 @@ Public Class class_dxf
 		' tested against splitkontur again. Lines are only flagged in deleted here; they are
 		' removed by the next delete_selected call.
 		For i = 0 To linienzeiger - 1
-			s = schnittpunkt_2er_linien(linien(splitkontur), linien(i), 0.05)
+			s = schnittpunkt_2er_linien(linien(splitkontur), linien(i), Schnittpunkttoleranz)
 			If s.schnittpunkt Then
 				If (Math.Abs(linien(i).p1.x - s.punkt.x) > 0.05F Or Math.Abs(linien(i).p1.y - s.punkt.y) > 0.05F) And (Math.Abs(linien(i).p2.x - s.punkt.x) > 0.05F Or Math.Abs(linien(i).p2.y - s.punkt.y) > 0.05F) Then
 					linie.p1 = s.punkt
@@ -295,7 +295,7 @@ Public Class class_dxf
 		If punktcounter > 0 Then
 			linie.p1 = linien(splitkontur).p1
 			For i = 0 To punktcounter - 1
-				mindist = 100000000
+				mindist = c_max
 				For j = 0 To punktcounter - 1
 					If abstand_punkt_punkt(linie.p1, punkte(j)) < mindist Then
 						mindist = abstand_punkt_punkt(linie.p1, punkte(j))

@@ -135,11 +135,11 @@ Public Class class_fräsobjekte
         Dim deepest_z_level As Single
         Dim konturcount As Integer
 
-        deepest_z_level = -100000000
+        deepest_z_level = hauptklasse.c_min
         For konturcount = 0 To konturenzeiger - 1
             ' Takes the largest tiefe other than the unset marker 100000000. The result is
             ' -100000000 when no contour has a depth set.
-            If konturen(konturcount).tiefe > deepest_z_level And konturen(konturcount).tiefe <> 100000000 Then deepest_z_level = konturen(konturcount).tiefe
+            If konturen(konturcount).tiefe > deepest_z_level And konturen(konturcount).tiefe <> hauptklasse.c_automatik Then deepest_z_level = konturen(konturcount).tiefe
         Next
 
         get_deepest_z_level = deepest_z_level
@@ -150,7 +150,7 @@ Public Class class_fräsobjekte
         Dim next_z_level As Single
         Dim konturcount As Integer
 
-        next_z_level = 100000000
+        next_z_level = hauptklasse.c_max
         For konturcount = 0 To konturenzeiger - 1
             ' Takes the smallest tiefe strictly above actual_z. Example: depths 2, 5, 8 and
             ' actual_z 5 give 8. When none lies above, 100000000 comes back, the same value as an
@@ -168,10 +168,10 @@ Public Class class_fräsobjekte
         Dim konturcount As Integer
         Dim linecount As Integer
 
-        range.p1.x = 100000000
-        range.p1.y = 100000000
-        range.p2.x = -100000000
-        range.p2.y = -100000000
+        range.p1.x = hauptklasse.c_max
+        range.p1.y = hauptklasse.c_max
+        range.p2.x = hauptklasse.c_min
+        range.p2.y = hauptklasse.c_min
 
         For konturcount = 0 To konturenzeiger - 1
 
@@ -236,7 +236,7 @@ Public Class class_fräsobjekte
         ' maxwert starts at 0, so the result is never below 0; contours with the unset order
         ' 100000000 are ignored.
         For konturcount = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
-            If hauptklasse.fräsobjekte.konturen(konturcount).reihenfolge <> 100000000.0F Then
+            If hauptklasse.fräsobjekte.konturen(konturcount).reihenfolge <> hauptklasse.c_automatik Then
                 If hauptklasse.fräsobjekte.konturen(konturcount).reihenfolge > maxwert Then maxwert = hauptklasse.fräsobjekte.konturen(konturcount).reihenfolge
             End If
         Next
@@ -271,7 +271,7 @@ Public Class class_fräsobjekte
         Dim linecount As Integer
         Dim counter As Integer
 
-        konturnummer = get_nearest(hauptklasse.maus_auswahlbereich.p1, 25 / zoom).nearestkontur
+        konturnummer = get_nearest(hauptklasse.maus_auswahlbereich.p1, hauptklasse.c_klicktoleranz / zoom).nearestkontur
 
         If konturnummer <> -1 Then
             ' Selection toggles as a group: the contour, its exclusion contours, and every contour
@@ -336,7 +336,7 @@ Public Class class_fräsobjekte
 
         For count = 0 To konturenzeiger - 1
 
-            If konturen(count).typ = 4 Then
+            If konturen(count).typ = hauptklasse.kt_bohrung Then
 
                 ' Drill holes (typ 4) are measured to their single point, other contours to their
                 ' offset path. With <=, a later contour wins an equal distance.
@@ -359,19 +359,19 @@ Public Class class_fräsobjekte
         If ergebnis.nearestkontur >= 0 Then
             For count = 0 To konturenzeiger - 1
 
-                If konturen(count).typ = 4 Then
+                If konturen(count).typ = hauptklasse.kt_bohrung Then
 
                     ' Every contour within 5 screen pixels of the best distance becomes a
                     ' candidate, the best one always included. With more than one, the user picks
                     ' from a list.
-                    If Math.Abs(abstand_punkt_punkt(konturen(count).originalpunkte(0), punkt) - abstand) * zoom < 5 Then
+                    If Math.Abs(abstand_punkt_punkt(konturen(count).originalpunkte(0), punkt) - abstand) * zoom < hauptklasse.c_selektionsmehrdeutigkeitstoleranz Then
                         mögliche_konturen(gültige_konturen) = count
                         gültige_konturen = gültige_konturen + 1
                     End If
 
                 Else
 
-                    If Math.Abs(konturen(count).abstand_punkt_offsetkontur(punkt) - abstand) * zoom < 5 Then
+                    If Math.Abs(konturen(count).abstand_punkt_offsetkontur(punkt) - abstand) * zoom < hauptklasse.c_selektionsmehrdeutigkeitstoleranz Then
                         mögliche_konturen(gültige_konturen) = count
                         gültige_konturen = gültige_konturen + 1
                     End If
@@ -491,9 +491,9 @@ Public Class class_fräsobjekte
         konturen(konturenzeiger).name = konturtypbezeichnung(typ) & konturenzeiger + 1
         ' 100000000 marks reihenfolge, tiefe and starttiefe as unset. progammieren then uses
         ' automatiktiefe and start depth 0, and maxreihenfolge skips the marker.
-        konturen(konturenzeiger).reihenfolge = 100000000
-        konturen(konturenzeiger).tiefe = 100000000
-        konturen(konturenzeiger).starttiefe = 100000000
+        konturen(konturenzeiger).reihenfolge = hauptklasse.c_automatik
+        konturen(konturenzeiger).tiefe = hauptklasse.c_automatik
+        konturen(konturenzeiger).starttiefe = hauptklasse.c_automatik
         konturen(konturenzeiger).unterbrechungslänge = hauptklasse.standardunterbrechungslänge
         konturen(konturenzeiger).selected = True
         konturen(konturenzeiger).temporary = False
@@ -506,17 +506,17 @@ Public Class class_fräsobjekte
         stepidx = 1
 
         'Innenkonturen gegen den Uhrzeigersinn, d.h. gegenläufig fräsen
-        If typ = 2 Then
+        If typ = hauptklasse.kt_loch Then
             ' For inner contours (typ 2) the list is reversed when it runs 0 with chk_gleichlauf
             ' or 1 with chk_gegenlauf. Outer contours (typ 1) swap those pairs, so the two types
             ' end up running opposite ways. Engravings and drill holes keep the input order.
-            If konturfräsrichtung(linie, länge) = 0 And hauptklasse.chk_gleichlauf.Checked Then
+            If konturfräsrichtung(linie, länge) = drehrichtung_uhrzeigersinn And hauptklasse.chk_gleichlauf.Checked Then
                 startridx = länge - 1
                 stopidx = 0
                 stepidx = -1
             End If
 
-            If konturfräsrichtung(linie, länge) = 1 And hauptklasse.chk_gegenlauf.Checked Then
+            If konturfräsrichtung(linie, länge) = drehrichtung_gegenuhrzeigersinn And hauptklasse.chk_gegenlauf.Checked Then
                 startridx = länge - 1
                 stopidx = 0
                 stepidx = -1
@@ -524,21 +524,21 @@ Public Class class_fräsobjekte
         End If
 
         'Außenkonturen mit dem Uhrzeigersinn, d.h. gegenläufig fräsen
-        If typ = 1 Then
-            If konturfräsrichtung(linie, länge) = 1 And hauptklasse.chk_gleichlauf.Checked Then
+        If typ = hauptklasse.kt_teil Then
+            If konturfräsrichtung(linie, länge) = drehrichtung_gegenuhrzeigersinn And hauptklasse.chk_gleichlauf.Checked Then
                 startridx = länge - 1
                 stopidx = 0
                 stepidx = -1
             End If
 
-            If konturfräsrichtung(linie, länge) = 0 And hauptklasse.chk_gegenlauf.Checked Then
+            If konturfräsrichtung(linie, länge) = drehrichtung_uhrzeigersinn And hauptklasse.chk_gegenlauf.Checked Then
                 startridx = länge - 1
                 stopidx = 0
                 stepidx = -1
             End If
         End If
 
-        If typ = 3 Then konturen(konturenzeiger).gravuroffsetrichtung = hauptklasse.offsetrichtung
+        If typ = hauptklasse.kt_gravur Then konturen(konturenzeiger).gravuroffsetrichtung = hauptklasse.offsetrichtung
 
         'wenn vorgesehen Reihenfolge umdrehen
         For konturcount = startridx To stopidx Step stepidx
@@ -572,7 +572,7 @@ Public Class class_fräsobjekte
         Dim quotient_previous As Single
         Dim dy_next As Single
         Dim dy_previous As Single
-        Dim ymax As Single = -100000000
+        Dim ymax As Single = hauptklasse.c_min
         Dim yp As Integer
 
         ' The first point with the largest y is the pivot; the turn at the topmost point decides
@@ -632,24 +632,24 @@ Public Class class_fräsobjekte
                     End If
                 End If
                 If quotient_next > quotient_previous Then
-                    direction = 1
+                    direction = drehrichtung_gegenuhrzeigersinn
                 Else
-                    direction = 0
+                    direction = drehrichtung_uhrzeigersinn
                 End If
             Else
                 If linie(yp).x > linie(p_next).x Then
-                    direction = 1
+                    direction = drehrichtung_gegenuhrzeigersinn
                 Else
-                    direction = 0
+                    direction = drehrichtung_uhrzeigersinn
                 End If
             End If
         Else
             ' The next point lies straight below the top point, so the previous point's side
             ' decides instead.
             If linie(yp).x < linie(p_previous).x Then
-                direction = 1
+                direction = drehrichtung_gegenuhrzeigersinn
             Else
-                direction = 0
+                direction = drehrichtung_uhrzeigersinn
             End If
         End If
 
@@ -664,14 +664,14 @@ Public Class class_fräsobjekte
 
         konturen(konturenzeiger) = New class_konturen
         konturen(konturenzeiger).werkzeug = werkzeug
-        konturen(konturenzeiger).typ = 4
-        konturen(konturenzeiger).name = konturtypbezeichnung(4) & konturenzeiger + 1
+        konturen(konturenzeiger).typ = hauptklasse.kt_bohrung
+        konturen(konturenzeiger).name = konturtypbezeichnung(hauptklasse.kt_bohrung) & konturenzeiger + 1
         konturen(konturenzeiger).addpoint(position)
         ' A drill hole gets no offset calculation, so its offset point is the position itself.
         konturen(konturenzeiger).offsetpunkte(0) = position
-        konturen(konturenzeiger).tiefe = 100000000
-        konturen(konturenzeiger).starttiefe = 100000000
-        konturen(konturenzeiger).reihenfolge = 100000000
+        konturen(konturenzeiger).tiefe = hauptklasse.c_automatik
+        konturen(konturenzeiger).starttiefe = hauptklasse.c_automatik
+        konturen(konturenzeiger).reihenfolge = hauptklasse.c_automatik
         konturen(konturenzeiger).selected = True
         konturenzeiger = konturenzeiger + 1
 
@@ -726,13 +726,13 @@ Public Class class_fräsobjekte
 
         ' The unset marker 100000000 falls back to automatiktiefe for the depth and to 0 for the
         ' start depth.
-        If konturen(kontur).tiefe = 100000000 Then
+        If konturen(kontur).tiefe = hauptklasse.c_automatik Then
             enddepth = automatiktiefe()
         Else
             enddepth = konturen(kontur).tiefe
         End If
 
-        If konturen(kontur).starttiefe = 100000000 Then
+        If konturen(kontur).starttiefe = hauptklasse.c_automatik Then
             startdepth = 0
         Else
             startdepth = konturen(kontur).starttiefe
@@ -753,11 +753,11 @@ Public Class class_fräsobjekte
 
         Select Case konturen(kontur).typ
 
-            Case 4
+            Case hauptklasse.kt_bohrung
 
                 konturen(kontur).prog_bohrung(sw, startdepth, enddepth)
 
-            Case 1
+            Case hauptklasse.kt_teil
 
                 If werkzeuginfos.senkrechteintauchen Then
                     konturen(kontur).prog_kontur(sw, startdepth, enddepth)
@@ -765,7 +765,7 @@ Public Class class_fräsobjekte
                     konturen(kontur).prog_kontur_rampenförmig(sw, startdepth, enddepth)
                 End If
 
-            Case 2
+            Case hauptklasse.kt_loch
 
                 If werkzeuginfos.senkrechteintauchen Then
                     konturen(kontur).prog_kontur(sw, startdepth, enddepth)
@@ -773,7 +773,7 @@ Public Class class_fräsobjekte
                     konturen(kontur).prog_kontur_rampenförmig(sw, startdepth, enddepth)
                 End If
 
-            Case 3
+            Case hauptklasse.kt_gravur
 
                 If werkzeuginfos.senkrechteintauchen Then
                     konturen(kontur).prog_gravur(sw, startdepth, enddepth)
@@ -791,7 +791,7 @@ Public Class class_fräsobjekte
         ' Self-reference and -1 are ignored. Adding an exclusion turns on pocketing and
         ' recalculates it.
         If ausschlusskontur <> -1 AndAlso kontur <> ausschlusskontur Then
-            If hauptklasse.fräsobjekte.konturen(ausschlusskontur).typ = 1 Then
+            If hauptklasse.fräsobjekte.konturen(ausschlusskontur).typ = hauptklasse.kt_teil Then
                 hauptklasse.fräsobjekte.konturen(kontur).add_räumausschlusskontur(ausschlusskontur)
                 hauptklasse.fräsobjekte.konturen(kontur).räumen = True
                 hauptklasse.fräsobjekte.konturen(kontur).tasche_räumen()
@@ -832,7 +832,7 @@ Public Class class_fräsobjekte
             [continue] = False
 
             Dim minabstand As Single
-            minabstand = 100000000
+            minabstand = hauptklasse.c_max
 
             ' Indices next to the last match are tried first, and an exact hit there skips the
             ' full scan. The bounds keep konturindex - 2 to konturindex + 2 inside the line list.
@@ -899,7 +899,7 @@ skipnachsehen:
             ' A match within 0.1 extends the chain by the line's far end: direction 1 matched at
             ' p1 and appends p2, direction 2 the reverse. The used flag keeps a line from being
             ' taken twice.
-            If minabstand < 0.1F Then
+            If minabstand < hauptklasse.konturkettentoleranz_automatik Then
 
                 hauptklasse.dxf.used(ergänzungsobjekt) = True
 
@@ -914,7 +914,7 @@ skipnachsehen:
                 hauptklasse.tempkonturzeiger = hauptklasse.tempkonturzeiger + 1
 
                 ' More than 99999 points discards the chain with hinweis(26).
-                If hauptklasse.tempkonturzeiger > 99999 Then
+                If hauptklasse.tempkonturzeiger > hauptklasse.max_tempkonturpunkte Then
                     Call hinweis(26)
                     hauptklasse.tempkonturzeiger = 0
                     Exit Sub
@@ -931,14 +931,14 @@ skipnachsehen:
             ' point is dropped and the search repeats from the point before. The dropped line
             ' stays used, so another branch is tried or the chain backs up further. This stops
             ' once only the two seed points remain.
-            If Not [continue] And Not tempkonturgeschlossen(0.1) And hauptklasse.tempkonturzeiger > 2 And Not hauptklasse.konturtyp = 3 Then
+            If Not [continue] And Not tempkonturgeschlossen(hauptklasse.konturkettentoleranz_automatik) And hauptklasse.tempkonturzeiger > 2 And Not hauptklasse.konturtyp = hauptklasse.kt_gravur Then
                 hauptklasse.tempkonturzeiger = hauptklasse.tempkonturzeiger - 1
                 [continue] = True
             End If
 
             ' Closing within 0.1 snaps the last point onto the first and stores the chain as a new
             ' contour.
-            If tempkonturgeschlossen(0.1) Then
+            If tempkonturgeschlossen(hauptklasse.konturkettentoleranz_automatik) Then
                 hauptklasse.Refresh()
                 Call speichere_temp_kontur()
                 [continue] = False
@@ -947,7 +947,7 @@ skipnachsehen:
 
         Loop
         ' Engravings may stay open, and zauberstabmodus shows no failure message.
-        If Not success And Not hauptklasse.konturtyp = 3 And Not zauberstabmodus Then
+        If Not success And Not hauptklasse.konturtyp = hauptklasse.kt_gravur And Not zauberstabmodus Then
             Call hinweis(27)
             hauptklasse.tempkonturzeiger = 0
         End If
@@ -958,7 +958,7 @@ skipnachsehen:
 
         Dim konturnummer As Integer
         Dim counter As Integer
-        Dim abstand As Single = 100000000
+        Dim abstand As Single = hauptklasse.c_max
         Dim nearest_branching As Integer
 
         Call hauptklasse.dxf.unuse_all()
@@ -994,13 +994,13 @@ skipnachsehen:
             hauptklasse.tempkontur(hauptklasse.tempkonturzeiger).y = hauptklasse.halbautomatikverzweigungen(nearest_branching).punkt.y
             hauptklasse.tempkonturzeiger = hauptklasse.tempkonturzeiger + 1
 
-            If hauptklasse.tempkonturzeiger > 99999 Then
+            If hauptklasse.tempkonturzeiger > hauptklasse.max_tempkonturpunkte Then
                 Call hinweis(26)
                 hauptklasse.tempkonturzeiger = 0
                 Exit Sub
             End If
             ' Closing tolerance here is 0.5, wider than the 0.1 of the automatic chain.
-            If tempkonturgeschlossen(0.5) Then
+            If tempkonturgeschlossen(hauptklasse.konturkettentoleranz_halbautomatik) Then
                 Call speichere_temp_kontur()
                 Exit Sub
             End If
@@ -1017,7 +1017,7 @@ skipnachsehen:
         Dim startpunkt_zeiger As Integer = 0
 
         'durch die tempräge durchgehen und die verzweigungen finden
-        Do While gefunden And Not tempkonturgeschlossen(0.5)
+        Do While gefunden And Not tempkonturgeschlossen(hauptklasse.konturkettentoleranz_halbautomatik)
 
             startpunkt_zeiger = 0
             gefunden = False
@@ -1028,10 +1028,10 @@ skipnachsehen:
             For counter = 0 To hauptklasse.dxf.linienzeiger - 1
                 If Not hauptklasse.dxf.used(counter) Then
 
-                    If abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(counter).p1) < 0.5 Then
+                    If abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(counter).p1) < hauptklasse.konturkettentoleranz_halbautomatik Then
                         hauptklasse.dxf.split(counter)
                     End If
-                    If abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(counter).p2) < 0.5 Then
+                    If abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(counter).p2) < hauptklasse.konturkettentoleranz_halbautomatik Then
                         hauptklasse.dxf.split(counter)
                     End If
 
@@ -1045,22 +1045,22 @@ skipnachsehen:
                 ' halbautomatikverzweigungen.
                 If Not hauptklasse.dxf.used(counter) AndAlso hauptklasse.halbautomatikverzweigungenzeiger < UBound(hauptklasse.halbautomatikverzweigungen) Then
 
-                    If abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(counter).p1) < 0.5 AndAlso Not rückfahrlinie(convert2linie(hauptklasse.dxf.linien(counter).p1, hauptklasse.dxf.linien(counter).p2), convert2linie(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 2), hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1))) Then
+                    If abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(counter).p1) < hauptklasse.konturkettentoleranz_halbautomatik AndAlso Not rückfahrlinie(convert2linie(hauptklasse.dxf.linien(counter).p1, hauptklasse.dxf.linien(counter).p2), convert2linie(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 2), hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1))) Then
 
                         hauptklasse.halbautomatikverzweigungen(hauptklasse.halbautomatikverzweigungenzeiger).punkt = hauptklasse.dxf.linien(counter).p2
                         hauptklasse.halbautomatikverzweigungen(hauptklasse.halbautomatikverzweigungenzeiger).konturnummer = counter
                         ' startpunkt_zeiger counts candidates whose start lies within 0.01 of the
                         ' chain end.
-                        If abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(counter).p1) < 0.01F Then
+                        If abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(counter).p1) < hauptklasse.konturkettentoleranz_halbautomatik_vorzugspunkt Then
                             startpunkt_gefunden = hauptklasse.halbautomatikverzweigungenzeiger
                             startpunkt_zeiger = startpunkt_zeiger + 1
                         End If
                         hauptklasse.halbautomatikverzweigungenzeiger = hauptklasse.halbautomatikverzweigungenzeiger + 1
                     End If
-                    If abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(counter).p2) < 0.5 AndAlso Not rückfahrlinie(convert2linie(hauptklasse.dxf.linien(counter).p2, hauptklasse.dxf.linien(counter).p1), convert2linie(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 2), hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1))) Then
+                    If abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(counter).p2) < hauptklasse.konturkettentoleranz_halbautomatik AndAlso Not rückfahrlinie(convert2linie(hauptklasse.dxf.linien(counter).p2, hauptklasse.dxf.linien(counter).p1), convert2linie(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 2), hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1))) Then
                         hauptklasse.halbautomatikverzweigungen(hauptklasse.halbautomatikverzweigungenzeiger).punkt = hauptklasse.dxf.linien(counter).p1
                         hauptklasse.halbautomatikverzweigungen(hauptklasse.halbautomatikverzweigungenzeiger).konturnummer = counter
-                        If abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(counter).p2) < 0.01F Then
+                        If abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(counter).p2) < hauptklasse.konturkettentoleranz_halbautomatik_vorzugspunkt Then
                             startpunkt_gefunden = hauptklasse.halbautomatikverzweigungenzeiger
                             startpunkt_zeiger = startpunkt_zeiger + 1
                         End If
@@ -1073,8 +1073,8 @@ skipnachsehen:
             ' With no way on, point setting switches to konturerzeugungsmodus 3 and punktsetzmodus
             ' 1. The loop ends because gefunden stays False.
             If hauptklasse.halbautomatikverzweigungenzeiger = 0 Then
-                hauptklasse.konturerzeugungsmodus = 3
-                hauptklasse.punktsetzmodus = 1
+                hauptklasse.konturerzeugungsmodus = hauptklasse.kem_punktweise
+                hauptklasse.punktsetzmodus = hauptklasse.psm_punkt
                 show_konturmodusbuttons()
                 show_punktmodusbuttons()
             End If
@@ -1085,7 +1085,7 @@ skipnachsehen:
                 hauptklasse.tempkontur(hauptklasse.tempkonturzeiger).y = hauptklasse.halbautomatikverzweigungen(0).punkt.y
                 hauptklasse.tempkonturzeiger = hauptklasse.tempkonturzeiger + 1
                 If hauptklasse.tempkonturzeiger Mod 50 = 0 Then hauptklasse.Refresh()
-                If hauptklasse.tempkonturzeiger > 99999 Then
+                If hauptklasse.tempkonturzeiger > hauptklasse.max_tempkonturpunkte Then
                     Call hinweis(26)
                     hauptklasse.tempkonturzeiger = 0
                     Exit Sub
@@ -1102,7 +1102,7 @@ skipnachsehen:
                 hauptklasse.tempkontur(hauptklasse.tempkonturzeiger).y = hauptklasse.halbautomatikverzweigungen(startpunkt_gefunden).punkt.y
                 hauptklasse.tempkonturzeiger = hauptklasse.tempkonturzeiger + 1
                 If hauptklasse.tempkonturzeiger Mod 50 = 0 Then hauptklasse.Refresh()
-                If hauptklasse.tempkonturzeiger > 99999 Then
+                If hauptklasse.tempkonturzeiger > hauptklasse.max_tempkonturpunkte Then
                     Call hinweis(26)
                     hauptklasse.tempkonturzeiger = 0
                     Exit Sub
@@ -1112,7 +1112,7 @@ skipnachsehen:
                 gefunden = True
             End If
 
-            If tempkonturgeschlossen(0.5) Then
+            If tempkonturgeschlossen(hauptklasse.konturkettentoleranz_halbautomatik) Then
                 Call speichere_temp_kontur()
                 gefunden = False
             End If
@@ -1199,7 +1199,7 @@ skipnachsehen:
             actualpoint = hauptklasse.punkt_entsprechend_punktsetzoption(klickpunkt)
 
             'testen, ob kurve geschlossen werden soll
-            If abstand_punkt_punkt(actualpoint, klickpunkt) * zoom < 25 Then
+            If abstand_punkt_punkt(actualpoint, klickpunkt) * zoom < hauptklasse.c_klicktoleranz Then
 
                 For counter = 0 To hauptklasse.tempkonturzeiger - 1
                     If abstand_punkt_punkt(actualpoint, hauptklasse.tempkontur(counter)) < 0.01 Then
@@ -1227,7 +1227,7 @@ skipnachsehen:
 
                     ' In punktsetzmodus 3, a click within 5 screen pixels of the last point also
                     ' removes it.
-                    If hauptklasse.punktsetzmodus = 3 And hauptklasse.tempkonturzeiger > 0 Then
+                    If hauptklasse.punktsetzmodus = hauptklasse.psm_frei And hauptklasse.tempkonturzeiger > 0 Then
                         If abstand_punkt_punkt(actualpoint, hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1)) * zoom < 5 Then
                             hauptklasse.tempkonturzeiger = hauptklasse.tempkonturzeiger - 1
                             Exit Sub
@@ -1249,7 +1249,7 @@ skipnachsehen:
                 If addpoint Or doppeltepunkteerlauben Then
                     hauptklasse.tempkontur(hauptklasse.tempkonturzeiger) = actualpoint
                     hauptklasse.tempkonturzeiger = hauptklasse.tempkonturzeiger + 1
-                    If hauptklasse.tempkonturzeiger > 99999 Then
+                    If hauptklasse.tempkonturzeiger > hauptklasse.max_tempkonturpunkte Then
                         Call hinweis(26)
                         hauptklasse.tempkonturzeiger = 0
                         Exit Sub
@@ -1258,7 +1258,7 @@ skipnachsehen:
 
                 ' Closed chains are stored at once, except engravings (konturtyp 3), which remain
                 ' in the temporary chain.
-                If konturschließung And Not hauptklasse.konturtyp = 3 Then
+                If konturschließung And Not hauptklasse.konturtyp = hauptklasse.kt_gravur Then
                     Call hauptklasse.fräsobjekte.speichere_temp_kontur()
                 End If
             End If

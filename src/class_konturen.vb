@@ -188,7 +188,7 @@ Public Class class_konturen
                             If aktuell > letzter Then
                                 offsetkontur_von_bis(letzter, aktuell)
                                 For i = 0 To konturausschnittzeiger - 1
-                                    addräumkonturpunkt(konturausschnitt(i).x, konturausschnitt(i).y, 5)
+                                    addräumkonturpunkt(konturausschnitt(i).x, konturausschnitt(i).y, c_unten)
                                 Next
                                 'nach oben
                             Else
@@ -197,7 +197,7 @@ Public Class class_konturen
                                 ' aktuell.
                                 offsetkontur_von_bis(aktuell, letzter)
                                 For i = konturausschnittzeiger - 1 To 0 Step -1
-                                    addräumkonturpunkt(konturausschnitt(i).x, konturausschnitt(i).y, 5)
+                                    addräumkonturpunkt(konturausschnitt(i).x, konturausschnitt(i).y, c_unten)
                                 Next
                             End If
                         Else
@@ -205,31 +205,31 @@ Public Class class_konturen
                             If aktuell < letzter Then
                                 offsetkontur_von_bis(letzter, aktuell)
                                 For i = 0 To konturausschnittzeiger - 1
-                                    addräumkonturpunkt(konturausschnitt(i).x, konturausschnitt(i).y, 5)
+                                    addräumkonturpunkt(konturausschnitt(i).x, konturausschnitt(i).y, c_unten)
                                 Next
                                 'nach oben
                             Else
                                 offsetkontur_von_bis(aktuell, letzter)
                                 For i = konturausschnittzeiger - 1 To 0 Step -1
-                                    addräumkonturpunkt(konturausschnitt(i).x, konturausschnitt(i).y, 5)
+                                    addräumkonturpunkt(konturausschnitt(i).x, konturausschnitt(i).y, c_unten)
                                 Next
                             End If
                         End If
                     End If
                     Dim v As Integer
-                    addräumkonturpunkt(x, spj(zeiger), 5)
+                    addräumkonturpunkt(x, spj(zeiger), c_unten)
                     For v = zeiger + strichsetzen To uv - strichsetzen Step strichsetzen * 2
 
                         ' Between spj(v) and spj(v + strichsetzen) the line is outside the area to
                         ' clear. The -5 points mark lifting at spj(v) and setting down again at
                         ' the next intersection.
-                        addräumkonturpunkt(x, spj(v), 5)
-                        addräumkonturpunkt(x, spj(v), -5)
-                        addräumkonturpunkt(x, spj(v + strichsetzen), -5)
-                        addräumkonturpunkt(x, spj(v + strichsetzen), 5)
+                        addräumkonturpunkt(x, spj(v), c_unten)
+                        addräumkonturpunkt(x, spj(v), c_oben)
+                        addräumkonturpunkt(x, spj(v + strichsetzen), c_oben)
+                        addräumkonturpunkt(x, spj(v + strichsetzen), c_unten)
 
                     Next
-                    addräumkonturpunkt(x, spj(uv), 5)
+                    addräumkonturpunkt(x, spj(uv), c_unten)
                     'vorbereitung nächsten schleifendurchlauf
                     punkt.x = x
                     punkt.y = spj(uv)
@@ -245,7 +245,7 @@ Public Class class_konturen
 
     End Sub
     Public Sub richtungumdrehen()
-        If typ = 3 Or typ = 4 Then Exit Sub
+        If typ = kt_gravur Or typ = kt_bohrung Then Exit Sub
         Dim punkt(originalpunktzeiger - 1) As punktstruktur
         For i As Integer = 0 To originalpunktzeiger - 1
             punkt(i) = originalpunkte(originalpunktzeiger - 1 - i)
@@ -265,10 +265,10 @@ Public Class class_konturen
     Public Function getmittelpunkt() As punktstruktur
         Dim p As punktstruktur
         Dim i As Integer
-        Dim xmax As Single = 100000000
-        Dim xmin As Single = -100000000
-        Dim ymax As Single = 100000000
-        Dim ymin As Single = -100000000
+        Dim xmax As Single = c_max
+        Dim xmin As Single = c_min
+        Dim ymax As Single = c_max
+        Dim ymin As Single = c_min
         For i = 0 To originalpunktzeiger - 1
             ' The names are reversed: xmin collects the largest x and xmax the smallest. Only
             ' their sum is used, so the result is the bounding-box centre. An empty contour gives
@@ -285,8 +285,8 @@ Public Class class_konturen
     Public Function geteckelinksunten() As punktstruktur
         Dim p As punktstruktur
         Dim i As Integer
-        Dim xmax As Single = 100000000
-        Dim ymax As Single = 100000000
+        Dim xmax As Single = c_max
+        Dim ymax As Single = c_max
         For i = 0 To originalpunktzeiger - 1
             If originalpunkte(i).x < xmax Then xmax = originalpunkte(i).x
             If originalpunkte(i).y < ymax Then ymax = originalpunkte(i).y
@@ -298,7 +298,7 @@ Public Class class_konturen
     Public Sub addfreifräsecke(ByVal punkt As punktstruktur)
         Dim i As Integer
         Dim indexinzeiger As Integer
-        Dim mindist As Single = 100000000
+        Dim mindist As Single = c_max
         Dim pos2fräseckinarray As Boolean = False
         Dim minpoint As Integer
         For i = 0 To originalpunktzeiger - 1
@@ -415,11 +415,11 @@ Public Class class_konturen
     End Sub
     Public Sub addunterbrechung(ByVal punkt As punktstruktur)
         Dim i As Integer
-        Dim mindist As Single = 100000000
+        Dim mindist As Single = c_max
         Dim index As Integer = -1
         ' Within 25 / zoom of an existing tab, the nearest tab is removed. Otherwise a new tab is
         ' added where the click projects onto the offset contour.
-        mindist = 25 / zoom
+        mindist = c_klicktoleranz / zoom
         For i = 0 To unterbrechungszeiger - 1
             If abstand_punkt_punkt(punkt, unterbrechungspunkte(i)) < mindist Then
                 mindist = abstand_punkt_punkt(punkt, unterbrechungspunkte(i))
@@ -450,9 +450,9 @@ Public Class class_konturen
     End Sub
     'punktposition abhängig vom beginn der kontur
     Public Function punktposition(ByVal punkt As punktstruktur) As Single
-        Dim mindist As Single = 100000000
+        Dim mindist As Single = c_max
         Dim index As Integer
-        mindist = 100000000
+        mindist = c_max
         For i As Integer = 0 To offsetpunktzeiger - 2
             If abstand_punkt_linie(convert2linie(offsetpunkte(i), offsetpunkte(i + 1)), punkt) < mindist Then
                 mindist = abstand_punkt_linie(convert2linie(offsetpunkte(i), offsetpunkte(i + 1)), punkt)
@@ -566,7 +566,7 @@ Public Class class_konturen
 
             ' A closed contour must start and end on the same point. If point 0 collapsed onto
             ' point 1, the last point becomes the start; otherwise the start is copied to the end.
-            If Not typ = 3 Then
+            If Not typ = kt_gravur Then
                 If offsetpunkte(0).x <> offsetpunkte(originalpunktzeiger - 1).x Or offsetpunkte(0).y <> offsetpunkte(originalpunktzeiger - 1).y Then
                     If offsetpunkte(0).x = offsetpunkte(1).x And offsetpunkte(0).y = offsetpunkte(1).y Then
                         offsetpunkte(0) = offsetpunkte(originalpunktzeiger - 1)
@@ -616,7 +616,7 @@ Public Class class_konturen
         If hauptklasse.chk_gegenlauf.Checked Then offseteinstellung = -1
         Dim i As Integer
         offsetpunktzeiger = originalpunktzeiger
-        If typ = 1 Or typ = 2 Then
+        If typ = kt_teil Or typ = kt_loch Then
             radius = modul_werkzeuge.werkzeuginfo(werkzeug).durchmesser / 2 * radiusfaktor
             '----------------- insetpunkte --------------------------
             For i = 1 To originalpunktzeiger - 2
@@ -649,9 +649,9 @@ Public Class class_konturen
 
         End If
         '------------------------ Gravur Offsetpunkte berechnen ----------------------------
-        If typ = 3 Then
+        If typ = kt_gravur Then
             ' Offset direction 0 engraves on the drawn line itself.
-            If gravuroffsetrichtung = 0 Then
+            If gravuroffsetrichtung = otyp_ohne Then
                 For i = 0 To originalpunktzeiger - 1
                     offsetpunkte(i) = originalpunkte(i)
                 Next
@@ -678,7 +678,7 @@ Public Class class_konturen
             End If
         End If
         ' ------------Eindrehungstyp---------------------------------------------------------------------------------------------------
-        If typ = 4 Then
+        If typ = kt_bohrung Then
             For i = 0 To originalpunktzeiger - 1
                 offsetpunkte(i) = originalpunkte(i)
             Next
@@ -751,7 +751,7 @@ Public Class class_konturen
     ''' </summary>
     Public Function abstand_punkt_kontur(ByVal punkt As punktstruktur) As Single
         Dim i As Integer
-        Dim dist As Single = 100000000
+        Dim dist As Single = c_max
         For i = 1 To originalpunktzeiger - 1
             If abstand_punkt_linie(convert2linie(originalpunkte(i - 1), originalpunkte(i)), punkt) < dist Then
                 dist = abstand_punkt_linie(convert2linie(originalpunkte(i - 1), originalpunkte(i)), punkt)
@@ -761,7 +761,7 @@ Public Class class_konturen
     End Function
     Public Function abstand_punkt_offsetkontur(ByVal punkt As punktstruktur) As Single
         Dim i As Integer
-        Dim dist As Single = 100000000
+        Dim dist As Single = c_max
         For i = 1 To offsetpunktzeiger - 1
             If abstand_punkt_linie(convert2linie(offsetpunkte(i - 1), offsetpunkte(i)), punkt) < dist Then
                 dist = abstand_punkt_linie(convert2linie(offsetpunkte(i - 1), offsetpunkte(i)), punkt)
@@ -771,10 +771,10 @@ Public Class class_konturen
     End Function
     Public Function get_kontur_bereich() As bereichsstruktur
         Dim b As bereichsstruktur
-        b.p1.x = 100000000
-        b.p2.x = -100000000
-        b.p1.y = 100000000
-        b.p2.y = -100000000
+        b.p1.x = c_max
+        b.p2.x = c_min
+        b.p1.y = c_max
+        b.p2.y = c_min
         ' Index 0 is skipped because on a closed contour it equals the last point. An empty
         ' contour gives an inverted box, so no scan column runs.
         For i As Integer = 1 To offsetpunktzeiger - 1
@@ -802,11 +802,11 @@ Public Class class_konturen
             ' Peck drilling: rapid to 0.5 above the last depth, feed one zustellung deeper, then
             ' retract to 0.5 above the start depth. Example: start 0, target 5 and step 2 give
             ' pecks to 2, 4 and 5.
-            schreibekoordinaten(sw, originalpunkte(0).x, originalpunkte(0).y, i - 0.5, 0, False, True, werkzeuginfo(werkzeug).drehzahl)
+            schreibekoordinaten(sw, originalpunkte(0).x, originalpunkte(0).y, i - c_abbremshöhe, 0, False, True, werkzeuginfo(werkzeug).drehzahl)
             i += werkzeuginfo(werkzeug).zustellung
             If i > zieltiefe Then i = zieltiefe
             schreibekoordinaten(sw, originalpunkte(0).x, originalpunkte(0).y, i, werkzeuginfo(werkzeug).zvorschub, False, False, werkzeuginfo(werkzeug).drehzahl)
-            schreibekoordinaten(sw, originalpunkte(0).x, originalpunkte(0).y, starttiefe - 0.5, 0, False, True, werkzeuginfo(werkzeug).drehzahl)
+            schreibekoordinaten(sw, originalpunkte(0).x, originalpunkte(0).y, starttiefe - c_abbremshöhe, 0, False, True, werkzeuginfo(werkzeug).drehzahl)
         End While
 
         schreibekoordinaten(sw, originalpunkte(0).x, originalpunkte(0).y, sicherheitshöhe, 0, False, True, werkzeuginfo(werkzeug).drehzahl)
@@ -883,7 +883,7 @@ Public Class class_konturen
                 p.liste(0) = p.liste(p.zeiger)
             End If
         Else
-            If typ = 3 Then
+            If typ = kt_gravur Then
                 p.liste(0) = 0
                 p.liste(1) = 1
             Else
@@ -918,7 +918,7 @@ Public Class class_konturen
         For i = 0 To aktteilung.zeiger - 1 Step 2
             offsetkontur_von_bis(aktteilung.liste(i), aktteilung.liste(i + 1))
             akt_L = konturausschnittlänge()
-            tiefe = starttiefe - 0.5
+            tiefe = starttiefe - c_abbremshöhe
             tiefefertig = False
 
             If has_anfahrpunkt Then
@@ -975,7 +975,7 @@ Public Class class_konturen
         tiefe = starttiefe
         ' akt_L holds the height where rapid moves stop before plunging. It starts 0.5 above
         ' starttiefe and becomes the depth just cut after each step.
-        akt_L = starttiefe - 0.5
+        akt_L = starttiefe - c_abbremshöhe
 
         Dim aktteilung As sortierteunterbrechungslistenstruktur = sortierteunterbrechungslisteerstellen(aktwerkzeug.durchmesser, False)
         offsetkontur_von_bis(aktteilung.liste(0), aktteilung.liste(1))
@@ -1008,7 +1008,7 @@ Public Class class_konturen
                             schreibekoordinaten(sw, anfahrpunkt.x, anfahrpunkt.y, akt_L, 0, False, True, aktwerkzeug.drehzahl)
                             schreibekoordinaten(sw, anfahrpunkt.x, anfahrpunkt.y, tiefe, aktwerkzeug.zvorschub, False, False, aktwerkzeug.drehzahl)
                         Else
-                            schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, -0.5, 0, False, True, aktwerkzeug.drehzahl)
+                            schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, -c_abbremshöhe, 0, False, True, aktwerkzeug.drehzahl)
                             schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, akt_L, 0, False, True, aktwerkzeug.drehzahl)
                         End If
                     End If
@@ -1023,7 +1023,7 @@ Public Class class_konturen
 
                 ' Lift to -0.5 after each section before moving on past the tab.
                 If unterbrechungszeiger > 0 And Not has_anfahrpunkt And Not has_startpunkt Then 'bei unterbrechungen nach oben Fräsen
-                    schreibekoordinaten(sw, g_code_last_x, g_code_last_y, -0.5, 0, False, True, aktwerkzeug.drehzahl)
+                    schreibekoordinaten(sw, g_code_last_x, g_code_last_y, -c_abbremshöhe, 0, False, True, aktwerkzeug.drehzahl)
                 End If
             Next
 
@@ -1050,7 +1050,7 @@ Public Class class_konturen
         Dim aktteilung As sortierteunterbrechungslistenstruktur = sortierteunterbrechungslisteerstellen(aktwerkzeug.durchmesser, True)
 
         tiefe = starttiefe
-        akt_L = starttiefe - 0.5
+        akt_L = starttiefe - c_abbremshöhe
 
         schreibekoordinaten(sw, offsetpunkte(0).x, offsetpunkte(0).y, sicherheitshöhe, 0, False, True, aktwerkzeug.drehzahl)
         schreibekoordinaten(sw, offsetpunkte(0).x, offsetpunkte(0).y, akt_L, 0, False, True, aktwerkzeug.drehzahl)
@@ -1067,7 +1067,7 @@ Public Class class_konturen
                     offsetkontur_von_bis(aktteilung.liste(i), aktteilung.liste(i + 1))
 
                     If Not i = 0 Then
-                        schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, -0.5, 0, False, True, aktwerkzeug.drehzahl)
+                        schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, -c_abbremshöhe, 0, False, True, aktwerkzeug.drehzahl)
                         schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, akt_L, 0, False, True, aktwerkzeug.drehzahl)
                     End If
 
@@ -1078,7 +1078,7 @@ Public Class class_konturen
                     ' Lift between sections but not after the last one, which is where the next
                     ' step begins.
                     If Not i = aktteilung.zeiger - 2 Then
-                        schreibekoordinaten(sw, konturausschnitt(konturausschnittzeiger - 1).x, konturausschnitt(konturausschnittzeiger - 1).y, -0.5, 0, False, True, aktwerkzeug.drehzahl)
+                        schreibekoordinaten(sw, konturausschnitt(konturausschnittzeiger - 1).x, konturausschnitt(konturausschnittzeiger - 1).y, -c_abbremshöhe, 0, False, True, aktwerkzeug.drehzahl)
                     End If
                 Next
                 akt_L = tiefe
@@ -1088,7 +1088,7 @@ Public Class class_konturen
                     offsetkontur_von_bis(aktteilung.liste(i), aktteilung.liste(i + 1))
 
                     If Not i = aktteilung.zeiger - 2 Then
-                        schreibekoordinaten(sw, konturausschnitt(konturausschnittzeiger - 1).x, konturausschnitt(konturausschnittzeiger - 1).y, -0.5, 0, False, True, aktwerkzeug.drehzahl)
+                        schreibekoordinaten(sw, konturausschnitt(konturausschnittzeiger - 1).x, konturausschnitt(konturausschnittzeiger - 1).y, -c_abbremshöhe, 0, False, True, aktwerkzeug.drehzahl)
                         schreibekoordinaten(sw, konturausschnitt(konturausschnittzeiger - 1).x, konturausschnitt(konturausschnittzeiger - 1).y, akt_L, 0, False, True, aktwerkzeug.drehzahl)
                     End If
 
@@ -1098,7 +1098,7 @@ Public Class class_konturen
                     Next
 
                     If Not i = 0 Then
-                        schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, -0.5, 0, False, True, aktwerkzeug.drehzahl)
+                        schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, -c_abbremshöhe, 0, False, True, aktwerkzeug.drehzahl)
                     End If
 
                 Next
@@ -1124,7 +1124,7 @@ Public Class class_konturen
         For i = 0 To aktteilung.zeiger - 1 Step 2
             offsetkontur_von_bis(aktteilung.liste(i), aktteilung.liste(i + 1))
             akt_L = konturausschnittlänge()
-            tiefe = starttiefe - 0.5
+            tiefe = starttiefe - c_abbremshöhe
             tiefefertig = False
 
             schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, sicherheitshöhe, 0, False, True, aktwerkzeug.drehzahl)
@@ -1173,7 +1173,7 @@ Public Class class_konturen
         If räumpunktzeiger = 0 Then Exit Sub
 
         akt_L = starttiefe
-        merkeL = akt_L - 0.5
+        merkeL = akt_L - c_abbremshöhe
 
         'schnellgang zu startpunkt und schnellgang auf starttiefe
         schreibekoordinaten(sw, räumpunkte(0).x, räumpunkte(0).y, sicherheitshöhe, 0, False, True, aktwerkzeug.drehzahl)
@@ -1205,7 +1205,7 @@ Public Class class_konturen
             For i = start To ende Step richtung
                 ' z in räumpunkte is a flag, not a depth. -5 marks a point where the tool goes to
                 ' safety height, and 5 marks a cutting point.
-                If räumpunkte(i).z = -5 Then
+                If räumpunkte(i).z = c_oben Then
                     schreibekoordinaten(sw, räumpunkte(i).x, räumpunkte(i).y, sicherheitshöhe, 0, True, True, aktwerkzeug.drehzahl)
                     aussteiger = True
                 Else
@@ -1237,13 +1237,13 @@ Public Class class_konturen
 
         While i < räumpunktzeiger
             ' Each run of z = 5 points between lift markers is ramped on its own.
-            While räumpunkte(i).z = -5
+            While räumpunkte(i).z = c_oben
                 i += 1
                 If i >= räumpunktzeiger Then Exit Sub
             End While
 
             konturausschnittzeiger = 0
-            While räumpunkte(i).z = 5
+            While räumpunkte(i).z = c_unten
                 konturausschnitt(konturausschnittzeiger).x = räumpunkte(i).x
                 konturausschnitt(konturausschnittzeiger).y = räumpunkte(i).y
                 konturausschnittzeiger += 1
@@ -1255,7 +1255,7 @@ Public Class class_konturen
             If konturausschnittzeiger <= 0 Then Exit While
 
             akt_L = konturausschnittlänge()
-            tiefe = starttiefe - 0.5
+            tiefe = starttiefe - c_abbremshöhe
             fertig = False
 
             schreibekoordinaten(sw, konturausschnitt(0).x, konturausschnitt(0).y, sicherheitshöhe, 0, True, True, aktwerkzeug.drehzahl)

@@ -24,7 +24,7 @@ Public Class dialog_anbinden
         anbindungslänge_loch = hauptklasse.string_2_single(edt_anbindungslänge_loch.Text, 1.0)
         If chk_anbindungen_teile.Checked Then
             For ukz = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
-                If hauptklasse.fräsobjekte.konturen(ukz).typ = 1 Then
+                If hauptklasse.fräsobjekte.konturen(ukz).typ = hauptklasse.kt_teil Then
                     ' Contours not longer than the minimum keep their current tabs.
                     If hauptklasse.fräsobjekte.konturen(ukz).offsetkonturlänge > mindestlänge_teil Then
                         ' The Single quotient is rounded to the nearest Integer, ties to even: 250
@@ -52,7 +52,7 @@ Public Class dialog_anbinden
 
         If chk_anbindungen_löcher.Checked Then
             For ukz = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
-                If hauptklasse.fräsobjekte.konturen(ukz).typ = 2 Then
+                If hauptklasse.fräsobjekte.konturen(ukz).typ = hauptklasse.kt_loch Then
                     If hauptklasse.fräsobjekte.konturen(ukz).offsetkonturlänge > mindestlänge_loch Then
                         anzahl_loch = hauptklasse.fräsobjekte.konturen(ukz).offsetkonturlänge / zusatzlänge_loch
                         If anzahl_loch < mindeststück_loch Then anzahl_loch = mindeststück_loch

@@ -96,7 +96,7 @@ Public Class dialog_kacheln
 
         hauptklasse.fräsobjekte.temporary_2_normal()
 
-        Call arbeitsmodusstarten(1)
+        Call arbeitsmodusstarten(hauptklasse.am_selektieren)
         Me.Close()
 
     End Sub
@@ -105,7 +105,7 @@ Public Class dialog_kacheln
 
         hauptklasse.fräsobjekte.delete_temporary()
 
-        Call arbeitsmodusstarten(1)
+        Call arbeitsmodusstarten(hauptklasse.am_selektieren)
         Me.Close()
 
     End Sub
@@ -138,7 +138,7 @@ Public Class dialog_kacheln
 
         ' Closing by the title bar acts like Abbrechen. After OK no copy is temporary any more.
         hauptklasse.fräsobjekte.delete_temporary()
-        Call arbeitsmodusstarten(1)
+        Call arbeitsmodusstarten(hauptklasse.am_selektieren)
 
     End Sub
 
@@ -149,7 +149,7 @@ Public Class dialog_kacheln
         If e.KeyCode = Keys.Enter Then
 
             hauptklasse.fräsobjekte.temporary_2_normal()
-            Call arbeitsmodusstarten(1)
+            Call arbeitsmodusstarten(hauptklasse.am_selektieren)
             Me.Close()
 
         End If
@@ -157,7 +157,7 @@ Public Class dialog_kacheln
         If e.KeyCode = Keys.Escape Then
 
             hauptklasse.fräsobjekte.delete_temporary()
-            Call arbeitsmodusstarten(1)
+            Call arbeitsmodusstarten(hauptklasse.am_selektieren)
             Me.Close()
 
         End If

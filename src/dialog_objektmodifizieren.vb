@@ -249,19 +249,19 @@ Public Class dialog_objektmodifizieren
     Private Sub btn_auf_punkt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_auf_punkt.Click
         ' The radio buttons are cleared so that the base point set in this mode is not overridden
         ' by a corner or the centre.
-        hauptklasse.punktsetzmodus = 1
+        hauptklasse.punktsetzmodus = hauptklasse.psm_punkt
         uncheck_all()
         hauptklasse.Refresh()
     End Sub
 
     Private Sub btn_auf_raster_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_auf_raster.Click
-        hauptklasse.punktsetzmodus = 2
+        hauptklasse.punktsetzmodus = hauptklasse.psm_raster
         uncheck_all()
         hauptklasse.Refresh()
     End Sub
 
     Private Sub btn_frei_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_frei.Click
-        hauptklasse.punktsetzmodus = 3
+        hauptklasse.punktsetzmodus = hauptklasse.psm_frei
         uncheck_all()
         hauptklasse.Refresh()
     End Sub
@@ -273,7 +273,7 @@ Public Class dialog_objektmodifizieren
     Private Sub dialog_objektmodifizieren_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         hauptklasse.fräsobjekte.delete_temporary()
         aktiv = False
-        arbeitsmodusstarten(1)
+        arbeitsmodusstarten(hauptklasse.am_selektieren)
     End Sub
 
     ''' <summary>

@@ -119,27 +119,27 @@ Public Class dialog_verschieben
         Ixrefen.hauptklasse.Refresh()
 
 
-        arbeitsmodusstarten(1)
+        arbeitsmodusstarten(hauptklasse.am_selektieren)
 
         Me.Close()
 
     End Sub
 
     Private Sub btn_auf_punkt_Click(sender As Object, e As EventArgs) Handles btn_auf_punkt.Click
-        hauptklasse.punktsetzmodus = 1
-        hauptklasse.arbeitsmodus = 18
+        hauptklasse.punktsetzmodus = hauptklasse.psm_punkt
+        hauptklasse.arbeitsmodus = hauptklasse.am_basispunkt_verschieben
         uncheck_all()
     End Sub
 
     Private Sub btn_auf_raster_Click(sender As Object, e As EventArgs) Handles btn_auf_raster.Click
-        hauptklasse.punktsetzmodus = 2
-        hauptklasse.arbeitsmodus = 18
+        hauptklasse.punktsetzmodus = hauptklasse.psm_raster
+        hauptklasse.arbeitsmodus = hauptklasse.am_basispunkt_verschieben
         uncheck_all()
     End Sub
 
     Private Sub btn_frei_Click(sender As Object, e As EventArgs) Handles btn_frei.Click
-        hauptklasse.punktsetzmodus = 3
-        hauptklasse.arbeitsmodus = 18
+        hauptklasse.punktsetzmodus = hauptklasse.psm_frei
+        hauptklasse.arbeitsmodus = hauptklasse.am_basispunkt_verschieben
         uncheck_all()
     End Sub
 
@@ -147,20 +147,20 @@ Public Class dialog_verschieben
     ''' Turning off "Um XY" makes the target come from the pick, not from the X/Y fields.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btn_auf_punkt2.Click
-        hauptklasse.punktsetzmodus = 1
-        hauptklasse.arbeitsmodus = 19
+        hauptklasse.punktsetzmodus = hauptklasse.psm_punkt
+        hauptklasse.arbeitsmodus = hauptklasse.am_zielpunkt_verschieben
         chk_um_xy.Checked = False
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles btn_auf_raster2.Click
-        hauptklasse.punktsetzmodus = 2
-        hauptklasse.arbeitsmodus = 19
+        hauptklasse.punktsetzmodus = hauptklasse.psm_raster
+        hauptklasse.arbeitsmodus = hauptklasse.am_zielpunkt_verschieben
         chk_um_xy.Checked = False
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btn_frei2.Click
-        hauptklasse.punktsetzmodus = 3
-        hauptklasse.arbeitsmodus = 19
+        hauptklasse.punktsetzmodus = hauptklasse.psm_frei
+        hauptklasse.arbeitsmodus = hauptklasse.am_zielpunkt_verschieben
         chk_um_xy.Checked = False
     End Sub
 
@@ -213,7 +213,7 @@ Public Class dialog_verschieben
 
     Private Sub dialog_verschieben_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         hauptklasse.fräsobjekte.delete_temporary()
-        arbeitsmodusstarten(1)
+        arbeitsmodusstarten(hauptklasse.am_selektieren)
     End Sub
 
     Private Sub dialog_verschieben_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -77,7 +77,7 @@ Public Class dialog_werkzeugliste
     ''' Runs on every close path: OK, Cancel, Escape or the window button.
     ''' </summary>
     Private Sub werkzeugdialog_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        arbeitsmodusstarten(1)
+        arbeitsmodusstarten(hauptklasse.am_selektieren)
     End Sub
 
     Private Sub dialog_werkzeugliste_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

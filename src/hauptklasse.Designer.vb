@@ -186,48 +186,48 @@ Partial Class hauptklasse
         '
         Me.mnu_datei.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_dateiöffnen, Me.mnu_dateispeichern, Me.mnu_objektehinzufügen, Me.mnu_ncprogramm})
         Me.mnu_datei.Name = "mnu_datei"
-        Me.mnu_datei.Size = New System.Drawing.Size(46, am_kacheln)
+        Me.mnu_datei.Size = New System.Drawing.Size(46, 20)
         Me.mnu_datei.Text = "Datei"
         '
         'mnu_dateiöffnen
         '
         Me.mnu_dateiöffnen.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         Me.mnu_dateiöffnen.Name = "mnu_dateiöffnen"
-        Me.mnu_dateiöffnen.Size = New System.Drawing.Size(198, am_anfahrpunkt1)
+        Me.mnu_dateiöffnen.Size = New System.Drawing.Size(198, 22)
         Me.mnu_dateiöffnen.Text = "Öffnen"
         '
         'mnu_dateispeichern
         '
         Me.mnu_dateispeichern.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         Me.mnu_dateispeichern.Name = "mnu_dateispeichern"
-        Me.mnu_dateispeichern.Size = New System.Drawing.Size(198, am_anfahrpunkt1)
+        Me.mnu_dateispeichern.Size = New System.Drawing.Size(198, 22)
         Me.mnu_dateispeichern.Text = "Speichern"
         '
         'mnu_objektehinzufügen
         '
         Me.mnu_objektehinzufügen.Name = "mnu_objektehinzufügen"
-        Me.mnu_objektehinzufügen.Size = New System.Drawing.Size(198, am_anfahrpunkt1)
+        Me.mnu_objektehinzufügen.Size = New System.Drawing.Size(198, 22)
         Me.mnu_objektehinzufügen.Text = "Objekte Hinzufügen"
         '
         'mnu_ncprogramm
         '
         Me.mnu_ncprogramm.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         Me.mnu_ncprogramm.Name = "mnu_ncprogramm"
-        Me.mnu_ncprogramm.Size = New System.Drawing.Size(198, am_anfahrpunkt1)
+        Me.mnu_ncprogramm.Size = New System.Drawing.Size(198, 22)
         Me.mnu_ncprogramm.Text = "NC Programm erstellen"
         '
         'mnu_bearbeiten
         '
         Me.mnu_bearbeiten.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_löschen, Me.ToolStripSeparator3, Me.mnu_ssd, Me.mnu_verschieben, Me.mnu_kacheln, Me.ToolStripSeparator2, Me.mnu_fräsreihenfolgeanzeigen, Me.mnu_fräsreihenfolge, Me.ToolStripSeparator1, Me.mnu_anbinden})
         Me.mnu_bearbeiten.Name = "mnu_bearbeiten"
-        Me.mnu_bearbeiten.Size = New System.Drawing.Size(75, am_kacheln)
+        Me.mnu_bearbeiten.Size = New System.Drawing.Size(75, 20)
         Me.mnu_bearbeiten.Text = "Bearbeiten"
         '
         'mnu_löschen
         '
         Me.mnu_löschen.Name = "mnu_löschen"
         Me.mnu_löschen.ShortcutKeyDisplayString = ""
-        Me.mnu_löschen.Size = New System.Drawing.Size(229, am_anfahrpunkt1)
+        Me.mnu_löschen.Size = New System.Drawing.Size(229, 22)
         Me.mnu_löschen.Text = "Löschen"
         '
         'ToolStripSeparator3
@@ -238,20 +238,20 @@ Partial Class hauptklasse
         'mnu_ssd
         '
         Me.mnu_ssd.Name = "mnu_ssd"
-        Me.mnu_ssd.Size = New System.Drawing.Size(229, am_anfahrpunkt1)
+        Me.mnu_ssd.Size = New System.Drawing.Size(229, 22)
         Me.mnu_ssd.Text = "Skalieren, Spiegeln, Drehen..."
         '
         'mnu_verschieben
         '
         Me.mnu_verschieben.Name = "mnu_verschieben"
-        Me.mnu_verschieben.Size = New System.Drawing.Size(229, am_anfahrpunkt1)
+        Me.mnu_verschieben.Size = New System.Drawing.Size(229, 22)
         Me.mnu_verschieben.Text = "Verschieben"
         '
         'mnu_kacheln
         '
         Me.mnu_kacheln.Name = "mnu_kacheln"
         Me.mnu_kacheln.ShortcutKeyDisplayString = ""
-        Me.mnu_kacheln.Size = New System.Drawing.Size(229, am_anfahrpunkt1)
+        Me.mnu_kacheln.Size = New System.Drawing.Size(229, 22)
         Me.mnu_kacheln.Text = "Objekte Kacheln"
         '
         'ToolStripSeparator2
@@ -262,13 +262,13 @@ Partial Class hauptklasse
         'mnu_fräsreihenfolgeanzeigen
         '
         Me.mnu_fräsreihenfolgeanzeigen.Name = "mnu_fräsreihenfolgeanzeigen"
-        Me.mnu_fräsreihenfolgeanzeigen.Size = New System.Drawing.Size(229, am_anfahrpunkt1)
+        Me.mnu_fräsreihenfolgeanzeigen.Size = New System.Drawing.Size(229, 22)
         Me.mnu_fräsreihenfolgeanzeigen.Text = "Fräsreihenfolge anzeigen"
         '
         'mnu_fräsreihenfolge
         '
         Me.mnu_fräsreihenfolge.Name = "mnu_fräsreihenfolge"
-        Me.mnu_fräsreihenfolge.Size = New System.Drawing.Size(229, am_anfahrpunkt1)
+        Me.mnu_fräsreihenfolge.Size = New System.Drawing.Size(229, 22)
         Me.mnu_fräsreihenfolge.Text = "Fräsreihenfolge neu festlegen"
         '
         'ToolStripSeparator1
@@ -279,89 +279,89 @@ Partial Class hauptklasse
         'mnu_anbinden
         '
         Me.mnu_anbinden.Name = "mnu_anbinden"
-        Me.mnu_anbinden.Size = New System.Drawing.Size(229, am_anfahrpunkt1)
+        Me.mnu_anbinden.Size = New System.Drawing.Size(229, 22)
         Me.mnu_anbinden.Text = "Automatisch anbinden"
         '
         'mnu_zeichnung
         '
         Me.mnu_zeichnung.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_zeichnungskalieren, Me.mnu_zeichnung_spiegeln_h, Me.mnu_zeichnung_spiegeln_v})
         Me.mnu_zeichnung.Name = "mnu_zeichnung"
-        Me.mnu_zeichnung.Size = New System.Drawing.Size(76, am_kacheln)
+        Me.mnu_zeichnung.Size = New System.Drawing.Size(76, 20)
         Me.mnu_zeichnung.Text = "Zeichnung"
         '
         'mnu_zeichnungskalieren
         '
         Me.mnu_zeichnungskalieren.Name = "mnu_zeichnungskalieren"
-        Me.mnu_zeichnungskalieren.Size = New System.Drawing.Size(177, am_anfahrpunkt1)
+        Me.mnu_zeichnungskalieren.Size = New System.Drawing.Size(177, 22)
         Me.mnu_zeichnungskalieren.Text = "Skalieren"
         '
         'mnu_zeichnung_spiegeln_h
         '
         Me.mnu_zeichnung_spiegeln_h.Name = "mnu_zeichnung_spiegeln_h"
-        Me.mnu_zeichnung_spiegeln_h.Size = New System.Drawing.Size(177, am_anfahrpunkt1)
+        Me.mnu_zeichnung_spiegeln_h.Size = New System.Drawing.Size(177, 22)
         Me.mnu_zeichnung_spiegeln_h.Text = "Horizontal Spiegeln"
         '
         'mnu_zeichnung_spiegeln_v
         '
         Me.mnu_zeichnung_spiegeln_v.Name = "mnu_zeichnung_spiegeln_v"
-        Me.mnu_zeichnung_spiegeln_v.Size = New System.Drawing.Size(177, am_anfahrpunkt1)
+        Me.mnu_zeichnung_spiegeln_v.Size = New System.Drawing.Size(177, 22)
         Me.mnu_zeichnung_spiegeln_v.Text = "Vertikal Spiegeln"
         '
         'mnu_ansicht
         '
         Me.mnu_ansicht.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_zoomin, Me.mnu_zoomout, Me.mnu_raster, Me.mnu_rohmaterialblock, Me.mnu_dxfausblenden})
         Me.mnu_ansicht.Name = "mnu_ansicht"
-        Me.mnu_ansicht.Size = New System.Drawing.Size(59, am_kacheln)
+        Me.mnu_ansicht.Size = New System.Drawing.Size(59, 20)
         Me.mnu_ansicht.Text = "Ansicht"
         '
         'mnu_zoomin
         '
         Me.mnu_zoomin.Name = "mnu_zoomin"
-        Me.mnu_zoomin.Size = New System.Drawing.Size(167, am_anfahrpunkt1)
+        Me.mnu_zoomin.Size = New System.Drawing.Size(167, 22)
         Me.mnu_zoomin.Text = "Zoom +"
         '
         'mnu_zoomout
         '
         Me.mnu_zoomout.Name = "mnu_zoomout"
-        Me.mnu_zoomout.Size = New System.Drawing.Size(167, am_anfahrpunkt1)
+        Me.mnu_zoomout.Size = New System.Drawing.Size(167, 22)
         Me.mnu_zoomout.Text = "Zoom -"
         '
         'mnu_raster
         '
         Me.mnu_raster.Name = "mnu_raster"
-        Me.mnu_raster.Size = New System.Drawing.Size(167, am_anfahrpunkt1)
+        Me.mnu_raster.Size = New System.Drawing.Size(167, 22)
         Me.mnu_raster.Text = "Raster"
         '
         'mnu_rohmaterialblock
         '
         Me.mnu_rohmaterialblock.Name = "mnu_rohmaterialblock"
-        Me.mnu_rohmaterialblock.Size = New System.Drawing.Size(167, am_anfahrpunkt1)
+        Me.mnu_rohmaterialblock.Size = New System.Drawing.Size(167, 22)
         Me.mnu_rohmaterialblock.Text = "Rohmaterialblock"
         '
         'mnu_dxfausblenden
         '
         Me.mnu_dxfausblenden.CheckOnClick = True
         Me.mnu_dxfausblenden.Name = "mnu_dxfausblenden"
-        Me.mnu_dxfausblenden.Size = New System.Drawing.Size(167, am_anfahrpunkt1)
+        Me.mnu_dxfausblenden.Size = New System.Drawing.Size(167, 22)
         Me.mnu_dxfausblenden.Text = "DXF Ausblenden"
         '
         'mnu_werkzeuge
         '
         Me.mnu_werkzeuge.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_werkzeuglisteöffnen, Me.mnu_werkzeuglistespeichern})
         Me.mnu_werkzeuge.Name = "mnu_werkzeuge"
-        Me.mnu_werkzeuge.Size = New System.Drawing.Size(77, am_kacheln)
+        Me.mnu_werkzeuge.Size = New System.Drawing.Size(77, 20)
         Me.mnu_werkzeuge.Text = "Werkzeuge"
         '
         'mnu_werkzeuglisteöffnen
         '
         Me.mnu_werkzeuglisteöffnen.Name = "mnu_werkzeuglisteöffnen"
-        Me.mnu_werkzeuglisteöffnen.Size = New System.Drawing.Size(201, am_anfahrpunkt1)
+        Me.mnu_werkzeuglisteöffnen.Size = New System.Drawing.Size(201, 22)
         Me.mnu_werkzeuglisteöffnen.Text = "Werkzeugliste öffnen"
         '
         'mnu_werkzeuglistespeichern
         '
         Me.mnu_werkzeuglistespeichern.Name = "mnu_werkzeuglistespeichern"
-        Me.mnu_werkzeuglistespeichern.Size = New System.Drawing.Size(201, am_anfahrpunkt1)
+        Me.mnu_werkzeuglistespeichern.Size = New System.Drawing.Size(201, 22)
         Me.mnu_werkzeuglistespeichern.Text = "Werkzeugliste speichern"
         '
         'Anzeige
@@ -706,7 +706,7 @@ Partial Class hauptklasse
         Me.edt_konturname.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_konturname.Location = New System.Drawing.Point(856, 264)
         Me.edt_konturname.Name = "edt_konturname"
-        Me.edt_konturname.Size = New System.Drawing.Size(120, am_startpunkt)
+        Me.edt_konturname.Size = New System.Drawing.Size(120, 21)
         Me.edt_konturname.TabIndex = 1001
         Me.ToolTips.SetToolTip(Me.edt_konturname, "Hier kannst du einen beliebigen Namen für das Objekt vergeben." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Der Name di" & _
                 "ent nur zu deiner Orientierung - du musst hier nichts angeben.")
@@ -868,7 +868,7 @@ Partial Class hauptklasse
         Me.edt_tiefe.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_tiefe.Location = New System.Drawing.Point(928, 288)
         Me.edt_tiefe.Name = "edt_tiefe"
-        Me.edt_tiefe.Size = New System.Drawing.Size(48, am_startpunkt)
+        Me.edt_tiefe.Size = New System.Drawing.Size(48, 21)
         Me.edt_tiefe.TabIndex = 1002
         Me.ToolTips.SetToolTip(Me.edt_tiefe, "Frästiefe des aktuellen Objekts." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Auto: Frästiefe wird erst später beim erstell" & _
                 "en des Programms abgefragt (sinnvoll für reine 2D Teile)")
@@ -910,7 +910,7 @@ Partial Class hauptklasse
         Me.edt_reihenfolge.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_reihenfolge.Location = New System.Drawing.Point(928, 336)
         Me.edt_reihenfolge.Name = "edt_reihenfolge"
-        Me.edt_reihenfolge.Size = New System.Drawing.Size(48, am_startpunkt)
+        Me.edt_reihenfolge.Size = New System.Drawing.Size(48, 21)
         Me.edt_reihenfolge.TabIndex = 1004
         Me.ToolTips.SetToolTip(Me.edt_reihenfolge, "Fräsreihenfolge." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Auto: Calleza darf die Reihenfolge selbst bestimmen." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Es dürfen Zahlen dop" & _
                 "pelt verwendet werden und auch Lücken zwischen den Zahlen sein.")
@@ -943,7 +943,7 @@ Partial Class hauptklasse
         Me.edt_unterbrechungslänge.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_unterbrechungslänge.Location = New System.Drawing.Point(928, 360)
         Me.edt_unterbrechungslänge.Name = "edt_unterbrechungslänge"
-        Me.edt_unterbrechungslänge.Size = New System.Drawing.Size(48, am_startpunkt)
+        Me.edt_unterbrechungslänge.Size = New System.Drawing.Size(48, 21)
         Me.edt_unterbrechungslänge.TabIndex = 1005
         Me.ToolTips.SetToolTip(Me.edt_unterbrechungslänge, "Länge des Anbindungssteges")
         '
@@ -967,7 +967,7 @@ Partial Class hauptklasse
         Me.edt_starttiefe.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_starttiefe.Location = New System.Drawing.Point(928, 312)
         Me.edt_starttiefe.Name = "edt_starttiefe"
-        Me.edt_starttiefe.Size = New System.Drawing.Size(48, am_startpunkt)
+        Me.edt_starttiefe.Size = New System.Drawing.Size(48, 21)
         Me.edt_starttiefe.TabIndex = 1003
         Me.ToolTips.SetToolTip(Me.edt_starttiefe, "Starttiefe des Objekts, falls es unterhalb der Oberfläche liegt (2.5D fräsen)")
         '
@@ -1009,7 +1009,7 @@ Partial Class hauptklasse
         Me.edt_maxkreispunkte.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_maxkreispunkte.Location = New System.Drawing.Point(392, 72)
         Me.edt_maxkreispunkte.Name = "edt_maxkreispunkte"
-        Me.edt_maxkreispunkte.Size = New System.Drawing.Size(62, am_startpunkt)
+        Me.edt_maxkreispunkte.Size = New System.Drawing.Size(62, 21)
         Me.edt_maxkreispunkte.TabIndex = 413
         Me.edt_maxkreispunkte.Text = "100"
         '
@@ -1018,7 +1018,7 @@ Partial Class hauptklasse
         Me.lbl_maxkreispunkte.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_maxkreispunkte.Location = New System.Drawing.Point(248, 72)
         Me.lbl_maxkreispunkte.Name = "lbl_maxkreispunkte"
-        Me.lbl_maxkreispunkte.Size = New System.Drawing.Size(144, am_anfahrpunkt1)
+        Me.lbl_maxkreispunkte.Size = New System.Drawing.Size(144, 22)
         Me.lbl_maxkreispunkte.TabIndex = 412
         Me.lbl_maxkreispunkte.Text = "Max. Kreispunkte:"
         Me.lbl_maxkreispunkte.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1028,7 +1028,7 @@ Partial Class hauptklasse
         Me.edt_minkreispunkte.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_minkreispunkte.Location = New System.Drawing.Point(392, 48)
         Me.edt_minkreispunkte.Name = "edt_minkreispunkte"
-        Me.edt_minkreispunkte.Size = New System.Drawing.Size(62, am_startpunkt)
+        Me.edt_minkreispunkte.Size = New System.Drawing.Size(62, 21)
         Me.edt_minkreispunkte.TabIndex = 411
         Me.edt_minkreispunkte.Text = "20"
         '
@@ -1037,7 +1037,7 @@ Partial Class hauptklasse
         Me.lbl_minkreispunkte.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_minkreispunkte.Location = New System.Drawing.Point(256, 48)
         Me.lbl_minkreispunkte.Name = "lbl_minkreispunkte"
-        Me.lbl_minkreispunkte.Size = New System.Drawing.Size(136, am_anfahrpunkt1)
+        Me.lbl_minkreispunkte.Size = New System.Drawing.Size(136, 22)
         Me.lbl_minkreispunkte.TabIndex = 410
         Me.lbl_minkreispunkte.Text = "Min. Kreispunkte:"
         Me.lbl_minkreispunkte.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1047,7 +1047,7 @@ Partial Class hauptklasse
         Me.edt_kreisauflösung.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_kreisauflösung.Location = New System.Drawing.Point(392, 24)
         Me.edt_kreisauflösung.Name = "edt_kreisauflösung"
-        Me.edt_kreisauflösung.Size = New System.Drawing.Size(62, am_startpunkt)
+        Me.edt_kreisauflösung.Size = New System.Drawing.Size(62, 21)
         Me.edt_kreisauflösung.TabIndex = 409
         Me.edt_kreisauflösung.Text = "0,25"
         '
@@ -1056,7 +1056,7 @@ Partial Class hauptklasse
         Me.lbl_kreisauflösung.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_kreisauflösung.Location = New System.Drawing.Point(256, 24)
         Me.lbl_kreisauflösung.Name = "lbl_kreisauflösung"
-        Me.lbl_kreisauflösung.Size = New System.Drawing.Size(136, am_anfahrpunkt1)
+        Me.lbl_kreisauflösung.Size = New System.Drawing.Size(136, 22)
         Me.lbl_kreisauflösung.TabIndex = 408
         Me.lbl_kreisauflösung.Text = "Kreisauflösung (mm):"
         Me.lbl_kreisauflösung.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1067,7 +1067,7 @@ Partial Class hauptklasse
         Me.chk_schnellefräserradiuskorrektur.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chk_schnellefräserradiuskorrektur.Location = New System.Drawing.Point(512, 24)
         Me.chk_schnellefräserradiuskorrektur.Name = "chk_schnellefräserradiuskorrektur"
-        Me.chk_schnellefräserradiuskorrektur.Size = New System.Drawing.Size(205, am_zielpunkt_verschieben)
+        Me.chk_schnellefräserradiuskorrektur.Size = New System.Drawing.Size(205, 19)
         Me.chk_schnellefräserradiuskorrektur.TabIndex = 407
         Me.chk_schnellefräserradiuskorrektur.Text = "Schnelle Fräserradiuskorrektur"
         Me.chk_schnellefräserradiuskorrektur.UseVisualStyleBackColor = True
@@ -1078,7 +1078,7 @@ Partial Class hauptklasse
         Me.chk_gleichlauf.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chk_gleichlauf.Location = New System.Drawing.Point(512, 72)
         Me.chk_gleichlauf.Name = "chk_gleichlauf"
-        Me.chk_gleichlauf.Size = New System.Drawing.Size(118, am_zielpunkt_verschieben)
+        Me.chk_gleichlauf.Size = New System.Drawing.Size(118, 19)
         Me.chk_gleichlauf.TabIndex = 406
         Me.chk_gleichlauf.Text = "Gleichlauffräsen"
         Me.chk_gleichlauf.UseVisualStyleBackColor = True
@@ -1090,7 +1090,7 @@ Partial Class hauptklasse
         Me.chk_gegenlauf.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chk_gegenlauf.Location = New System.Drawing.Point(512, 48)
         Me.chk_gegenlauf.Name = "chk_gegenlauf"
-        Me.chk_gegenlauf.Size = New System.Drawing.Size(119, am_zielpunkt_verschieben)
+        Me.chk_gegenlauf.Size = New System.Drawing.Size(119, 19)
         Me.chk_gegenlauf.TabIndex = 405
         Me.chk_gegenlauf.TabStop = True
         Me.chk_gegenlauf.Text = "Gegenlauffräsen"
@@ -1101,7 +1101,7 @@ Partial Class hauptklasse
         Me.edt_sicherheitshöhe.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_sicherheitshöhe.Location = New System.Drawing.Point(136, 24)
         Me.edt_sicherheitshöhe.Name = "edt_sicherheitshöhe"
-        Me.edt_sicherheitshöhe.Size = New System.Drawing.Size(62, am_startpunkt)
+        Me.edt_sicherheitshöhe.Size = New System.Drawing.Size(62, 21)
         Me.edt_sicherheitshöhe.TabIndex = 402
         Me.edt_sicherheitshöhe.Text = "2"
         '
@@ -1110,8 +1110,8 @@ Partial Class hauptklasse
         Me.lbl_sicherheitshöhe.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_sicherheitshöhe.Location = New System.Drawing.Point(16, 24)
         Me.lbl_sicherheitshöhe.Name = "lbl_sicherheitshöhe"
-        Me.lbl_sicherheitshöhe.Size = New System.Drawing.Size(118, am_startpunkt)
-        Me.lbl_sicherheitshöhe.TabIndex = am_anfahrpunkt2
+        Me.lbl_sicherheitshöhe.Size = New System.Drawing.Size(118, 21)
+        Me.lbl_sicherheitshöhe.TabIndex = 23
         Me.lbl_sicherheitshöhe.Text = "Sicherheitshöhe:"
         Me.lbl_sicherheitshöhe.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
@@ -1133,7 +1133,7 @@ Partial Class hauptklasse
         Me.lbl_lizenzinfo.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_lizenzinfo.Location = New System.Drawing.Point(440, 29)
         Me.lbl_lizenzinfo.Name = "lbl_lizenzinfo"
-        Me.lbl_lizenzinfo.Size = New System.Drawing.Size(272, am_anfahrpunkt2)
+        Me.lbl_lizenzinfo.Size = New System.Drawing.Size(272, 23)
         Me.lbl_lizenzinfo.TabIndex = 707
         Me.lbl_lizenzinfo.Text = "Bestellen unter: www.cam-shop.example"
         Me.lbl_lizenzinfo.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1153,7 +1153,7 @@ Partial Class hauptklasse
         Me.edt_lizenzschlüssel.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_lizenzschlüssel.Location = New System.Drawing.Point(8, 30)
         Me.edt_lizenzschlüssel.Name = "edt_lizenzschlüssel"
-        Me.edt_lizenzschlüssel.Size = New System.Drawing.Size(288, am_startpunkt)
+        Me.edt_lizenzschlüssel.Size = New System.Drawing.Size(288, 21)
         Me.edt_lizenzschlüssel.TabIndex = 705
         Me.edt_lizenzschlüssel.Text = "Bitte hier den Registrierungsschlüssel eingeben"
         '
@@ -1230,7 +1230,7 @@ Partial Class hauptklasse
         Me.lbl_voreinstellungen.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
         Me.lbl_voreinstellungen.Location = New System.Drawing.Point(8, 24)
         Me.lbl_voreinstellungen.Name = "lbl_voreinstellungen"
-        Me.lbl_voreinstellungen.Size = New System.Drawing.Size(104, am_anfahrpunkt1)
+        Me.lbl_voreinstellungen.Size = New System.Drawing.Size(104, 22)
         Me.lbl_voreinstellungen.TabIndex = 626
         Me.lbl_voreinstellungen.Text = "Voreinstellung:"
         Me.lbl_voreinstellungen.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1241,7 +1241,7 @@ Partial Class hauptklasse
         Me.lst_voreinstellungen.FormattingEnabled = True
         Me.lst_voreinstellungen.Location = New System.Drawing.Point(112, 24)
         Me.lst_voreinstellungen.Name = "lst_voreinstellungen"
-        Me.lst_voreinstellungen.Size = New System.Drawing.Size(312, am_anfahrpunkt2)
+        Me.lst_voreinstellungen.Size = New System.Drawing.Size(312, 23)
         Me.lst_voreinstellungen.TabIndex = 625
         '
         'chk_kommentare
@@ -1253,7 +1253,7 @@ Partial Class hauptklasse
         Me.chk_kommentare.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chk_kommentare.Location = New System.Drawing.Point(472, 304)
         Me.chk_kommentare.Name = "chk_kommentare"
-        Me.chk_kommentare.Size = New System.Drawing.Size(156, am_zielpunkt_verschieben)
+        Me.chk_kommentare.Size = New System.Drawing.Size(156, 19)
         Me.chk_kommentare.TabIndex = 622
         Me.chk_kommentare.Text = "Kommentare erzeugen"
         Me.chk_kommentare.UseVisualStyleBackColor = True
@@ -1266,7 +1266,7 @@ Partial Class hauptklasse
         Me.chk_werkzeugwechsel.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chk_werkzeugwechsel.Location = New System.Drawing.Point(8, 328)
         Me.chk_werkzeugwechsel.Name = "chk_werkzeugwechsel"
-        Me.chk_werkzeugwechsel.Size = New System.Drawing.Size(135, am_zielpunkt_verschieben)
+        Me.chk_werkzeugwechsel.Size = New System.Drawing.Size(135, 19)
         Me.chk_werkzeugwechsel.TabIndex = 621
         Me.chk_werkzeugwechsel.Text = "Werkzeugwechsel:"
         Me.chk_werkzeugwechsel.UseVisualStyleBackColor = True
@@ -1276,7 +1276,7 @@ Partial Class hauptklasse
         Me.edt_kommentarlänge.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_kommentarlänge.Location = New System.Drawing.Point(584, 376)
         Me.edt_kommentarlänge.Name = "edt_kommentarlänge"
-        Me.edt_kommentarlänge.Size = New System.Drawing.Size(40, am_startpunkt)
+        Me.edt_kommentarlänge.Size = New System.Drawing.Size(40, 21)
         Me.edt_kommentarlänge.TabIndex = 620
         Me.edt_kommentarlänge.Text = "100"
         '
@@ -1285,7 +1285,7 @@ Partial Class hauptklasse
         Me.lbl_kommentarlänge.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_kommentarlänge.Location = New System.Drawing.Point(437, 376)
         Me.lbl_kommentarlänge.Name = "lbl_kommentarlänge"
-        Me.lbl_kommentarlänge.Size = New System.Drawing.Size(143, am_anfahrpunkt1)
+        Me.lbl_kommentarlänge.Size = New System.Drawing.Size(143, 22)
         Me.lbl_kommentarlänge.TabIndex = 619
         Me.lbl_kommentarlänge.Text = "Max. Kommentarlänge:"
         Me.lbl_kommentarlänge.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1295,7 +1295,7 @@ Partial Class hauptklasse
         Me.edt_kommentarende.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_kommentarende.Location = New System.Drawing.Point(584, 352)
         Me.edt_kommentarende.Name = "edt_kommentarende"
-        Me.edt_kommentarende.Size = New System.Drawing.Size(40, am_startpunkt)
+        Me.edt_kommentarende.Size = New System.Drawing.Size(40, 21)
         Me.edt_kommentarende.TabIndex = 618
         Me.edt_kommentarende.Text = ")"
         '
@@ -1304,7 +1304,7 @@ Partial Class hauptklasse
         Me.lbl_kommentarende.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_kommentarende.Location = New System.Drawing.Point(437, 352)
         Me.lbl_kommentarende.Name = "lbl_kommentarende"
-        Me.lbl_kommentarende.Size = New System.Drawing.Size(143, am_anfahrpunkt1)
+        Me.lbl_kommentarende.Size = New System.Drawing.Size(143, 22)
         Me.lbl_kommentarende.TabIndex = 617
         Me.lbl_kommentarende.Text = "Kommentarende:"
         Me.lbl_kommentarende.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1314,7 +1314,7 @@ Partial Class hauptklasse
         Me.edt_kommentarstart.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_kommentarstart.Location = New System.Drawing.Point(584, 328)
         Me.edt_kommentarstart.Name = "edt_kommentarstart"
-        Me.edt_kommentarstart.Size = New System.Drawing.Size(40, am_startpunkt)
+        Me.edt_kommentarstart.Size = New System.Drawing.Size(40, 21)
         Me.edt_kommentarstart.TabIndex = 616
         Me.edt_kommentarstart.Text = "("
         '
@@ -1323,7 +1323,7 @@ Partial Class hauptklasse
         Me.lbl_kommentarstart.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_kommentarstart.Location = New System.Drawing.Point(437, 328)
         Me.lbl_kommentarstart.Name = "lbl_kommentarstart"
-        Me.lbl_kommentarstart.Size = New System.Drawing.Size(143, am_anfahrpunkt1)
+        Me.lbl_kommentarstart.Size = New System.Drawing.Size(143, 22)
         Me.lbl_kommentarstart.TabIndex = 615
         Me.lbl_kommentarstart.Text = "Kommentarstart:"
         Me.lbl_kommentarstart.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1337,7 +1337,7 @@ Partial Class hauptklasse
         Me.chk_drehzahlbefehl.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chk_drehzahlbefehl.Location = New System.Drawing.Point(504, 216)
         Me.chk_drehzahlbefehl.Name = "chk_drehzahlbefehl"
-        Me.chk_drehzahlbefehl.Size = New System.Drawing.Size(79, am_zielpunkt_verschieben)
+        Me.chk_drehzahlbefehl.Size = New System.Drawing.Size(79, 19)
         Me.chk_drehzahlbefehl.TabIndex = 613
         Me.chk_drehzahlbefehl.Text = "Drehzahl:"
         Me.chk_drehzahlbefehl.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1352,7 +1352,7 @@ Partial Class hauptklasse
         Me.chk_vorschubbefehl.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chk_vorschubbefehl.Location = New System.Drawing.Point(500, 192)
         Me.chk_vorschubbefehl.Name = "chk_vorschubbefehl"
-        Me.chk_vorschubbefehl.Size = New System.Drawing.Size(83, am_zielpunkt_verschieben)
+        Me.chk_vorschubbefehl.Size = New System.Drawing.Size(83, 19)
         Me.chk_vorschubbefehl.TabIndex = 612
         Me.chk_vorschubbefehl.Text = "Vorschub:"
         Me.chk_vorschubbefehl.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1363,7 +1363,7 @@ Partial Class hauptklasse
         Me.edt_drehzahlbefehl.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_drehzahlbefehl.Location = New System.Drawing.Point(584, 216)
         Me.edt_drehzahlbefehl.Name = "edt_drehzahlbefehl"
-        Me.edt_drehzahlbefehl.Size = New System.Drawing.Size(40, am_startpunkt)
+        Me.edt_drehzahlbefehl.Size = New System.Drawing.Size(40, 21)
         Me.edt_drehzahlbefehl.TabIndex = 609
         Me.edt_drehzahlbefehl.Text = "S"
         '
@@ -1372,7 +1372,7 @@ Partial Class hauptklasse
         Me.edt_positionierbefehl.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_positionierbefehl.Location = New System.Drawing.Point(584, 248)
         Me.edt_positionierbefehl.Name = "edt_positionierbefehl"
-        Me.edt_positionierbefehl.Size = New System.Drawing.Size(40, am_startpunkt)
+        Me.edt_positionierbefehl.Size = New System.Drawing.Size(40, 21)
         Me.edt_positionierbefehl.TabIndex = 607
         Me.edt_positionierbefehl.Text = "G00"
         '
@@ -1381,7 +1381,7 @@ Partial Class hauptklasse
         Me.lbl_positionierbefehl.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_positionierbefehl.Location = New System.Drawing.Point(437, 248)
         Me.lbl_positionierbefehl.Name = "lbl_positionierbefehl"
-        Me.lbl_positionierbefehl.Size = New System.Drawing.Size(143, am_anfahrpunkt1)
+        Me.lbl_positionierbefehl.Size = New System.Drawing.Size(143, 22)
         Me.lbl_positionierbefehl.TabIndex = 606
         Me.lbl_positionierbefehl.Text = "Positionieren:"
         Me.lbl_positionierbefehl.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1401,7 +1401,7 @@ Partial Class hauptklasse
         Me.edt_dezimaltrennzeichen.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_dezimaltrennzeichen.Location = New System.Drawing.Point(584, 408)
         Me.edt_dezimaltrennzeichen.Name = "edt_dezimaltrennzeichen"
-        Me.edt_dezimaltrennzeichen.Size = New System.Drawing.Size(40, am_startpunkt)
+        Me.edt_dezimaltrennzeichen.Size = New System.Drawing.Size(40, 21)
         Me.edt_dezimaltrennzeichen.TabIndex = 427
         Me.edt_dezimaltrennzeichen.Text = "."
         '
@@ -1410,7 +1410,7 @@ Partial Class hauptklasse
         Me.lbl_dezimaltrennzeichen.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_dezimaltrennzeichen.Location = New System.Drawing.Point(437, 408)
         Me.lbl_dezimaltrennzeichen.Name = "lbl_dezimaltrennzeichen"
-        Me.lbl_dezimaltrennzeichen.Size = New System.Drawing.Size(143, am_anfahrpunkt1)
+        Me.lbl_dezimaltrennzeichen.Size = New System.Drawing.Size(143, 22)
         Me.lbl_dezimaltrennzeichen.TabIndex = 426
         Me.lbl_dezimaltrennzeichen.Text = "Dezimaltrennzeichen:"
         Me.lbl_dezimaltrennzeichen.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1420,7 +1420,7 @@ Partial Class hauptklasse
         Me.edt_vorschubbefehl.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_vorschubbefehl.Location = New System.Drawing.Point(584, 192)
         Me.edt_vorschubbefehl.Name = "edt_vorschubbefehl"
-        Me.edt_vorschubbefehl.Size = New System.Drawing.Size(40, am_startpunkt)
+        Me.edt_vorschubbefehl.Size = New System.Drawing.Size(40, 21)
         Me.edt_vorschubbefehl.TabIndex = 424
         Me.edt_vorschubbefehl.Text = "F"
         '
@@ -1429,7 +1429,7 @@ Partial Class hauptklasse
         Me.edt_bewegungsbefehl.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_bewegungsbefehl.Location = New System.Drawing.Point(584, 272)
         Me.edt_bewegungsbefehl.Name = "edt_bewegungsbefehl"
-        Me.edt_bewegungsbefehl.Size = New System.Drawing.Size(40, am_startpunkt)
+        Me.edt_bewegungsbefehl.Size = New System.Drawing.Size(40, 21)
         Me.edt_bewegungsbefehl.TabIndex = 422
         Me.edt_bewegungsbefehl.Text = "G01"
         '
@@ -1438,7 +1438,7 @@ Partial Class hauptklasse
         Me.lbl_bewegungsbefehl.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_bewegungsbefehl.Location = New System.Drawing.Point(437, 272)
         Me.lbl_bewegungsbefehl.Name = "lbl_bewegungsbefehl"
-        Me.lbl_bewegungsbefehl.Size = New System.Drawing.Size(143, am_anfahrpunkt1)
+        Me.lbl_bewegungsbefehl.Size = New System.Drawing.Size(143, 22)
         Me.lbl_bewegungsbefehl.TabIndex = 421
         Me.lbl_bewegungsbefehl.Text = "Fräsen:"
         Me.lbl_bewegungsbefehl.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1449,7 +1449,7 @@ Partial Class hauptklasse
         Me.chk_zumdrehen.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chk_zumdrehen.Location = New System.Drawing.Point(628, 163)
         Me.chk_zumdrehen.Name = "chk_zumdrehen"
-        Me.chk_zumdrehen.Size = New System.Drawing.Size(85, am_zielpunkt_verschieben)
+        Me.chk_zumdrehen.Size = New System.Drawing.Size(85, 19)
         Me.chk_zumdrehen.TabIndex = 420
         Me.chk_zumdrehen.Text = "Umdrehen"
         Me.chk_zumdrehen.UseVisualStyleBackColor = True
@@ -1460,7 +1460,7 @@ Partial Class hauptklasse
         Me.chk_yumdrehen.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chk_yumdrehen.Location = New System.Drawing.Point(628, 139)
         Me.chk_yumdrehen.Name = "chk_yumdrehen"
-        Me.chk_yumdrehen.Size = New System.Drawing.Size(85, am_zielpunkt_verschieben)
+        Me.chk_yumdrehen.Size = New System.Drawing.Size(85, 19)
         Me.chk_yumdrehen.TabIndex = 419
         Me.chk_yumdrehen.Text = "Umdrehen"
         Me.chk_yumdrehen.UseVisualStyleBackColor = True
@@ -1471,7 +1471,7 @@ Partial Class hauptklasse
         Me.chk_xumdrehen.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chk_xumdrehen.Location = New System.Drawing.Point(628, 114)
         Me.chk_xumdrehen.Name = "chk_xumdrehen"
-        Me.chk_xumdrehen.Size = New System.Drawing.Size(85, am_zielpunkt_verschieben)
+        Me.chk_xumdrehen.Size = New System.Drawing.Size(85, 19)
         Me.chk_xumdrehen.TabIndex = 418
         Me.chk_xumdrehen.Text = "Umdrehen"
         Me.chk_xumdrehen.UseVisualStyleBackColor = True
@@ -1481,7 +1481,7 @@ Partial Class hauptklasse
         Me.edt_zachse.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_zachse.Location = New System.Drawing.Point(584, 160)
         Me.edt_zachse.Name = "edt_zachse"
-        Me.edt_zachse.Size = New System.Drawing.Size(40, am_startpunkt)
+        Me.edt_zachse.Size = New System.Drawing.Size(40, 21)
         Me.edt_zachse.TabIndex = 417
         Me.edt_zachse.Text = "Z"
         '
@@ -1490,7 +1490,7 @@ Partial Class hauptklasse
         Me.edt_yachse.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_yachse.Location = New System.Drawing.Point(584, 136)
         Me.edt_yachse.Name = "edt_yachse"
-        Me.edt_yachse.Size = New System.Drawing.Size(40, am_startpunkt)
+        Me.edt_yachse.Size = New System.Drawing.Size(40, 21)
         Me.edt_yachse.TabIndex = 416
         Me.edt_yachse.Text = "Y"
         '
@@ -1499,7 +1499,7 @@ Partial Class hauptklasse
         Me.lbl_achseobenunten.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_achseobenunten.Location = New System.Drawing.Point(437, 160)
         Me.lbl_achseobenunten.Name = "lbl_achseobenunten"
-        Me.lbl_achseobenunten.Size = New System.Drawing.Size(143, am_anfahrpunkt1)
+        Me.lbl_achseobenunten.Size = New System.Drawing.Size(143, 22)
         Me.lbl_achseobenunten.TabIndex = 415
         Me.lbl_achseobenunten.Text = "Achse Hoch / Runter:"
         Me.lbl_achseobenunten.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1509,7 +1509,7 @@ Partial Class hauptklasse
         Me.lbl_achsehintenvorne.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_achsehintenvorne.Location = New System.Drawing.Point(437, 136)
         Me.lbl_achsehintenvorne.Name = "lbl_achsehintenvorne"
-        Me.lbl_achsehintenvorne.Size = New System.Drawing.Size(143, am_anfahrpunkt1)
+        Me.lbl_achsehintenvorne.Size = New System.Drawing.Size(143, 22)
         Me.lbl_achsehintenvorne.TabIndex = 414
         Me.lbl_achsehintenvorne.Text = "Achse Vor / Zurück:"
         Me.lbl_achsehintenvorne.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1519,7 +1519,7 @@ Partial Class hauptklasse
         Me.lbl_achselinksrechts.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_achselinksrechts.Location = New System.Drawing.Point(437, 115)
         Me.lbl_achselinksrechts.Name = "lbl_achselinksrechts"
-        Me.lbl_achselinksrechts.Size = New System.Drawing.Size(143, am_anfahrpunkt1)
+        Me.lbl_achselinksrechts.Size = New System.Drawing.Size(143, 22)
         Me.lbl_achselinksrechts.TabIndex = 413
         Me.lbl_achselinksrechts.Text = "Achse Links / Rechts:"
         Me.lbl_achselinksrechts.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1529,7 +1529,7 @@ Partial Class hauptklasse
         Me.edt_xachse.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_xachse.Location = New System.Drawing.Point(584, 112)
         Me.edt_xachse.Name = "edt_xachse"
-        Me.edt_xachse.Size = New System.Drawing.Size(40, am_startpunkt)
+        Me.edt_xachse.Size = New System.Drawing.Size(40, 21)
         Me.edt_xachse.TabIndex = 412
         Me.edt_xachse.Text = "X"
         '
@@ -1538,7 +1538,7 @@ Partial Class hauptklasse
         Me.lbl_dateiendung.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbl_dateiendung.Location = New System.Drawing.Point(437, 440)
         Me.lbl_dateiendung.Name = "lbl_dateiendung"
-        Me.lbl_dateiendung.Size = New System.Drawing.Size(143, am_anfahrpunkt1)
+        Me.lbl_dateiendung.Size = New System.Drawing.Size(143, 22)
         Me.lbl_dateiendung.TabIndex = 410
         Me.lbl_dateiendung.Text = "Dateiendung:"
         Me.lbl_dateiendung.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1548,7 +1548,7 @@ Partial Class hauptklasse
         Me.edt_dateiendung.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.edt_dateiendung.Location = New System.Drawing.Point(584, 440)
         Me.edt_dateiendung.Name = "edt_dateiendung"
-        Me.edt_dateiendung.Size = New System.Drawing.Size(40, am_startpunkt)
+        Me.edt_dateiendung.Size = New System.Drawing.Size(40, 21)
         Me.edt_dateiendung.TabIndex = 409
         Me.edt_dateiendung.Text = "nc"
         '
@@ -1570,7 +1570,7 @@ Partial Class hauptklasse
         Me.chk_programmende.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chk_programmende.Location = New System.Drawing.Point(8, 194)
         Me.chk_programmende.Name = "chk_programmende"
-        Me.chk_programmende.Size = New System.Drawing.Size(118, am_zielpunkt_verschieben)
+        Me.chk_programmende.Size = New System.Drawing.Size(118, 19)
         Me.chk_programmende.TabIndex = 303
         Me.chk_programmende.Text = "Programmende:"
         Me.chk_programmende.UseVisualStyleBackColor = True
@@ -1583,7 +1583,7 @@ Partial Class hauptklasse
         Me.chk_programmstart.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chk_programmstart.Location = New System.Drawing.Point(7, 61)
         Me.chk_programmstart.Name = "chk_programmstart"
-        Me.chk_programmstart.Size = New System.Drawing.Size(117, am_zielpunkt_verschieben)
+        Me.chk_programmstart.Size = New System.Drawing.Size(117, 19)
         Me.chk_programmstart.TabIndex = 301
         Me.chk_programmstart.Text = "Programmstart:"
         Me.chk_programmstart.UseVisualStyleBackColor = True
@@ -1640,13 +1640,13 @@ Partial Class hauptklasse
         'TestToolStripMenuItem
         '
         Me.TestToolStripMenuItem.Name = "TestToolStripMenuItem"
-        Me.TestToolStripMenuItem.Size = New System.Drawing.Size(99, am_anfahrpunkt1)
+        Me.TestToolStripMenuItem.Size = New System.Drawing.Size(99, 22)
         Me.TestToolStripMenuItem.Text = "Test"
         '
         'Test2ToolStripMenuItem
         '
         Me.Test2ToolStripMenuItem.Name = "Test2ToolStripMenuItem"
-        Me.Test2ToolStripMenuItem.Size = New System.Drawing.Size(99, am_anfahrpunkt1)
+        Me.Test2ToolStripMenuItem.Size = New System.Drawing.Size(99, 22)
         Me.Test2ToolStripMenuItem.Text = "test2"
         '
         'dlg_open_einstellungen

@@ -13,9 +13,9 @@ Partial Public Class hauptklasse
         Dim minx, miny, minz As Single
         Dim maxx, maxy, maxz As Single
         Dim rmatrix(2, 2) As Single
-        minx = 100000000
-        miny = 100000000
-        minz = 100000000
+        minx = c_max
+        miny = c_max
+        minz = c_max
         maxx = c_min
         maxy = c_min
         maxz = c_min
@@ -125,11 +125,11 @@ Partial Public Class hauptklasse
 
     Private Sub mnu_löschen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_löschen.Click
         fräsobjekte.delete_selected()
-        arbeitsmodusstarten(1)
+        arbeitsmodusstarten(am_selektieren)
     End Sub
 
     Private Sub mnu_skalieren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_ssd.Click
-        arbeitsmodusstarten(16)
+        arbeitsmodusstarten(am_objektbearbeiten)
     End Sub
 
     Private Sub mnu_verschieben_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_verschieben.Click
@@ -146,10 +146,10 @@ Partial Public Class hauptklasse
         fräsobjekte.deselect_all()
         For t = 0 To fräsobjekte.konturenzeiger - 1
             ' Every contour gets the same large order value before the user clicks a new order.
-            fräsobjekte.konturen(t).reihenfolge = 100000000
+            fräsobjekte.konturen(t).reihenfolge = c_automatik
         Next
         arbeitsmodusstarten(am_reihenfolgeändern)
-        reihenfolge = am_räuminsel
+        reihenfolge = 10
     End Sub
 
     Private Sub mnu_fräsreihenfolgeanzeigen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_fräsreihenfolgeanzeigen.Click
@@ -164,7 +164,7 @@ Partial Public Class hauptklasse
     Private Sub btn_zeige_werkzeugverwendung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_zeige_werkzeugverwendung.Click
         Dim t As Integer
 
-        arbeitsmodusstarten(1)
+        arbeitsmodusstarten(am_selektieren)
         For t = 0 To fräsobjekte.konturenzeiger - 1
             ' Matching is by tool name, so the link between a contour and its tool is only that
             ' string.
@@ -177,7 +177,7 @@ Partial Public Class hauptklasse
     Private Sub btn_werkzeug_delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_werkzeug_delete.Click
         Dim t As Integer
 
-        arbeitsmodusstarten(1)
+        arbeitsmodusstarten(am_selektieren)
         ' At least one tool always remains, and a tool still assigned to a contour is not deleted.
         If werkzeuglistenzeiger > 1 Then
             If Not werkzeugbenutzt(werkzeugliste(aktuelleswerkzeug).name) Then
@@ -192,7 +192,7 @@ Partial Public Class hauptklasse
                 ' point past the end or at a different tool.
                 selectwerkzeug(0)
             Else
-                hinweis(am_reihenfolgeändern)
+                hinweis(15)
             End If
         Else
             hinweis(16)
@@ -200,13 +200,13 @@ Partial Public Class hauptklasse
     End Sub
 
     Private Sub btn_werkzeug_add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_werkzeug_add.Click
-        arbeitsmodusstarten(0)
+        arbeitsmodusstarten(am_none)
         dialog_werkzeugliste.aktion = "new"
         dialog_werkzeugliste.ShowDialog()
     End Sub
 
     Private Sub btn_werkzeug_edit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_werkzeug_edit.Click
-        arbeitsmodusstarten(0)
+        arbeitsmodusstarten(am_none)
         dialog_werkzeugliste.aktion = "edit"
         dialog_werkzeugliste.edt_nummer.Text = werkzeugliste(aktuelleswerkzeug).nummer
         dialog_werkzeugliste.edt_name.Text = werkzeugliste(aktuelleswerkzeug).name
@@ -241,23 +241,23 @@ Partial Public Class hauptklasse
     End Sub
 
     Private Sub btn_selektieren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_selektieren.Click
-        arbeitsmodusstarten(1)
+        arbeitsmodusstarten(am_selektieren)
     End Sub
 
     Private Sub btn_teil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_teil.Click
-        arbeitsmodusstarten(2)
+        arbeitsmodusstarten(am_teil)
     End Sub
 
     Private Sub btn_loch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_loch.Click
-        arbeitsmodusstarten(3)
+        arbeitsmodusstarten(am_loch)
     End Sub
 
     Private Sub btn_gravur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_gravur.Click
-        arbeitsmodusstarten(4)
+        arbeitsmodusstarten(am_gravur)
     End Sub
 
     Private Sub btn_bohrung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_bohrung.Click
-        arbeitsmodusstarten(5)
+        arbeitsmodusstarten(am_bohrung)
     End Sub
 
     Private Sub btn_text_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_text.Click
@@ -265,7 +265,7 @@ Partial Public Class hauptklasse
     End Sub
 
     Private Sub btn_nullpunkt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_nullpunkt.Click
-        arbeitsmodusstarten(8)
+        arbeitsmodusstarten(am_nullpunkt)
     End Sub
 
     Private Sub btn_vorschau_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_vorschau.Click
@@ -275,10 +275,10 @@ Partial Public Class hauptklasse
     End Sub
 
     Private Sub btn_automatisch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_automatisch.Click
-        konturerzeugungsmodus = 1
+        konturerzeugungsmodus = kem_auto
         show_konturmodusbuttons()
 
-        punktsetzmodus = 0
+        punktsetzmodus = psm_none
         hide_punktmodusbuttons()
 
         fräsobjekte.deselect_all()
@@ -290,11 +290,11 @@ Partial Public Class hauptklasse
     End Sub
 
     Private Sub btn_halbautomatisch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_halbautomatisch.Click
-        konturerzeugungsmodus = 2
+        konturerzeugungsmodus = kem_halbauto
         show_konturmodusbuttons()
 
 
-        punktsetzmodus = 0
+        punktsetzmodus = psm_none
         hide_punktmodusbuttons()
 
 
@@ -307,12 +307,12 @@ Partial Public Class hauptklasse
     End Sub
 
     Private Sub btn_punktweise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_punktweise.Click
-        konturerzeugungsmodus = 3
+        konturerzeugungsmodus = kem_punktweise
 
         show_konturmodusbuttons()
 
 
-        punktsetzmodus = 1
+        punktsetzmodus = psm_punkt
         show_punktmodusbuttons()
 
         halbautomatikverzweigungenzeiger = 0
@@ -322,14 +322,14 @@ Partial Public Class hauptklasse
     End Sub
 
     Private Sub btn_auf_punkt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_auf_punkt.Click
-        punktsetzmodus = 1
+        punktsetzmodus = psm_punkt
         show_punktmodusbuttons()
 
         Me.Refresh()
     End Sub
 
     Private Sub btn_auf_raster_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_auf_raster.Click
-        punktsetzmodus = 2
+        punktsetzmodus = psm_raster
         show_punktmodusbuttons()
 
 
@@ -337,7 +337,7 @@ Partial Public Class hauptklasse
     End Sub
 
     Private Sub btn_frei_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_frei.Click
-        punktsetzmodus = 3
+        punktsetzmodus = psm_frei
         show_punktmodusbuttons()
 
         Me.Refresh()
@@ -349,9 +349,9 @@ Partial Public Class hauptklasse
         maus_auswahlbereich.p1.y = screen2y(e.Y)
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            If konturerzeugungsmodus = 3 And (arbeitsmodus = 2 Or _
-                                              arbeitsmodus = 3 Or _
-                                              arbeitsmodus = 4) Then
+            If konturerzeugungsmodus = kem_punktweise And (arbeitsmodus = am_teil Or _
+                                              arbeitsmodus = am_loch Or _
+                                              arbeitsmodus = am_gravur) Then
                 ' The True third argument marks a point set on button down; points added while
                 ' dragging pass False.
                 fräsobjekte.addkonturpunkt(maus_auswahlbereich.p1, False, True)
@@ -383,13 +383,13 @@ Partial Public Class hauptklasse
                 maus_auswahlbereich.p1 = maus_auswahlbereich.p2
                 Me.Refresh()
             Else
-                If konturerzeugungsmodus = 3 And (arbeitsmodus = 2 Or _
-                                                  arbeitsmodus = 3 Or _
-                                                  arbeitsmodus = 4) Then
+                If konturerzeugungsmodus = kem_punktweise And (arbeitsmodus = am_teil Or _
+                                                  arbeitsmodus = am_loch Or _
+                                                  arbeitsmodus = am_gravur) Then
                     fräsobjekte.addkonturpunkt(maus_auswahlbereich.p2, False, False)
                 End If
 
-                If arbeitsmodus = 1 Then
+                If arbeitsmodus = am_selektieren Then
                     fräsobjekte.select_area(maus_auswahlbereich)
                 End If
                 Me.Refresh()
@@ -422,7 +422,7 @@ Partial Public Class hauptklasse
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Select Case arbeitsmodus
-                Case 1
+                Case am_selektieren
                     If Not maus_bereichausgewählt() Then
                         ' A Shift-click adds to the selection instead of replacing it.
                         If (Control.ModifierKeys And Keys.Shift) = 0 Then
@@ -433,76 +433,76 @@ Partial Public Class hauptklasse
                         fräsobjekte.select_nearest(maus_auswahlbereich.p1, c_klicktoleranz / zoom)
                     End If
                     show_konturinfos()
-                Case 2
-                    konturtyp = 1
+                Case am_teil
+                    konturtyp = kt_teil
                     If Not maus_bereichausgewählt() Then
-                        If konturerzeugungsmodus = 1 Then fräsobjekte.erzeuge_geschlossene_objektkonturkette(dxf.get_nearest_line(maus_auswahlbereich.p1).kontur, False)
-                        If konturerzeugungsmodus = 2 Then fräsobjekte.erzeuge_geschlossene_objektkonturkette_halbautomatisch(maus_auswahlbereich.p1)
+                        If konturerzeugungsmodus = kem_auto Then fräsobjekte.erzeuge_geschlossene_objektkonturkette(dxf.get_nearest_line(maus_auswahlbereich.p1).kontur, False)
+                        If konturerzeugungsmodus = kem_halbauto Then fräsobjekte.erzeuge_geschlossene_objektkonturkette_halbautomatisch(maus_auswahlbereich.p1)
                     End If
-                Case 3
-                    konturtyp = 2
+                Case am_loch
+                    konturtyp = kt_loch
                     If Not maus_bereichausgewählt() Then
-                        If konturerzeugungsmodus = 1 Then fräsobjekte.erzeuge_geschlossene_objektkonturkette(dxf.get_nearest_line(maus_auswahlbereich.p1).kontur, False)
-                        If konturerzeugungsmodus = 2 Then fräsobjekte.erzeuge_geschlossene_objektkonturkette_halbautomatisch(maus_auswahlbereich.p1)
+                        If konturerzeugungsmodus = kem_auto Then fräsobjekte.erzeuge_geschlossene_objektkonturkette(dxf.get_nearest_line(maus_auswahlbereich.p1).kontur, False)
+                        If konturerzeugungsmodus = kem_halbauto Then fräsobjekte.erzeuge_geschlossene_objektkonturkette_halbautomatisch(maus_auswahlbereich.p1)
                     End If
-                Case 4
-                    konturtyp = 3
+                Case am_gravur
+                    konturtyp = kt_gravur
                     If Not maus_bereichausgewählt() Then
-                        If konturerzeugungsmodus = 1 Then fräsobjekte.erzeuge_geschlossene_objektkonturkette(dxf.get_nearest_line(maus_auswahlbereich.p1).kontur, False)
-                        If konturerzeugungsmodus = 2 Then fräsobjekte.erzeuge_geschlossene_objektkonturkette_halbautomatisch(maus_auswahlbereich.p1)
+                        If konturerzeugungsmodus = kem_auto Then fräsobjekte.erzeuge_geschlossene_objektkonturkette(dxf.get_nearest_line(maus_auswahlbereich.p1).kontur, False)
+                        If konturerzeugungsmodus = kem_halbauto Then fräsobjekte.erzeuge_geschlossene_objektkonturkette_halbautomatisch(maus_auswahlbereich.p1)
                     End If
-                Case 5
+                Case am_bohrung
                     bohrung(maus_auswahlbereich.p1)
-                Case 12
+                Case am_text
                     basispunkt = punkt_entsprechend_punktsetzoption(maus_auswahlbereich.p1)
                     dialog_text.textausgeben()
-                Case 8
+                Case am_nullpunkt
                     nullpunkt = punkt_entsprechend_punktsetzoption(maus_auswahlbereich.p1)
-                Case 9
+                Case am_anbinden
                     fräsobjekte.konturen(fräsobjekte.get_selected()).addunterbrechung(maus_auswahlbereich.p1)
-                Case 21
+                Case am_startpunkt
                     ' Clearing the breaks first leaves the clicked point as the only one, and it
                     ' is then flagged as the start point.
                     fräsobjekte.konturen(fräsobjekte.get_selected()).unterbrechungszeiger = 0
                     fräsobjekte.konturen(fräsobjekte.get_selected()).addunterbrechung(maus_auswahlbereich.p1)
                     fräsobjekte.konturen(fräsobjekte.get_selected()).has_startpunkt = True
-                Case 22
+                Case am_anfahrpunkt1
                     fräsobjekte.konturen(fräsobjekte.get_selected()).unterbrechungszeiger = 0
                     fräsobjekte.konturen(fräsobjekte.get_selected()).addunterbrechung(maus_auswahlbereich.p1)
                     fräsobjekte.konturen(fräsobjekte.get_selected()).has_startpunkt = True
                     arbeitsmodusstarten(am_anfahrpunkt2)
-                Case 23
+                Case am_anfahrpunkt2
                     fräsobjekte.konturen(fräsobjekte.get_selected()).anfahrpunkt = maus_auswahlbereich.p1
                     fräsobjekte.konturen(fräsobjekte.get_selected()).has_anfahrpunkt = True
                     ' An approach point and a start point exclude each other here: setting the
                     ' approach point clears has_startpunkt.
                     fräsobjekte.konturen(fräsobjekte.get_selected()).has_startpunkt = False
                     Hinweislabel.Visible = False
-                    arbeitsmodusstarten(1)
-                Case 10
+                    arbeitsmodusstarten(am_selektieren)
+                Case am_räuminsel
                     ' The search radius 5 is not divided by zoom, so it stays in drawing units at
                     ' every zoom level.
                     fräsobjekte.add_räumausschluss(räumbasisobjekt, fräsobjekte.get_nearest(maus_auswahlbereich.p1, 5).nearestkontur)
-                Case 11
+                Case am_eckenfreifräsen
                     If Not maus_bereichausgewählt() Then
                         Dim t As Integer
                         For t = 0 To fräsobjekte.konturenzeiger - 1
                             If fräsobjekte.konturen(t).selected Then fräsobjekte.konturen(t).addfreifräsecke(maus_auswahlbereich.p1)
                         Next
                     End If
-                Case 15
+                Case am_reihenfolgeändern
                     If Not maus_bereichausgewählt() Then
                         fräsobjekte.reihenfolgefestlegen(maus_auswahlbereich.p1)
                     End If
 
-                Case 16
+                Case am_objektbearbeiten
                     basispunkt = punkt_entsprechend_punktsetzoption(maus_auswahlbereich.p1)
                     dialog_objektmodifizieren.objekt_transformation()
 
-                Case 18
+                Case am_basispunkt_verschieben
                     basispunkt = punkt_entsprechend_punktsetzoption(maus_auswahlbereich.p1)
                     dialog_verschieben.verschieben()
-                Case 19
+                Case am_zielpunkt_verschieben
                     zielpunkt = punkt_entsprechend_punktsetzoption(maus_auswahlbereich.p1)
                     dialog_verschieben.verschieben()
                 Case Else
@@ -553,7 +553,7 @@ Partial Public Class hauptklasse
                 ' the text instead of removing contours.
                 If Anzeige.Focused Then
                     fräsobjekte.delete_selected()
-                    arbeitsmodusstarten(1)
+                    arbeitsmodusstarten(am_selektieren)
                 End If
             Case Keys.Enter
                 ' A temporary contour is stored only when it has at least two points.
@@ -562,7 +562,7 @@ Partial Public Class hauptklasse
                     Me.Refresh()
                 End If
             Case Keys.Escape
-                arbeitsmodusstarten(1)
+                arbeitsmodusstarten(am_selektieren)
         End Select
         ' These letter shortcuts apply only while the view has focus, so typing T, S, R or A into
         ' a field does not jump to another field.
@@ -585,7 +585,7 @@ Partial Public Class hauptklasse
 
                 Case Keys.R
                     If edt_reihenfolge.Visible Then
-                        If edt_reihenfolge.Text = "Auto" Then edt_reihenfolge.Text = fräsobjekte.maxreihenfolge + am_räuminsel
+                        If edt_reihenfolge.Text = "Auto" Then edt_reihenfolge.Text = fräsobjekte.maxreihenfolge + 10
                         edt_reihenfolge.SelectAll()
                         edt_reihenfolge.Focus()
                     End If
@@ -642,8 +642,8 @@ Partial Public Class hauptklasse
                 If fräsobjekte.konturen(t).selected Then
                     ' 100000000 is the fallback for text that does not parse, such as "Auto". Such
                     ' contours keep that value, and standardtiefe keeps the last valid depth.
-                    fräsobjekte.konturen(t).tiefe = string_2_single(edt_tiefe.Text, 100000000.0F)
-                    If fräsobjekte.konturen(t).tiefe <> 100000000.0F Then standardtiefe = fräsobjekte.konturen(t).tiefe
+                    fräsobjekte.konturen(t).tiefe = string_2_single(edt_tiefe.Text, c_automatik)
+                    If fräsobjekte.konturen(t).tiefe <> c_automatik Then standardtiefe = fräsobjekte.konturen(t).tiefe
                     fräsobjekte.räumausschlussobjekteaktualisieren(t)
                 End If
             Next
@@ -662,8 +662,8 @@ Partial Public Class hauptklasse
                 If fräsobjekte.konturen(t).selected Then
                     ' Same rule as the depth field: 100000000 marks text that does not parse and
                     ' leaves standardstarttiefe unchanged.
-                    fräsobjekte.konturen(t).starttiefe = string_2_single(edt_starttiefe.Text, 100000000.0F)
-                    If fräsobjekte.konturen(t).starttiefe <> 100000000.0F Then standardstarttiefe = fräsobjekte.konturen(t).starttiefe
+                    fräsobjekte.konturen(t).starttiefe = string_2_single(edt_starttiefe.Text, c_automatik)
+                    If fräsobjekte.konturen(t).starttiefe <> c_automatik Then standardstarttiefe = fräsobjekte.konturen(t).starttiefe
                     fräsobjekte.räumausschlussobjekteaktualisieren(t)
                 End If
             Next

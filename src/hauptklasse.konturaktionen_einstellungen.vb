@@ -57,10 +57,10 @@ Partial Public Class hauptklasse
 #Region "Reihenfolge"
     Private Sub edt_reihenfolge_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles edt_reihenfolge.Click
         If edt_reihenfolge.Text = "Auto" Then
-            ' Replaces "Auto" with a concrete order of maxreihenfolge + am_räuminsel, e.g. 5 + 10
+            ' Replaces "Auto" with a concrete order of maxreihenfolge + 10, e.g. 5 + 10
             ' gives "15". Setting Text raises TextChanged, which applies it to the selected
             ' contours.
-            edt_reihenfolge.Text = fräsobjekte.maxreihenfolge + am_räuminsel
+            edt_reihenfolge.Text = fräsobjekte.maxreihenfolge + 10
         End If
         edt_reihenfolge.SelectAll()
     End Sub
@@ -90,7 +90,7 @@ Partial Public Class hauptklasse
                 fräsobjekte.konturen(i).unterbrechungslänge = string_2_single(edt_unterbrechungslänge.Text, 1)
                 ' A length of exactly 100000000 is applied to the contour but not taken as the new
                 ' default tab length.
-                If fräsobjekte.konturen(i).unterbrechungslänge <> 100000000.0F Then
+                If fräsobjekte.konturen(i).unterbrechungslänge <> c_automatik Then
                     standardunterbrechungslänge = fräsobjekte.konturen(i).unterbrechungslänge
                 End If
                 ' Exclusion objects depend on the contour's values, so they are rebuilt after
@@ -150,22 +150,22 @@ Partial Public Class hauptklasse
 
     Private Sub btn_links_Click(sender As Object, e As EventArgs) Handles btn_links.Click
         ' offsetrichtung: 1 = left, 0 = none, -1 = right.
-        offsetrichtung = 1
+        offsetrichtung = otyp_links
         show_offsettypbuttons()
     End Sub
     Private Sub btn_ohne_Click(sender As Object, e As EventArgs) Handles btn_ohne.Click
-        offsetrichtung = 0
+        offsetrichtung = otyp_ohne
         show_offsettypbuttons()
     End Sub
     Private Sub btn_rechts_Click(sender As Object, e As EventArgs) Handles btn_rechts.Click
-        offsetrichtung = -1
+        offsetrichtung = otyp_rechts
         show_offsettypbuttons()
     End Sub
 
     Private Sub btn_zauberstab_Click(sender As Object, e As EventArgs) Handles btn_zauberstab.Click
         Dim i As Integer
         Dim j As Integer
-        konturtyp = 1
+        konturtyp = kt_teil
         ' Clears all used flags so every line can start a chain again. Lines already marked used
         ' are skipped as starting points.
         dxf.unuse_all()
@@ -184,7 +184,7 @@ Partial Public Class hauptklasse
                     If fräsobjekte.konturen(j).is_punkt_in_kontur(convert2linie(fräsobjekte.konturen(i).originalpunkte(0), convert2point(1000000, fräsobjekte.konturen(i).originalpunkte(0).y))) Then
                         ' One enclosing contour is enough; Exit For stops further tests. A contour
                         ' nested twice is still set to typ 2 and reversed only once.
-                        fräsobjekte.konturen(i).typ = 2
+                        fräsobjekte.konturen(i).typ = kt_loch
                         fräsobjekte.konturen(i).richtungumdrehen()
                         Exit For
                     End If
@@ -192,7 +192,7 @@ Partial Public Class hauptklasse
             Next
         Next
         allesneuberechnen()
-        arbeitsmodusstarten(1)
+        arbeitsmodusstarten(am_selektieren)
         Me.Refresh()
     End Sub
 
@@ -207,7 +207,7 @@ Partial Public Class hauptklasse
             fräsobjekte.konturen(fräsobjekte.get_selected).neuberechnen()
             Me.Refresh()
         End If
-        arbeitsmodusstarten(9)
+        arbeitsmodusstarten(am_anbinden)
 
     End Sub
 

@@ -8,11 +8,11 @@ Partial Public Class hauptklasse
     Public Const am_reihenfolgezeigen As Integer = 14
     Public Const am_reihenfolgeändern As Integer = 15
 
-    Public Shared arbeitsmodus As Integer = 0
-    Public Shared offsetrichtung As Integer = 0
-    Public Shared konturerzeugungsmodus As Integer = 1
-    Public Shared punktsetzmodus As Integer = 1
-    Public Shared konturtyp As Integer = 0
+    Public Shared arbeitsmodus As Integer = am_none
+    Public Shared offsetrichtung As Integer = otyp_ohne
+    Public Shared konturerzeugungsmodus As Integer = kem_auto
+    Public Shared punktsetzmodus As Integer = psm_punkt
+    Public Shared konturtyp As Integer = kt_none
     Public Shared simrotated As Boolean = False
     Public Shared offsetpräzisionsmoduserzwingen As Boolean = False
     Public Shared standardunterbrechungslänge As Single = 1
@@ -38,7 +38,7 @@ Partial Public Class hauptklasse
     Public Shared fräsobjekte As class_fräsobjekte = New class_fräsobjekte
     Public Shared Function single_2_string(ByVal s As Single) As String
         ' 10^8 is the value shown as "Auto"; everything else gets two decimals.
-        If s = 10 ^ 8 Then
+        If s = c_automatik Then
             single_2_string = "Auto"
         Else
             single_2_string = Format(s, "0.00")
@@ -166,7 +166,7 @@ Partial Public Class hauptklasse
 
         End Select
         ' Runs after every branch, including an unknown file type or a failed read.
-        Call arbeitsmodusstarten(1)
+        Call arbeitsmodusstarten(am_selektieren)
     End Sub
     Public Sub dateiöffnen(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_dateiöffnen.Click
         If dlg_dateiöffnen.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -305,7 +305,7 @@ Partial Public Class hauptklasse
         Call einstellungen_öffnen(datenverzeichnis & "\einstellungen.dat")
         init_nc_einstellungen()
         schrift.schriftladen()
-        Call arbeitsmodusstarten(0)
+        Call arbeitsmodusstarten(am_none)
 
         check_erstaufruf()
         ' The file from the command line opens last, after tools, settings and font are loaded.
@@ -336,7 +336,7 @@ Partial Public Class hauptklasse
             projektdatei_speichern(dlg_projektspeichern.FileName)
         End If
         ' Restarts mode 1 even when the dialog is cancelled.
-        Call arbeitsmodusstarten(1)
+        Call arbeitsmodusstarten(am_selektieren)
     End Sub
     Public Sub raster_x_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Refresh()
@@ -384,13 +384,13 @@ Partial Public Class hauptklasse
         punkt_entsprechend_punktsetzoption = punkt
 
         Select Case punktsetzmodus
-            Case 1
+            Case psm_punkt
                 ' Splits the contour under the nearest line first, so the snap can land on the new
                 ' split points.
                 objektnummer = dxf.get_nearest_line(punkt).kontur
                 dxf.split(objektnummer)
                 punkt_entsprechend_punktsetzoption = dxf.get_nearest_point(punkt)
-            Case 2
+            Case psm_raster
                 ' Skipping a zero or negative grid avoids dividing by zero. The point is then
                 ' returned unchanged, as it is for any mode other than 1 or 2.
                 If rasterx > 0 And rastery > 0 Then

@@ -223,8 +223,8 @@ Module modul_nc
         g_code_last_x = -1000
         g_code_last_y = -1000
         g_code_last_z = -1000
-        g_code_last_feed = -100000000
-        g_code_last_drehzahl = -100000000
+        g_code_last_feed = hauptklasse.c_min
+        g_code_last_drehzahl = hauptklasse.c_min
         g_code_last_tool = ""
 
         xstring = " " & My.Forms.hauptklasse.edt_xachse.Text
@@ -284,7 +284,7 @@ Module modul_nc
         Dim abstand, besterwert As Single
         Dim i As Integer
 
-        besterwert = 100000000
+        besterwert = hauptklasse.c_max
         ermittle_nächstes_Fräsobjekt.gefunden = False
         ermittle_nächstes_Fräsobjekt.kontur = -1
         ermittle_nächstes_Fräsobjekt.werkzeug = ""
@@ -298,19 +298,19 @@ Module modul_nc
             'abgearbeitete nicht beachten
             If Not abgearbeitet(i) Then
                 'auch Linien nur zulassen, wenn das auch das ist, nachdem gesucht wird:
-                If (p1_i_b_g And (hauptklasse.fräsobjekte.konturen(i).typ <> 1)) Or ((Not p1_i_b_g) And (hauptklasse.fräsobjekte.konturen(i).typ = 1)) Then
+                If (p1_i_b_g And (hauptklasse.fräsobjekte.konturen(i).typ <> hauptklasse.kt_teil)) Or ((Not p1_i_b_g) And (hauptklasse.fräsobjekte.konturen(i).typ = hauptklasse.kt_teil)) Then
 
 
                     ' A flag is cleared as soon as one contour passes its stage, so the first flag
                     ' still True names the stage no contour passed.
                     ermittle_nächstes_Fräsobjekt.teilesuchen = False
-                    If (hauptklasse.fräsobjekte.konturen(i).starttiefe = p2_starttiefe) Or (hauptklasse.fräsobjekte.konturen(i).starttiefe = 100000000) Then
+                    If (hauptklasse.fräsobjekte.konturen(i).starttiefe = p2_starttiefe) Or (hauptklasse.fräsobjekte.konturen(i).starttiefe = hauptklasse.c_automatik) Then
                         ermittle_nächstes_Fräsobjekt.starttiefesuchen = False
                         If (hauptklasse.fräsobjekte.konturen(i).werkzeug = p3_werkzeug) Or (p3_werkzeug = "") Then
                             ermittle_nächstes_Fräsobjekt.werkzeugsuchen = False
 
                             'Abstand errechnen
-                            If (hauptklasse.fräsobjekte.konturen(i).typ = 4) Then
+                            If (hauptklasse.fräsobjekte.konturen(i).typ = hauptklasse.kt_bohrung) Then
                                 ' Typ 4 contours are measured from their first original point; all
                                 ' others are measured from their offset contour.
                                 abstand = abstand_punkt_punkt(convert2point(hauptklasse.fräsobjekte.konturen(i).originalpunkte(0).x, hauptklasse.fräsobjekte.konturen(i).originalpunkte(0).y), convert2point(g_code_last_x, g_code_last_y))
@@ -416,7 +416,7 @@ Module modul_nc
                 ' Nothing is left at this depth, so the search moves to the smallest start depth
                 ' above the current one.
                 ElseIf .starttiefesuchen Then
-                    niedrigste_starttiefe = 100000000
+                    niedrigste_starttiefe = hauptklasse.c_max
                     For i = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
                         If (hauptklasse.fräsobjekte.konturen(i).starttiefe > aktuelletiefenwert) And hauptklasse.fräsobjekte.konturen(i).starttiefe < niedrigste_starttiefe Then niedrigste_starttiefe = hauptklasse.fräsobjekte.konturen(i).starttiefe
                     Next i

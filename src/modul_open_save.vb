@@ -188,13 +188,13 @@ Module modul_open_save
                         string_temp = dateireader.ReadString
                         Select Case string_temp
                             Case "aussenkontur"
-                                hauptklasse.fräsobjekte.konturen(i).typ = 1
+                                hauptklasse.fräsobjekte.konturen(i).typ = hauptklasse.kt_teil
                             Case "innenkontur"
-                                hauptklasse.fräsobjekte.konturen(i).typ = 2
+                                hauptklasse.fräsobjekte.konturen(i).typ = hauptklasse.kt_loch
                             Case "gravur"
-                                hauptklasse.fräsobjekte.konturen(i).typ = 3
+                                hauptklasse.fräsobjekte.konturen(i).typ = hauptklasse.kt_gravur
                             Case "bohrung"
-                                hauptklasse.fräsobjekte.konturen(i).typ = 4
+                                hauptklasse.fräsobjekte.konturen(i).typ = hauptklasse.kt_bohrung
                         End Select
                     Else
                         hauptklasse.fräsobjekte.konturen(i).typ = dateireader.ReadInt32
@@ -283,7 +283,7 @@ Module modul_open_save
                 stream.Close()
                 hauptklasse.allesneuberechnen()
                 hauptklasse.anzeige_skalieren()
-                hauptklasse.arbeitsmodus = 1
+                hauptklasse.arbeitsmodus = hauptklasse.am_selektieren
             Else
                 If versionsnummer > c_aktuelledateiversion_projektdatei Then
                     hinweis(1)
@@ -303,7 +303,7 @@ Module modul_open_save
         Dim stream As New System.IO.FileStream(dateiname, System.IO.FileMode.Create)
         Dim dateiwriter As New System.IO.BinaryWriter(stream)
 
-        dateiwriter.Write(1002)
+        dateiwriter.Write(c_aktuelledateiversion_werkzeugliste)
         dateiwriter.Write(werkzeuglistenzeiger)
         For i = 0 To werkzeuglistenzeiger - 1
             dateiwriter.Write(werkzeugliste(i).nummer)
@@ -338,7 +338,7 @@ Module modul_open_save
             Dim senkrechteintauchen As Boolean
             Dim drehzahl As Single
             versionsnummer = dateireader.ReadInt32
-            If versionsnummer = 1002 Then
+            If versionsnummer = c_aktuelledateiversion_werkzeugliste Then
                 werkzeuge = dateireader.ReadInt32
                 For i = 0 To werkzeuge - 1
                     neues_werkzeug = False

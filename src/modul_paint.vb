@@ -53,7 +53,7 @@ Module modul_paint
         ' A depth of exactly 100000000 gets a fixed colour. Every other depth is scaled against
         ' deepest_z_level: with deepest_z_level 10 and depth 5, t is 0.5, giving blue 150 and
         ' green 140, while depth 0 gives blue 50 and green 200.
-        If tiefe <> 100000000.0F Then
+        If tiefe <> hauptklasse.c_automatik Then
             t = tiefe / deepest_z_level
             red = 0
             ' Blue and green are Bytes, so t must keep them within 0 to 255, which means t from
@@ -141,7 +141,7 @@ Module modul_paint
                 e.Graphics.DrawLine(Pens.DimGray, x2screen(hauptklasse.dxf.linien(a).p1.x), y2screen(hauptklasse.dxf.linien(a).p1.y), _
                                     x2screen(hauptklasse.dxf.linien(a).p2.x), y2screen(hauptklasse.dxf.linien(a).p2.y))
             Next a
-            If hauptklasse.punktsetzmodus = 1 Then
+            If hauptklasse.punktsetzmodus = hauptklasse.psm_punkt Then
                 'Punktsetzmodus aktiv
                 For a = 0 To hauptklasse.dxf.linienzeiger - 1
                     ' Endpoint rings are drawn only on lines longer than 15 px on screen, so short
@@ -187,12 +187,12 @@ Module modul_paint
         ' Modes 12, 16, 17 and 18 show basispunkt as a blue cross. Modes 17, 18 and 19 add the red
         ' zielpunkt cross and a yellow arrow from basispunkt to zielpunkt. The zero-point cross is
         ' drawn last and lands on top.
-        If hauptklasse.arbeitsmodus = 12 Or hauptklasse.arbeitsmodus = 17 Or hauptklasse.arbeitsmodus = 16 Or hauptklasse.arbeitsmodus = 18 Then
+        If hauptklasse.arbeitsmodus = hauptklasse.am_text Or hauptklasse.arbeitsmodus = hauptklasse.am_verschieben Or hauptklasse.arbeitsmodus = hauptklasse.am_objektbearbeiten Or hauptklasse.arbeitsmodus = hauptklasse.am_basispunkt_verschieben Then
             Pointpen.Color = Color.FromArgb(128, 0, 0, 255)
             e.Graphics.DrawLine(Pointpen, x2screen(hauptklasse.basispunkt.x) - 20, y2screen(hauptklasse.basispunkt.y), x2screen(hauptklasse.basispunkt.x) + 20, y2screen(hauptklasse.basispunkt.y))
             e.Graphics.DrawLine(Pointpen, x2screen(hauptklasse.basispunkt.x), y2screen(hauptklasse.basispunkt.y) - 20, x2screen(hauptklasse.basispunkt.x), y2screen(hauptklasse.basispunkt.y) + 20)
         End If
-        If hauptklasse.arbeitsmodus = 17 Or hauptklasse.arbeitsmodus = 18 Or hauptklasse.arbeitsmodus = 19 Then
+        If hauptklasse.arbeitsmodus = hauptklasse.am_verschieben Or hauptklasse.arbeitsmodus = hauptklasse.am_basispunkt_verschieben Or hauptklasse.arbeitsmodus = hauptklasse.am_zielpunkt_verschieben Then
             'nur bei verschieben von punkten
             Pointpen.Color = Color.FromArgb(128, 255, 0, 0)
             e.Graphics.DrawLine(Pointpen, x2screen(hauptklasse.zielpunkt.x) - 20, y2screen(hauptklasse.zielpunkt.y), x2screen(hauptklasse.zielpunkt.x) + 20, y2screen(hauptklasse.zielpunkt.y))
@@ -368,7 +368,7 @@ Module modul_paint
         For a = 1 To hauptklasse.fräsobjekte.konturen(konturnummer).räumpunktzeiger - 1
             ' Segments ending at a point with z equal to -5 are skipped, so the path breaks there
             ' instead of drawing a connecting line.
-            If Not hauptklasse.fräsobjekte.konturen(konturnummer).räumpunkte(a).z = -5 Then
+            If Not hauptklasse.fräsobjekte.konturen(konturnummer).räumpunkte(a).z = hauptklasse.c_oben Then
                 e.Graphics.DrawLine(thickpen, x2screen(hauptklasse.fräsobjekte.konturen(konturnummer).räumpunkte(a - 1).x), y2screen(hauptklasse.fräsobjekte.konturen(konturnummer).räumpunkte(a - 1).y), _
                                    x2screen(hauptklasse.fräsobjekte.konturen(konturnummer).räumpunkte(a).x), y2screen(hauptklasse.fräsobjekte.konturen(konturnummer).räumpunkte(a).y))
             End If
@@ -410,19 +410,19 @@ Module modul_paint
 
                         'erste anzeigen
                         Select Case hauptklasse.fräsobjekte.konturen(a).typ
-                            Case 1
+                            Case hauptklasse.kt_teil
                                 'kontur
                                 paint_kontur_dick(e, a)
 
-                            Case 2
-                                'gravur
+                            Case hauptklasse.kt_loch
+                                'loch
                                 paint_kontur_dick(e, a)
                                 
-                            Case 3
-                                'einstichkreis
+                            Case hauptklasse.kt_gravur
+                                'gravur
                                 paint_kontur_dick(e, a)
 
-                            Case 4
+                            Case hauptklasse.kt_bohrung
                                 'bohrerpunkt
                                 paint_bohrung_dick(e, a)
 
@@ -437,13 +437,13 @@ Module modul_paint
 
             Next a
 
-            If z = 100000000.0F Then
+            If z = hauptklasse.c_automatik Then
                 Exit Do
             End If
 
             z = hauptklasse.fräsobjekte.get_next_z_level(z)
-            If z = -100000000.0F Then
-                z = 100000000.0F
+            If z = hauptklasse.c_min Then
+                z = hauptklasse.c_automatik
             End If
 
         Loop
@@ -461,19 +461,19 @@ Module modul_paint
 
                 'erste anzeigen
                 Select Case hauptklasse.fräsobjekte.konturen(a).typ
-                    Case 1
+                    Case hauptklasse.kt_teil
                         'kontur
                         paint_kontur_dick(e, a)
 
-                    Case 2
+                    Case hauptklasse.kt_loch
+                        'loch
+                        paint_kontur_dick(e, a)
+
+                    Case hauptklasse.kt_gravur
                         'gravur
                         paint_kontur_dick(e, a)
 
-                    Case 3
-                        'einstichkreis
-                        paint_kontur_dick(e, a)
-
-                    Case 4
+                    Case hauptklasse.kt_bohrung
                         'bohrerpunkt
                         paint_bohrung_dick(e, a)
 
@@ -495,19 +495,19 @@ Module modul_paint
 
                 'erste anzeigen
                 Select Case hauptklasse.fräsobjekte.konturen(a).typ
-                    Case 1
+                    Case hauptklasse.kt_teil
                         'kontur
                         paint_kontur_dick(e, a)
 
-                    Case 2
+                    Case hauptklasse.kt_loch
+                        'loch
+                        paint_kontur_dick(e, a)
+
+                    Case hauptklasse.kt_gravur
                         'gravur
                         paint_kontur_dick(e, a)
 
-                    Case 3
-                        'einstichkreis
-                        paint_kontur_dick(e, a)
-
-                    Case 4
+                    Case hauptklasse.kt_bohrung
                         'bohrerpunkt
                         paint_bohrung_dick(e, a)
 
@@ -521,19 +521,19 @@ Module modul_paint
         'Kontur einblenden
         For a = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
             Select Case hauptklasse.fräsobjekte.konturen(a).typ
-                Case 1
+                Case hauptklasse.kt_teil
                     'kontur
                     paint_kontur(e, a)
 
-                Case 2
+                Case hauptklasse.kt_loch
+                    'loch
+                    paint_kontur(e, a)
+
+                Case hauptklasse.kt_gravur
                     'gravur
                     paint_kontur(e, a)
 
-                Case 3
-                    'einstichkreis
-                    paint_kontur(e, a)
-
-                Case 4
+                Case hauptklasse.kt_bohrung
                     'bohrerpunkt
                     paint_bohrung(e, a)
 
@@ -580,9 +580,9 @@ Module modul_paint
         ' Mode 14 adds tatsächlichereihenfolge in brackets, and a reihenfolge of 100000000 is
         ' shown as "Auto". Labels sit at the first offset point, so each contour needs at least
         ' one.
-        If hauptklasse.arbeitsmodus = 14 Then
+        If hauptklasse.arbeitsmodus = hauptklasse.am_reihenfolgezeigen Then
             For a = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
-                If hauptklasse.fräsobjekte.konturen(a).reihenfolge <> 100000000.0F Then
+                If hauptklasse.fräsobjekte.konturen(a).reihenfolge <> hauptklasse.c_automatik Then
                     e.Graphics.DrawString(hauptklasse.fräsobjekte.konturen(a).reihenfolge & " (" & hauptklasse.fräsobjekte.konturen(a).tatsächlichereihenfolge & ")", standardfont, Brushes.Crimson, CSng(x2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).x)), CSng(y2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).y)))
                 Else
                     e.Graphics.DrawString("Auto" & " (" & hauptklasse.fräsobjekte.konturen(a).tatsächlichereihenfolge & ")", standardfont, Brushes.Crimson, CSng(x2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).x)), CSng(y2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).y)))
@@ -590,7 +590,7 @@ Module modul_paint
             Next a
         Else
             For a = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
-                If hauptklasse.fräsobjekte.konturen(a).reihenfolge <> 100000000.0F Then
+                If hauptklasse.fräsobjekte.konturen(a).reihenfolge <> hauptklasse.c_automatik Then
                     e.Graphics.DrawString(CStr(hauptklasse.fräsobjekte.konturen(a).reihenfolge), standardfont, Brushes.Crimson, CSng(x2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).x)), CSng(y2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).y)))
                 Else
                     e.Graphics.DrawString("Auto", standardfont, Brushes.Crimson, CSng(x2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).x)), CSng(y2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).y)))
@@ -640,7 +640,7 @@ Module modul_paint
                 Do While selectedlevel
                     'simulation not rotated
                     selectedlevel = False
-                    z_temp = 100000000.0F
+                    z_temp = hauptklasse.c_max
                     'find next z level
                     For a = 0 To hauptklasse.fräsprogrammzeiger - 1
                         If hauptklasse.fräsprogramm(a).z > z_level Then

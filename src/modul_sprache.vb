@@ -230,14 +230,14 @@ Module modul_sprache
 
         ' Every label ends with a space in both languages, so the text returned carries that
         ' trailing space.
-        konturtypbezeichnungen(deutsch, 1) = "Teil "
-        konturtypbezeichnungen(deutsch, 2) = "Ausfräsung "
-        konturtypbezeichnungen(deutsch, 3) = "Gravur "
-        konturtypbezeichnungen(deutsch, 4) = "Bohrung "
-        konturtypbezeichnungen(englisch, 1) = "Part "
-        konturtypbezeichnungen(englisch, 2) = "Hole "
-        konturtypbezeichnungen(englisch, 3) = "Engraving "
-        konturtypbezeichnungen(englisch, 4) = "Drill "
+        konturtypbezeichnungen(deutsch, hauptklasse.kt_teil) = "Teil "
+        konturtypbezeichnungen(deutsch, hauptklasse.kt_loch) = "Ausfräsung "
+        konturtypbezeichnungen(deutsch, hauptklasse.kt_gravur) = "Gravur "
+        konturtypbezeichnungen(deutsch, hauptklasse.kt_bohrung) = "Bohrung "
+        konturtypbezeichnungen(englisch, hauptklasse.kt_teil) = "Part "
+        konturtypbezeichnungen(englisch, hauptklasse.kt_loch) = "Hole "
+        konturtypbezeichnungen(englisch, hauptklasse.kt_gravur) = "Engraving "
+        konturtypbezeichnungen(englisch, hauptklasse.kt_bohrung) = "Drill "
 
         ' Captions are applied once, here. Changing language later does not re-translate anything
         ' unless sprache is called again.

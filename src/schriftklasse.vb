@@ -29,7 +29,7 @@ Public Class schriftklasse
                         hauptklasse.tempkontur(k).x = buchstaben(buchstabe).linien(j).punkte(k).x * höhe + verschiebungx + hauptklasse.basispunkt.x
                         hauptklasse.tempkontur(k).y = buchstaben(buchstabe).linien(j).punkte(k).y * höhe + verschiebungy + hauptklasse.basispunkt.y
                     Next
-                    hauptklasse.fräsobjekte.newline(hauptklasse.tempkontur, buchstaben(buchstabe).linien(j).punktzeiger, werkzeugliste(aktuelleswerkzeug).name, 3)
+                    hauptklasse.fräsobjekte.newline(hauptklasse.tempkontur, buchstaben(buchstabe).linien(j).punktzeiger, werkzeugliste(aktuelleswerkzeug).name, hauptklasse.kt_gravur)
                     hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).temporary = True
                     hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).selected = False
                     hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).tiefe = frästiefe
@@ -80,7 +80,7 @@ Public Class schriftklasse
                         hauptklasse.tempkontur(k).y = ry + hauptklasse.basispunkt.y
                     Next
 
-                    hauptklasse.fräsobjekte.newline(hauptklasse.tempkontur, buchstaben(buchstabe).linien(j).punktzeiger, werkzeugliste(aktuelleswerkzeug).name, 3)
+                    hauptklasse.fräsobjekte.newline(hauptklasse.tempkontur, buchstaben(buchstabe).linien(j).punktzeiger, werkzeugliste(aktuelleswerkzeug).name, hauptklasse.kt_gravur)
                     hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).temporary = True
                     hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).selected = False
                     hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).tiefe = frästiefe
@@ -100,8 +100,8 @@ Public Class schriftklasse
         Dim i, j As Integer
         Dim minx, maxx, verschiebung As Single
 
-        minx = 100000000.0
-        maxx = -100000000.0
+        minx = hauptklasse.c_max
+        maxx = hauptklasse.c_min
 
         For j = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
             For i = 0 To hauptklasse.fräsobjekte.konturen(j).originalpunktzeiger - 1
@@ -242,8 +242,8 @@ Public Class schriftklasse
         Dim minx, maxx, breite, verschiebung As Single
 
         For buchstabe = 0 To 254
-            minx = 100000000.0
-            maxx = -100000000.0
+            minx = hauptklasse.c_max
+            maxx = hauptklasse.c_min
             For linie = 0 To buchstaben(buchstabe).linienzeiger - 1
                 For punkt = 0 To buchstaben(buchstabe).linien(linie).punktzeiger - 1
                     If buchstaben(buchstabe).linien(linie).punkte(punkt).x < minx Then minx = buchstaben(buchstabe).linien(linie).punkte(punkt).x
