@@ -744,7 +744,7 @@ Module Arbeitsmodusmodul
 
                 ' This keeps the type of the last selected contour. It is only read when exactly
                 ' one contour is selected, so there it is that contour's type.
-                typ_temp = CStr(hauptklasse.fräsobjekte.konturen(a).typ)
+                typ_temp = hauptklasse.fräsobjekte.konturen(a).typ
 
             End If
 
@@ -773,21 +773,21 @@ Module Arbeitsmodusmodul
                 hauptklasse.btn_räumen.Visible = False
                 hauptklasse.btn_räuminsel.Visible = False
 
-                If CDbl(typ_temp) = 1 Then
+                If typ_temp = hauptklasse.kt_teil Then
                     hauptklasse.btn_anbinden.Visible = True
                     hauptklasse.btn_Startpunkt.Visible = True
                     hauptklasse.btn_anfahrpunkt.Visible = True
                     hauptklasse.btn_eckenfreifräsen.Visible = True
                 End If
 
-                If CDbl(typ_temp) = 2 Then
+                If typ_temp = hauptklasse.kt_loch Then
                     hauptklasse.btn_anbinden.Visible = True
                     hauptklasse.btn_Startpunkt.Visible = True
                     hauptklasse.btn_anfahrpunkt.Visible = True
                     hauptklasse.btn_eckenfreifräsen.Visible = True
                     hauptklasse.btn_räumen.Visible = True
                     hauptklasse.btn_räuminsel.Visible = True
-                ElseIf CDbl(typ_temp) = 3 Then
+                ElseIf typ_temp = hauptklasse.kt_gravur Then
                     hauptklasse.btn_anbinden.Visible = True
                 End If
             Else

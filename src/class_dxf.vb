@@ -339,8 +339,8 @@ Public Class class_dxf
 		Dim k As Integer
 		Dim j As Integer
 		Dim l As Integer
-		Dim gefunden As Boolean
-		Dim konturzaehler As Integer
+		Dim geschlossen As Boolean
+		Dim zeilenzaehler As Integer
 		Dim linponum(10) As Integer
 		Dim polynum(10) As Integer
 		Dim lwpolynum(10) As Integer
@@ -362,9 +362,9 @@ Public Class class_dxf
 		Dim flags As Integer
 		Dim startwinkel As Single
 		Dim endwinkel As Single
-		Dim x, y, kx, ky, verhätltnis As Single
+		Dim x, y, kx, ky, verhältnis As Single
 
-		konturzaehler = 0
+		zeilenzaehler = 0
 		' Arc resolution and point limits are read from the main form on every import.
 		kreisauflösung = string_2_single(hauptklasse.edt_kreisauflösung.Text, 0.25)
 		minpunktzahl = string_2_single(hauptklasse.edt_minkreispunkte.Text, 20)
@@ -380,16 +380,16 @@ Public Class class_dxf
 		Dim reader As StreamReader = New StreamReader(stream, System.Text.Encoding.ASCII)
 		ReDim dxf_file(1000)
 		Do While Not reader.EndOfStream
-			dxf_file(konturzaehler) = reader.ReadLine
-			konturzaehler = konturzaehler + 1
-			If konturzaehler > UBound(dxf_file) Then
-				ReDim Preserve dxf_file(konturzaehler + 1000)
+			dxf_file(zeilenzaehler) = reader.ReadLine
+			zeilenzaehler = zeilenzaehler + 1
+			If zeilenzaehler > UBound(dxf_file) Then
+				ReDim Preserve dxf_file(zeilenzaehler + 1000)
 			End If
 		Loop
 		reader.Close()
 		stream.Close()
 
-		For i = 0 To konturzaehler - 1
+		For i = 0 To zeilenzaehler - 1
 			' Lower-cases with the invariant en-US rules, so entity names such as "LINE" match
 			' under any system culture, including ones with special casing rules for I.
 			If dxf_file(i).ToLower(New System.Globalization.CultureInfo("en-US", False)).Trim = "spline" Then
@@ -455,11 +455,11 @@ Public Class class_dxf
 				j = j + 2
 			Loop
 			j = j + 2
-			gefunden = False
+			geschlossen = False
 			Do While dxf_file(j).Trim <> "10"
 				If dxf_file(j).Trim = "70" Then
 					If (CInt(string_2_single(dxf_file(j + 1).Trim, 0)) And 1) = 1 Then
-						gefunden = True
+						geschlossen = True
 					End If
 				End If
 				j = j + 2
@@ -488,7 +488,7 @@ Public Class class_dxf
 
 			Loop
 			' A closed polyline gets one more segment back to its first vertex.
-			If gefunden Then
+			If geschlossen Then
 				linie.p2 = pos_null_punkt
 				dxf.addline(linie, False)
 			End If
@@ -544,17 +544,17 @@ Public Class class_dxf
 			' in degrees. Example: axis (10,0) with ratio 0.5 gives rx 10 and ry 5.
 			kx = get_dxf_tag("11", ellipsenum(k), 0)
 			ky = get_dxf_tag("21", ellipsenum(k), 0)
-			verhätltnis = get_dxf_tag("40", ellipsenum(k), 1)
+			verhältnis = get_dxf_tag("40", ellipsenum(k), 1)
 			startwinkel = get_dxf_tag("41", ellipsenum(k), 0)
 			endwinkel = get_dxf_tag("42", ellipsenum(k), 2 * Math.PI)
 
 			startwinkel = startwinkel / Math.PI * 180
 			endwinkel = endwinkel / Math.PI * 180
 			If Math.Abs(ky) < 0.005 Then
-				ky = kx * verhätltnis
+				ky = kx * verhältnis
 			End If
 			If Math.Abs(kx) < 0.005 Then
-				kx = ky * verhätltnis
+				kx = ky * verhältnis
 			End If
 
 			create_ellipsensegment(x, y, kx, ky, startwinkel, endwinkel)
@@ -612,12 +612,12 @@ Public Class class_dxf
 		' Arcs that cross 0° are given end angles above 360 so that the sweep is always
 		' counter-clockwise.
 		If endwinkel < startwinkel Then endwinkel = endwinkel + 360
-		Dim gesantwinkel As Single
+		Dim gesamtwinkel As Single
 
-		gesantwinkel = endwinkel - startwinkel
+		gesamtwinkel = endwinkel - startwinkel
 		' Shrinks the step so the span splits into whole steps. Example: a span of 100° at 3.6°
 		' needs 28 steps of 3.571°.
-		abstand_grad = gesantwinkel / Math.Ceiling(gesantwinkel / abstand_grad)
+		abstand_grad = gesamtwinkel / Math.Ceiling(gesamtwinkel / abstand_grad)
 
 		winkel = startwinkel
 		' The 0.1° margin stops a rounding leftover from adding a tiny final segment. The last
@@ -649,7 +649,7 @@ Public Class class_dxf
 		anzahl = punkte.GetUpperBound(0)
 		pos.x = string_2_single(punkte(anzahl - 2), 0)
 		pos.y = string_2_single(punkte(anzahl - 1), 0)
-		pos.z = string_2_single(punkte(anzahl - 0), 0)
+		pos.z = string_2_single(punkte(anzahl), 0)
 
 		extrahierekoordinaten = pos
 	End Function

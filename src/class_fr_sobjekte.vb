@@ -166,7 +166,7 @@ Public Class class_fräsobjekte
 
         Dim range As hauptklasse.bereichsstruktur
         Dim konturcount As Integer
-        Dim linecount As Integer
+        Dim punktcount As Integer
 
         range.p1.x = hauptklasse.c_max
         range.p1.y = hauptklasse.c_max
@@ -179,12 +179,12 @@ Public Class class_fräsobjekte
 
                 ' Bounds use the original points, not the offset path. With nothing selected, p1
                 ' stays at 100000000 and p2 at -100000000, an inverted box.
-                For linecount = 0 To konturen(konturcount).originalpunktzeiger - 1
+                For punktcount = 0 To konturen(konturcount).originalpunktzeiger - 1
 
-                    If konturen(konturcount).originalpunkte(linecount).x < range.p1.x Then range.p1.x = konturen(konturcount).originalpunkte(linecount).x
-                    If konturen(konturcount).originalpunkte(linecount).y < range.p1.y Then range.p1.y = konturen(konturcount).originalpunkte(linecount).y
-                    If konturen(konturcount).originalpunkte(linecount).x > range.p2.x Then range.p2.x = konturen(konturcount).originalpunkte(linecount).x
-                    If konturen(konturcount).originalpunkte(linecount).y > range.p2.y Then range.p2.y = konturen(konturcount).originalpunkte(linecount).y
+                    If konturen(konturcount).originalpunkte(punktcount).x < range.p1.x Then range.p1.x = konturen(konturcount).originalpunkte(punktcount).x
+                    If konturen(konturcount).originalpunkte(punktcount).y < range.p1.y Then range.p1.y = konturen(konturcount).originalpunkte(punktcount).y
+                    If konturen(konturcount).originalpunkte(punktcount).x > range.p2.x Then range.p2.x = konturen(konturcount).originalpunkte(punktcount).x
+                    If konturen(konturcount).originalpunkte(punktcount).y > range.p2.y Then range.p2.y = konturen(konturcount).originalpunkte(punktcount).y
 
                 Next
 
@@ -268,7 +268,7 @@ Public Class class_fräsobjekte
 
         Dim konturnummer As Integer
         Dim konturcount As Integer
-        Dim linecount As Integer
+        Dim ausschlusskonturcount As Integer
         Dim counter As Integer
 
         konturnummer = get_nearest(hauptklasse.maus_auswahlbereich.p1, hauptklasse.c_klicktoleranz / zoom).nearestkontur
@@ -283,8 +283,8 @@ Public Class class_fräsobjekte
                     konturen(konturen(konturnummer).räumausschlussobjekte(counter)).selected = False
                 Next
                 For konturcount = 0 To konturenzeiger - 1
-                    For linecount = 0 To konturen(konturcount).räumausschlussobjektzeiger - 1
-                        If konturen(konturcount).räumausschlussobjekte(linecount) = konturnummer Then
+                    For ausschlusskonturcount = 0 To konturen(konturcount).räumausschlussobjektzeiger - 1
+                        If konturen(konturcount).räumausschlussobjekte(ausschlusskonturcount) = konturnummer Then
                             konturen(konturcount).selected = False
                             For counter = 0 To konturen(konturcount).räumausschlussobjektzeiger - 1
                                 konturen(konturen(konturcount).räumausschlussobjekte(counter)).selected = False
@@ -299,8 +299,8 @@ Public Class class_fräsobjekte
                     konturen(konturen(konturnummer).räumausschlussobjekte(counter)).selected = True
                 Next
                 For konturcount = 0 To konturenzeiger - 1
-                    For linecount = 0 To konturen(konturcount).räumausschlussobjektzeiger - 1
-                        If konturen(konturcount).räumausschlussobjekte(linecount) = konturnummer Then
+                    For ausschlusskonturcount = 0 To konturen(konturcount).räumausschlussobjektzeiger - 1
+                        If konturen(konturcount).räumausschlussobjekte(ausschlusskonturcount) = konturnummer Then
                             konturen(konturcount).selected = True
                             For counter = 0 To konturen(konturcount).räumausschlussobjektzeiger - 1
                                 konturen(konturen(konturcount).räumausschlussobjekte(counter)).selected = True
@@ -473,8 +473,8 @@ Public Class class_fräsobjekte
 
     Public Sub newline(ByVal linie() As hauptklasse.punktstruktur, ByVal länge As Integer, ByVal werkzeug As String, ByVal typ As Integer)
 
-        Dim konturcount As Integer
-        Dim startridx As Integer
+        Dim punktcount As Integer
+        Dim startidx As Integer
         Dim stopidx As Integer
         Dim stepidx As Integer
 
@@ -489,7 +489,7 @@ Public Class class_fräsobjekte
         ' The name is the type label plus the 1-based slot number, e.g. slot 4 gets the label
         ' followed by 5.
         konturen(konturenzeiger).name = konturtypbezeichnung(typ) & konturenzeiger + 1
-        ' 100000000 marks reihenfolge, tiefe and starttiefe as unset. progammieren then uses
+        ' 100000000 marks reihenfolge, tiefe and starttiefe as unset. programmieren then uses
         ' automatiktiefe and start depth 0, and maxreihenfolge skips the marker.
         konturen(konturenzeiger).reihenfolge = hauptklasse.c_automatik
         konturen(konturenzeiger).tiefe = hauptklasse.c_automatik
@@ -501,7 +501,7 @@ Public Class class_fräsobjekte
         konturen(konturenzeiger).has_anfahrpunkt = False
 
         'richtige Abarbeitungsrichtung ermitteln
-        startridx = 0
+        startidx = 0
         stopidx = länge - 1
         stepidx = 1
 
@@ -511,13 +511,13 @@ Public Class class_fräsobjekte
             ' or 1 with chk_gegenlauf. Outer contours (typ 1) swap those pairs, so the two types
             ' end up running opposite ways. Engravings and drill holes keep the input order.
             If konturfräsrichtung(linie, länge) = drehrichtung_uhrzeigersinn And hauptklasse.chk_gleichlauf.Checked Then
-                startridx = länge - 1
+                startidx = länge - 1
                 stopidx = 0
                 stepidx = -1
             End If
 
             If konturfräsrichtung(linie, länge) = drehrichtung_gegenuhrzeigersinn And hauptklasse.chk_gegenlauf.Checked Then
-                startridx = länge - 1
+                startidx = länge - 1
                 stopidx = 0
                 stepidx = -1
             End If
@@ -526,13 +526,13 @@ Public Class class_fräsobjekte
         'Außenkonturen mit dem Uhrzeigersinn, d.h. gegenläufig fräsen
         If typ = hauptklasse.kt_teil Then
             If konturfräsrichtung(linie, länge) = drehrichtung_gegenuhrzeigersinn And hauptklasse.chk_gleichlauf.Checked Then
-                startridx = länge - 1
+                startidx = länge - 1
                 stopidx = 0
                 stepidx = -1
             End If
 
             If konturfräsrichtung(linie, länge) = drehrichtung_uhrzeigersinn And hauptklasse.chk_gegenlauf.Checked Then
-                startridx = länge - 1
+                startidx = länge - 1
                 stopidx = 0
                 stepidx = -1
             End If
@@ -541,8 +541,8 @@ Public Class class_fräsobjekte
         If typ = hauptklasse.kt_gravur Then konturen(konturenzeiger).gravuroffsetrichtung = hauptklasse.offsetrichtung
 
         'wenn vorgesehen Reihenfolge umdrehen
-        For konturcount = startridx To stopidx Step stepidx
-            konturen(konturenzeiger).addpoint(linie(konturcount))
+        For punktcount = startidx To stopidx Step stepidx
+            konturen(konturenzeiger).addpoint(linie(punktcount))
         Next
 
         konturen(konturenzeiger).berechne_offsetkontur(1)
@@ -562,7 +562,7 @@ Public Class class_fräsobjekte
     ''' </summary>
     Public Function konturfräsrichtung(ByVal linie() As hauptklasse.punktstruktur, ByVal länge As Integer) As Integer
 
-        Dim konturcount As Integer
+        Dim punktcount As Integer
         Dim direction As Integer
 
         'suchen des Punktes, der am weitesen oben auf der Kontur liegt
@@ -577,10 +577,10 @@ Public Class class_fräsobjekte
 
         ' The first point with the largest y is the pivot; the turn at the topmost point decides
         ' the direction of the closed contour.
-        For konturcount = 0 To länge - 1
-            If linie(konturcount).y > ymax Then
-                ymax = linie(konturcount).y
-                yp = konturcount
+        For punktcount = 0 To länge - 1
+            If linie(punktcount).y > ymax Then
+                ymax = linie(punktcount).y
+                yp = punktcount
             End If
         Next
 
@@ -706,7 +706,7 @@ Public Class class_fräsobjekte
 
     End Function
 
-    Public Sub progammieren(ByVal sw As System.IO.StreamWriter, ByVal kontur As Integer)
+    Public Sub programmieren(ByVal sw As System.IO.StreamWriter, ByVal kontur As Integer)
 
         Dim startdepth As Single
         Dim enddepth As Single
@@ -809,7 +809,7 @@ Public Class class_fräsobjekte
         Dim success As Boolean = False
         Dim konturindex As Integer
         Dim ergänzungsobjekt As Integer
-        Dim punktnummer As Integer
+        Dim liniennummer As Integer
         Dim ergänzungsrichtung As Integer
 
         ' In zauberstabmodus the used flags from earlier calls are kept, so lines already taken by
@@ -839,25 +839,25 @@ Public Class class_fräsobjekte
             ' konturindex starts at 0, so the first step uses only the full scan.
             If konturindex > 2 And konturindex < hauptklasse.dxf.linienzeiger - 3 Then
                 'zuerst die Umliegendenkonturen prüfen
-                For punktnummer = konturindex - 2 To konturindex + 2
+                For liniennummer = konturindex - 2 To konturindex + 2
 
-                    If Not hauptklasse.dxf.used(punktnummer) Then
+                    If Not hauptklasse.dxf.used(liniennummer) Then
 
-                        abstand = abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(punktnummer).p1)
-                        If abstand < minabstand AndAlso Not rückfahrlinie(convert2linie(hauptklasse.dxf.linien(punktnummer).p1, hauptklasse.dxf.linien(punktnummer).p2), convert2linie(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 2), hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1))) Then
+                        abstand = abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(liniennummer).p1)
+                        If abstand < minabstand AndAlso Not rückfahrlinie(convert2linie(hauptklasse.dxf.linien(liniennummer).p1, hauptklasse.dxf.linien(liniennummer).p2), convert2linie(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 2), hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1))) Then
                             minabstand = abstand
-                            ergänzungsobjekt = punktnummer
+                            ergänzungsobjekt = liniennummer
                             ergänzungsrichtung = 1
-                            konturindex = punktnummer
+                            konturindex = liniennummer
                             If abstand = 0 Then GoTo skipnachsehen
                         End If
 
-                        abstand = abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(punktnummer).p2)
-                        If abstand < minabstand AndAlso Not rückfahrlinie(convert2linie(hauptklasse.dxf.linien(punktnummer).p2, hauptklasse.dxf.linien(punktnummer).p1), convert2linie(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 2), hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1))) Then
+                        abstand = abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(liniennummer).p2)
+                        If abstand < minabstand AndAlso Not rückfahrlinie(convert2linie(hauptklasse.dxf.linien(liniennummer).p2, hauptklasse.dxf.linien(liniennummer).p1), convert2linie(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 2), hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1))) Then
                             minabstand = abstand
-                            ergänzungsobjekt = punktnummer
+                            ergänzungsobjekt = liniennummer
                             ergänzungsrichtung = 2
-                            konturindex = punktnummer
+                            konturindex = liniennummer
                             If abstand = 0 Then GoTo skipnachsehen
                         End If
 
@@ -869,25 +869,25 @@ Public Class class_fräsobjekte
             ' minabstand carries over from the window search, so the full scan only replaces a
             ' window match with a strictly closer one. A distance of exactly 0 ends the search at
             ' once.
-            For punktnummer = 0 To hauptklasse.dxf.linienzeiger - 1
+            For liniennummer = 0 To hauptklasse.dxf.linienzeiger - 1
 
-                If Not hauptklasse.dxf.used(punktnummer) Then
+                If Not hauptklasse.dxf.used(liniennummer) Then
 
-                    abstand = abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(punktnummer).p1)
-                    If abstand < minabstand AndAlso Not rückfahrlinie(convert2linie(hauptklasse.dxf.linien(punktnummer).p1, hauptklasse.dxf.linien(punktnummer).p2), convert2linie(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 2), hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1))) Then
+                    abstand = abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(liniennummer).p1)
+                    If abstand < minabstand AndAlso Not rückfahrlinie(convert2linie(hauptklasse.dxf.linien(liniennummer).p1, hauptklasse.dxf.linien(liniennummer).p2), convert2linie(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 2), hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1))) Then
                         minabstand = abstand
-                        ergänzungsobjekt = punktnummer
+                        ergänzungsobjekt = liniennummer
                         ergänzungsrichtung = 1
-                        konturindex = punktnummer
+                        konturindex = liniennummer
                         If abstand = 0 Then GoTo skipnachsehen
                     End If
 
-                    abstand = abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(punktnummer).p2)
-                    If abstand < minabstand AndAlso Not rückfahrlinie(convert2linie(hauptklasse.dxf.linien(punktnummer).p2, hauptklasse.dxf.linien(punktnummer).p1), convert2linie(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 2), hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1))) Then
+                    abstand = abstand_punkt_punkt(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1), hauptklasse.dxf.linien(liniennummer).p2)
+                    If abstand < minabstand AndAlso Not rückfahrlinie(convert2linie(hauptklasse.dxf.linien(liniennummer).p2, hauptklasse.dxf.linien(liniennummer).p1), convert2linie(hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 2), hauptklasse.tempkontur(hauptklasse.tempkonturzeiger - 1))) Then
                         minabstand = abstand
-                        ergänzungsobjekt = punktnummer
+                        ergänzungsobjekt = liniennummer
                         ergänzungsrichtung = 2
-                        konturindex = punktnummer
+                        konturindex = liniennummer
                         If abstand = 0 Then GoTo skipnachsehen
                     End If
 

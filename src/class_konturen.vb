@@ -77,17 +77,16 @@ Public Class class_konturen
     End Sub
     Public Sub tasche_räumen()
         ' Holds up to 101 intersections of one scan line with the pocket and island outlines.
-        Dim spj(100) As Single
-        Dim strichsetzen As Integer = 1
+        Dim schnittpunkte_y(100) As Single
+        Dim strichrichtung As Integer = 1
         Dim punkt As punktstruktur
         punkt.x = 100000000
         Dim i As Integer
-        Dim uv As Integer
+        Dim endzeiger As Integer
         Dim x As Single
         Dim durchmessermal As Single
         Dim bereich As bereichsstruktur
         Dim p As punktstruktur
-        Dim y As Integer
         Dim kontur As linienstruktur
         Dim anz As Integer
         Dim zeiger As Integer
@@ -104,7 +103,6 @@ Public Class class_konturen
                 fräsobjekte.konturen(räumausschlussobjekte(i)).berechne_offsetkontur(1.2)
             Next
 
-            Dim inteilung As Boolean = True
             räumpunktzeiger = 0
             ' The stepover is 3/4 of the diameter. A tool of 6 gives columns 4.5 apart, the first
             ' one a stepover inside the left edge.
@@ -124,7 +122,7 @@ Public Class class_konturen
                 For i = 1 To offsetpunktzeiger - 1
                     Dim sp As schnittpunktinfo = modul_geometriefunktionen.schnittpunkt_2er_linien(kontur, convert2linie(offsetpunkte(i - 1), offsetpunkte(i)), 0)
                     If sp.schnittpunkt = True Then
-                        spj(anz) = sp.punkt.y
+                        schnittpunkte_y(anz) = sp.punkt.y
                         anz += 1
                     End If
                 Next
@@ -134,21 +132,21 @@ Public Class class_konturen
                     For j As Integer = 1 To fräsobjekte.konturen(räumausschlussobjekte(i)).offsetpunktzeiger - 1
                         Dim sp As schnittpunktinfo = modul_geometriefunktionen.schnittpunkt_2er_linien(kontur, convert2linie(fräsobjekte.konturen(räumausschlussobjekte(i)).offsetpunkte(j - 1), fräsobjekte.konturen(räumausschlussobjekte(i)).offsetpunkte(j)), 0)
                         If sp.schnittpunkt = True Then
-                            spj(anz) = sp.punkt.y
+                            schnittpunkte_y(anz) = sp.punkt.y
                             anz += 1
                         End If
                     Next
                 Next
 
-                System.Array.Sort(spj, 0, anz)
+                System.Array.Sort(schnittpunkte_y, 0, anz)
 
                 'doppelte Schnittpunkte entfernen
                 For j As Integer = 1 To anz - 1
                     ' Intersections closer than 0.005 count as one, for example where a scan line
                     ' meets a vertex shared by two segments.
-                    If Math.Abs(spj(j) - spj(j - 1)) < 0.005 Then
+                    If Math.Abs(schnittpunkte_y(j) - schnittpunkte_y(j - 1)) < 0.005 Then
                         For i = j To anz - 2
-                            spj(i) = spj(i + 1)
+                            schnittpunkte_y(i) = schnittpunkte_y(i + 1)
                         Next
                         anz -= 1
                     End If
@@ -162,20 +160,20 @@ Public Class class_konturen
                 If anz Mod 2 = 0 Then
                     ' Strokes alternate direction from column to column. The first stroke runs
                     ' from the highest y to the lowest.
-                    If strichsetzen = 1 Then
-                        strichsetzen = -1
+                    If strichrichtung = 1 Then
+                        strichrichtung = -1
                         zeiger = anz - 1
-                        uv = 0
+                        endzeiger = 0
                     Else
-                        strichsetzen = 1
+                        strichrichtung = 1
                         zeiger = 0
-                        uv = anz - 1
+                        endzeiger = anz - 1
                     End If
                     ' punkt.x = 100000000 means no stroke has been made yet, so the first column
                     ' gets no linking move.
                     If punkt.x <> 100000000 Then
                         p.x = x
-                        p.y = spj(zeiger)
+                        p.y = schnittpunkte_y(zeiger)
                         aktuell = punktposition(p)
                         letzter = punktposition(punkt)
                         ' Positions are fractions of the closed offset contour, so the link
@@ -217,22 +215,22 @@ Public Class class_konturen
                         End If
                     End If
                     Dim v As Integer
-                    addräumkonturpunkt(x, spj(zeiger), c_unten)
-                    For v = zeiger + strichsetzen To uv - strichsetzen Step strichsetzen * 2
+                    addräumkonturpunkt(x, schnittpunkte_y(zeiger), c_unten)
+                    For v = zeiger + strichrichtung To endzeiger - strichrichtung Step strichrichtung * 2
 
-                        ' Between spj(v) and spj(v + strichsetzen) the line is outside the area to
-                        ' clear. The -5 points mark lifting at spj(v) and setting down again at
-                        ' the next intersection.
-                        addräumkonturpunkt(x, spj(v), c_unten)
-                        addräumkonturpunkt(x, spj(v), c_oben)
-                        addräumkonturpunkt(x, spj(v + strichsetzen), c_oben)
-                        addräumkonturpunkt(x, spj(v + strichsetzen), c_unten)
+                        ' Between schnittpunkte_y(v) and schnittpunkte_y(v + strichrichtung) the line
+                        ' is outside the area to clear. The -5 points mark lifting at
+                        ' schnittpunkte_y(v) and setting down again at the next intersection.
+                        addräumkonturpunkt(x, schnittpunkte_y(v), c_unten)
+                        addräumkonturpunkt(x, schnittpunkte_y(v), c_oben)
+                        addräumkonturpunkt(x, schnittpunkte_y(v + strichrichtung), c_oben)
+                        addräumkonturpunkt(x, schnittpunkte_y(v + strichrichtung), c_unten)
 
                     Next
-                    addräumkonturpunkt(x, spj(uv), c_unten)
+                    addräumkonturpunkt(x, schnittpunkte_y(endzeiger), c_unten)
                     'vorbereitung nächsten schleifendurchlauf
                     punkt.x = x
-                    punkt.y = spj(uv)
+                    punkt.y = schnittpunkte_y(endzeiger)
                 End If
             Next
         End If
@@ -265,41 +263,39 @@ Public Class class_konturen
     Public Function getmittelpunkt() As punktstruktur
         Dim p As punktstruktur
         Dim i As Integer
-        Dim xmax As Single = c_max
-        Dim xmin As Single = c_min
-        Dim ymax As Single = c_max
-        Dim ymin As Single = c_min
+        Dim xmin As Single = c_max
+        Dim xmax As Single = c_min
+        Dim ymin As Single = c_max
+        Dim ymax As Single = c_min
         For i = 0 To originalpunktzeiger - 1
-            ' The names are reversed: xmin collects the largest x and xmax the smallest. Only
-            ' their sum is used, so the result is the bounding-box centre. An empty contour gives
-            ' (0, 0).
-            If originalpunkte(i).x > xmin Then xmin = originalpunkte(i).x
-            If originalpunkte(i).x < xmax Then xmax = originalpunkte(i).x
-            If originalpunkte(i).y > ymin Then ymin = originalpunkte(i).y
-            If originalpunkte(i).y < ymax Then ymax = originalpunkte(i).y
+            ' The result is the centre of the bounding box. An empty contour gives (0, 0).
+            If originalpunkte(i).x > xmax Then xmax = originalpunkte(i).x
+            If originalpunkte(i).x < xmin Then xmin = originalpunkte(i).x
+            If originalpunkte(i).y > ymax Then ymax = originalpunkte(i).y
+            If originalpunkte(i).y < ymin Then ymin = originalpunkte(i).y
         Next
-        p.x = (xmax + xmin) / 2
-        p.y = (ymax + ymin) / 2
+        p.x = (xmin + xmax) / 2
+        p.y = (ymin + ymax) / 2
         Return p
     End Function
     Public Function geteckelinksunten() As punktstruktur
         Dim p As punktstruktur
         Dim i As Integer
-        Dim xmax As Single = c_max
-        Dim ymax As Single = c_max
+        Dim xmin As Single = c_max
+        Dim ymin As Single = c_max
         For i = 0 To originalpunktzeiger - 1
-            If originalpunkte(i).x < xmax Then xmax = originalpunkte(i).x
-            If originalpunkte(i).y < ymax Then ymax = originalpunkte(i).y
+            If originalpunkte(i).x < xmin Then xmin = originalpunkte(i).x
+            If originalpunkte(i).y < ymin Then ymin = originalpunkte(i).y
         Next
-        p.x = xmax
-        p.y = ymax
+        p.x = xmin
+        p.y = ymin
         Return p
     End Function
     Public Sub addfreifräsecke(ByVal punkt As punktstruktur)
         Dim i As Integer
         Dim indexinzeiger As Integer
         Dim mindist As Single = c_max
-        Dim pos2fräseckinarray As Boolean = False
+        Dim freifräspunkt_getroffen As Boolean = False
         Dim minpoint As Integer
         For i = 0 To originalpunktzeiger - 1
             If abstand_punkt_punkt(punkt, originalpunkte(i)) < mindist Then
@@ -311,7 +307,7 @@ Public Class class_konturen
         For i = 0 To eckfreifräsungszeiger - 1
             ' The distance is multiplied by zoom, so the 5 shrinks in drawing units as zoom grows.
             If abstand_punkt_punkt(punkt, eckfreifräspunkte(i)) * zoom < 5 Then
-                pos2fräseckinarray = True
+                freifräspunkt_getroffen = True
                 indexinzeiger = i
                 Exit For
             End If
@@ -319,7 +315,7 @@ Public Class class_konturen
 
         ' A click near an existing clearing, either on its corner or on its cleared point, removes
         ' it. Otherwise the nearest corner is added.
-        If isfreifräspunkt(minpoint).isfreifräspunkt Or pos2fräseckinarray = True Then
+        If isfreifräspunkt(minpoint).isfreifräspunkt Or freifräspunkt_getroffen = True Then
             If isfreifräspunkt(minpoint).isfreifräspunkt = True Then
                 For i = isfreifräspunkt(minpoint).punktnummer To eckfreifräsungszeiger - 1
                     eckfreifräsungen(i) = eckfreifräsungen(i + 1)
@@ -342,7 +338,6 @@ Public Class class_konturen
         ' previous excerpt stays in place.
         If Not offsetkonturlänge > 0 Then Exit Sub
 
-        Dim akt_X As Single
         Dim akt_L As Single
         Dim länge As Single
         Dim index As Single
@@ -396,21 +391,20 @@ Public Class class_konturen
         konturausschnitt(konturausschnittzeiger).y = offsetpunkte(index).y + d / länge * (offsetpunkte(index + 1).y - offsetpunkte(index).y)
         konturausschnittzeiger += 1
     End Sub
-    Public Sub berechneunterbrechungspunkt(ByVal punkt As Integer)
-        Dim i As Integer
-        Dim akt_L As Single = unterbrechungen(punkt) * offsetkonturlänge
-        Dim akt_x As Integer
+    Public Sub berechneunterbrechungspunkt(ByVal unterbrechungsnummer As Integer)
+        Dim akt_L As Single = unterbrechungen(unterbrechungsnummer) * offsetkonturlänge
+        Dim index As Integer
         Dim L As Single = 0
-        akt_x = 0
-        While L + abstand_punkt_punkt(offsetpunkte(akt_x), offsetpunkte(akt_x + 1)) < akt_L
-            L += abstand_punkt_punkt(offsetpunkte(akt_x), offsetpunkte(akt_x + 1))
-            akt_x += 1
+        index = 0
+        While L + abstand_punkt_punkt(offsetpunkte(index), offsetpunkte(index + 1)) < akt_L
+            L += abstand_punkt_punkt(offsetpunkte(index), offsetpunkte(index + 1))
+            index += 1
         End While
 
-        Dim länge As Single = abstand_punkt_punkt(offsetpunkte(akt_x), offsetpunkte(akt_x + 1))
+        Dim länge As Single = abstand_punkt_punkt(offsetpunkte(index), offsetpunkte(index + 1))
         Dim d As Single = akt_L - L
-        unterbrechungspunkte(punkt).x = offsetpunkte(akt_x).x + d / länge * (offsetpunkte(akt_x + 1).x - offsetpunkte(akt_x).x)
-        unterbrechungspunkte(punkt).y = offsetpunkte(akt_x).y + d / länge * (offsetpunkte(akt_x + 1).y - offsetpunkte(akt_x).y)
+        unterbrechungspunkte(unterbrechungsnummer).x = offsetpunkte(index).x + d / länge * (offsetpunkte(index + 1).x - offsetpunkte(index).x)
+        unterbrechungspunkte(unterbrechungsnummer).y = offsetpunkte(index).y + d / länge * (offsetpunkte(index + 1).y - offsetpunkte(index).y)
 
     End Sub
     Public Sub addunterbrechung(ByVal punkt As punktstruktur)
@@ -471,9 +465,7 @@ Public Class class_konturen
         ' exact when the point lies on the segment. Example: segment 10, l 3 and r 7 give 3 along
         ' it.
         akt_L += länge * l / (l + r)
-        Dim position As Single
-        position = akt_L / offsetkonturlänge
-        Return position
+        Return akt_L / offsetkonturlänge
     End Function
     Public Sub addpoint(ByVal punkt As punktstruktur)
         originalpunkte(originalpunktzeiger) = punkt
@@ -609,7 +601,7 @@ Public Class class_konturen
 
     End Sub
     Public Sub berechne_offsetkontur(ByVal radiusfaktor As Single)
-        Dim anfahrpunkt As punktstruktur
+        Dim spiegelpunkt As punktstruktur
         Dim radius As Single
         Dim offseteinstellung As Single = 1
 
@@ -664,14 +656,13 @@ Public Class class_konturen
                 Next
                 ' An open path has no neighbour before its start, so the second point is mirrored
                 ' through the first to give a straight run-in; the end is handled the same way.
-                ' This local shadows the anfahrpunkt field.
-                anfahrpunkt.x = originalpunkte(0).x - (originalpunkte(1).x - originalpunkte(0).x)
-                anfahrpunkt.y = originalpunkte(0).y - (originalpunkte(1).y - originalpunkte(0).y)
-                offsetpunkte(0) = offsetberechnung(anfahrpunkt, originalpunkte(0), originalpunkte(1), radius, gravuroffsetrichtung)
+                spiegelpunkt.x = originalpunkte(0).x - (originalpunkte(1).x - originalpunkte(0).x)
+                spiegelpunkt.y = originalpunkte(0).y - (originalpunkte(1).y - originalpunkte(0).y)
+                offsetpunkte(0) = offsetberechnung(spiegelpunkt, originalpunkte(0), originalpunkte(1), radius, gravuroffsetrichtung)
                 offsetpunkte(0).originalpunkt = 0
-                anfahrpunkt.x = originalpunkte(originalpunktzeiger - 1).x - (originalpunkte(originalpunktzeiger - 2).x - originalpunkte(originalpunktzeiger - 1).x)
-                anfahrpunkt.y = originalpunkte(originalpunktzeiger - 1).y - (originalpunkte(originalpunktzeiger - 2).y - originalpunkte(originalpunktzeiger - 1).y)
-                offsetpunkte(originalpunktzeiger - 1) = offsetberechnung(originalpunkte(originalpunktzeiger - 2), originalpunkte(originalpunktzeiger - 1), anfahrpunkt, radius, gravuroffsetrichtung)
+                spiegelpunkt.x = originalpunkte(originalpunktzeiger - 1).x - (originalpunkte(originalpunktzeiger - 2).x - originalpunkte(originalpunktzeiger - 1).x)
+                spiegelpunkt.y = originalpunkte(originalpunktzeiger - 1).y - (originalpunkte(originalpunktzeiger - 2).y - originalpunkte(originalpunktzeiger - 1).y)
+                offsetpunkte(originalpunktzeiger - 1) = offsetberechnung(originalpunkte(originalpunktzeiger - 2), originalpunkte(originalpunktzeiger - 1), spiegelpunkt, radius, gravuroffsetrichtung)
                 offsetpunkte(originalpunktzeiger - 1).originalpunkt = originalpunktzeiger - 1
                 offsetkorrektur(radius)
                 spitzenkorrektur(radius)
@@ -793,19 +784,19 @@ Public Class class_konturen
     End Sub
 
     Public Sub prog_bohrung(ByVal sw As IO.StreamWriter, ByVal starttiefe As Single, ByVal zieltiefe As Single)
-        Dim i As Single
+        Dim tiefe As Single
 
         schreibekoordinaten(sw, originalpunkte(0).x, originalpunkte(0).y, sicherheitshöhe, 0, False, True, werkzeuginfo(werkzeug).drehzahl)
-        i = starttiefe
+        tiefe = starttiefe
         'tiefenseitig anfahren
-        While i < zieltiefe
+        While tiefe < zieltiefe
             ' Peck drilling: rapid to 0.5 above the last depth, feed one zustellung deeper, then
             ' retract to 0.5 above the start depth. Example: start 0, target 5 and step 2 give
             ' pecks to 2, 4 and 5.
-            schreibekoordinaten(sw, originalpunkte(0).x, originalpunkte(0).y, i - c_abbremshöhe, 0, False, True, werkzeuginfo(werkzeug).drehzahl)
-            i += werkzeuginfo(werkzeug).zustellung
-            If i > zieltiefe Then i = zieltiefe
-            schreibekoordinaten(sw, originalpunkte(0).x, originalpunkte(0).y, i, werkzeuginfo(werkzeug).zvorschub, False, False, werkzeuginfo(werkzeug).drehzahl)
+            schreibekoordinaten(sw, originalpunkte(0).x, originalpunkte(0).y, tiefe - c_abbremshöhe, 0, False, True, werkzeuginfo(werkzeug).drehzahl)
+            tiefe += werkzeuginfo(werkzeug).zustellung
+            If tiefe > zieltiefe Then tiefe = zieltiefe
+            schreibekoordinaten(sw, originalpunkte(0).x, originalpunkte(0).y, tiefe, werkzeuginfo(werkzeug).zvorschub, False, False, werkzeuginfo(werkzeug).drehzahl)
             schreibekoordinaten(sw, originalpunkte(0).x, originalpunkte(0).y, starttiefe - c_abbremshöhe, 0, False, True, werkzeuginfo(werkzeug).drehzahl)
         End While
 
@@ -833,7 +824,6 @@ Public Class class_konturen
         Dim p As sortierteunterbrechungslistenstruktur
         ' Two entries per tab, plus the opening and closing positions.
         ReDim p.liste(unterbrechungszeiger * 2 + 10)
-        Dim punkt As punktstruktur
         Dim größedavornoch As Single = -1
         Dim kleinsterzahl As Single
         Dim startposition As Single
@@ -844,7 +834,7 @@ Public Class class_konturen
             ' Each tab removes its length plus one tool diameter, as a fraction of the contour.
             ' Example: tab 5, tool 3 and contour 200 give 0.04, so a tab at 0.3 leaves a gap from
             ' 0.28 to 0.32.
-            Dim unterbrechungslänge2 As Single = (unterbrechungslänge + werkzeugdurchmesser) / offsetkonturlänge
+            Dim unterbrechungsanteil As Single = (unterbrechungslänge + werkzeugdurchmesser) / offsetkonturlänge
             If gravur Then
                 p.liste(0) = 0
             End If
@@ -859,12 +849,12 @@ Public Class class_konturen
                     End If
                 Next i
                 größedavornoch = kleinsterzahl
-                startposition = unterbrechungen(zwischenmerker) - unterbrechungslänge2 / 2
+                startposition = unterbrechungen(zwischenmerker) - unterbrechungsanteil / 2
                 ' Gaps that cross position 0 or 1 wrap around.
                 If startposition < 0 Then startposition += 1
                 p.zeiger += 1
                 p.liste(p.zeiger) = startposition
-                endposition = unterbrechungen(zwischenmerker) + unterbrechungslänge2 / 2
+                endposition = unterbrechungen(zwischenmerker) + unterbrechungsanteil / 2
                 If endposition > 1 Then endposition -= 1
                 p.zeiger += 1
                 p.liste(p.zeiger) = endposition
@@ -909,8 +899,6 @@ Public Class class_konturen
         Dim akt_L As Single
         Dim tiefe As Single
         Dim tiefefertig As Boolean
-        Dim offsetpunkt As Integer
-        Dim inbewegung As Boolean = True
         Dim aktwerkzeug As modul_werkzeuge.werkzeugstruktur = modul_werkzeuge.werkzeuginfo(werkzeug)
 
         Dim aktteilung As sortierteunterbrechungslistenstruktur = sortierteunterbrechungslisteerstellen(aktwerkzeug.durchmesser, False)
@@ -969,7 +957,6 @@ Public Class class_konturen
         Dim i, k As Integer
         Dim akt_L As Single
         Dim tiefe As Single
-        Dim offsetpunkt As Integer
         Dim inbewegung As Boolean = True
         Dim aktwerkzeug As modul_werkzeuge.werkzeugstruktur = modul_werkzeuge.werkzeuginfo(werkzeug)
         tiefe = starttiefe
@@ -1115,8 +1102,6 @@ Public Class class_konturen
         Dim akt_L As Single
         Dim tiefe As Single
         Dim tiefefertig As Boolean
-        Dim offsetpunkt As Integer
-        Dim inbewegung As Boolean = True
         Dim aktwerkzeug As modul_werkzeuge.werkzeugstruktur = modul_werkzeuge.werkzeuginfo(werkzeug)
 
         Dim aktteilung As sortierteunterbrechungslistenstruktur = sortierteunterbrechungslisteerstellen(aktwerkzeug.durchmesser, True)
@@ -1162,7 +1147,6 @@ Public Class class_konturen
     ''' </summary>
     Public Sub prog_räumen(ByVal sw As IO.StreamWriter, ByVal starttiefe As Single, ByVal zieltiefe As Single, ByVal werkzeug As String)
         Dim i As Integer
-        Dim zeiger As Integer
         Dim akt_L As Single
         Dim merkeL As Single
         Dim aussteiger As Boolean = False

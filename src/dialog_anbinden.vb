@@ -9,7 +9,7 @@ Public Class dialog_anbinden
         Dim mindestlänge_loch, zusatzlänge_loch, anbindungslänge_loch As Single
         Dim mindeststück_loch, mindeststück_teil As Integer
 
-        Dim ucnz, ukz As Integer
+        Dim unterbrechungszähler, konturzähler As Integer
 
 
         mindestlänge_teil = hauptklasse.string_2_single(edt_minlänge_teil.Text, 100.0)
@@ -23,48 +23,48 @@ Public Class dialog_anbinden
         zusatzlänge_loch = hauptklasse.string_2_single(edt_zusatzlänge_loch.Text, 100.0)
         anbindungslänge_loch = hauptklasse.string_2_single(edt_anbindungslänge_loch.Text, 1.0)
         If chk_anbindungen_teile.Checked Then
-            For ukz = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
-                If hauptklasse.fräsobjekte.konturen(ukz).typ = hauptklasse.kt_teil Then
+            For konturzähler = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
+                If hauptklasse.fräsobjekte.konturen(konturzähler).typ = hauptklasse.kt_teil Then
                     ' Contours not longer than the minimum keep their current tabs.
-                    If hauptklasse.fräsobjekte.konturen(ukz).offsetkonturlänge > mindestlänge_teil Then
+                    If hauptklasse.fräsobjekte.konturen(konturzähler).offsetkonturlänge > mindestlänge_teil Then
                         ' The Single quotient is rounded to the nearest Integer, ties to even: 250
                         ' / 100 gives 2, 350 / 100 gives 4.
-                        anzahl_teil = hauptklasse.fräsobjekte.konturen(ukz).offsetkonturlänge / zusatzlänge_teil
+                        anzahl_teil = hauptklasse.fräsobjekte.konturen(konturzähler).offsetkonturlänge / zusatzlänge_teil
                         If anzahl_teil < mindeststück_teil Then anzahl_teil = mindeststück_teil
                         ' ReDim without Preserve drops old entries; only slots below the count are
                         ' filled, and the 10 extra slots spare later growth.
-                        If anzahl_teil > UBound(hauptklasse.fräsobjekte.konturen(ukz).unterbrechungen) Then
-                            ReDim hauptklasse.fräsobjekte.konturen(ukz).unterbrechungen(anzahl_teil + 10)
-                            ReDim hauptklasse.fräsobjekte.konturen(ukz).unterbrechungspunkte(anzahl_teil + 10)
+                        If anzahl_teil > UBound(hauptklasse.fräsobjekte.konturen(konturzähler).unterbrechungen) Then
+                            ReDim hauptklasse.fräsobjekte.konturen(konturzähler).unterbrechungen(anzahl_teil + 10)
+                            ReDim hauptklasse.fräsobjekte.konturen(konturzähler).unterbrechungspunkte(anzahl_teil + 10)
                         End If
-                        For ucnz = 0 To anzahl_teil - 1
+                        For unterbrechungszähler = 0 To anzahl_teil - 1
                             ' Positions are fractions of the contour, each centred in its own
                             ' equal segment: 4 tabs give 0.125, 0.375, 0.625, 0.875.
-                            hauptklasse.fräsobjekte.konturen(ukz).unterbrechungen(ucnz) = (ucnz + 0.5) * (1.0 / anzahl_teil)
+                            hauptklasse.fräsobjekte.konturen(konturzähler).unterbrechungen(unterbrechungszähler) = (unterbrechungszähler + 0.5) * (1.0 / anzahl_teil)
                         Next
                         ' Existing tabs on this contour are replaced, not added to.
-                        hauptklasse.fräsobjekte.konturen(ukz).unterbrechungszeiger = anzahl_teil
-                        hauptklasse.fräsobjekte.konturen(ukz).unterbrechungslänge = anbindungslänge_teil
+                        hauptklasse.fräsobjekte.konturen(konturzähler).unterbrechungszeiger = anzahl_teil
+                        hauptklasse.fräsobjekte.konturen(konturzähler).unterbrechungslänge = anbindungslänge_teil
                     End If
                 End If
             Next
         End If
 
         If chk_anbindungen_löcher.Checked Then
-            For ukz = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
-                If hauptklasse.fräsobjekte.konturen(ukz).typ = hauptklasse.kt_loch Then
-                    If hauptklasse.fräsobjekte.konturen(ukz).offsetkonturlänge > mindestlänge_loch Then
-                        anzahl_loch = hauptklasse.fräsobjekte.konturen(ukz).offsetkonturlänge / zusatzlänge_loch
+            For konturzähler = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
+                If hauptklasse.fräsobjekte.konturen(konturzähler).typ = hauptklasse.kt_loch Then
+                    If hauptklasse.fräsobjekte.konturen(konturzähler).offsetkonturlänge > mindestlänge_loch Then
+                        anzahl_loch = hauptklasse.fräsobjekte.konturen(konturzähler).offsetkonturlänge / zusatzlänge_loch
                         If anzahl_loch < mindeststück_loch Then anzahl_loch = mindeststück_loch
-                        If anzahl_loch > UBound(hauptklasse.fräsobjekte.konturen(ukz).unterbrechungen) Then
-                            ReDim hauptklasse.fräsobjekte.konturen(ukz).unterbrechungen(anzahl_loch + 10)
-                            ReDim hauptklasse.fräsobjekte.konturen(ukz).unterbrechungspunkte(anzahl_loch + 10)
+                        If anzahl_loch > UBound(hauptklasse.fräsobjekte.konturen(konturzähler).unterbrechungen) Then
+                            ReDim hauptklasse.fräsobjekte.konturen(konturzähler).unterbrechungen(anzahl_loch + 10)
+                            ReDim hauptklasse.fräsobjekte.konturen(konturzähler).unterbrechungspunkte(anzahl_loch + 10)
                         End If
-                        For ucnz = 0 To anzahl_loch - 1
-                            hauptklasse.fräsobjekte.konturen(ukz).unterbrechungen(ucnz) = (ucnz + 0.5) * (1.0 / anzahl_loch)
+                        For unterbrechungszähler = 0 To anzahl_loch - 1
+                            hauptklasse.fräsobjekte.konturen(konturzähler).unterbrechungen(unterbrechungszähler) = (unterbrechungszähler + 0.5) * (1.0 / anzahl_loch)
                         Next
-                        hauptklasse.fräsobjekte.konturen(ukz).unterbrechungszeiger = anzahl_loch
-                        hauptklasse.fräsobjekte.konturen(ukz).unterbrechungslänge = anbindungslänge_loch
+                        hauptklasse.fräsobjekte.konturen(konturzähler).unterbrechungszeiger = anzahl_loch
+                        hauptklasse.fräsobjekte.konturen(konturzähler).unterbrechungslänge = anbindungslänge_loch
                     End If
                 End If
             Next

@@ -49,7 +49,7 @@ Public Class dialog_objektmodifizieren
     ''' </summary>
     Sub objekt_transformation()
         Dim i, j As Integer
-        Dim splx, sply, gex, gey, skalierung, winkel As Single
+        Dim splx, sply, gedreht_y, gedreht_x, skalierung, winkel As Single
         Dim drehmatrizen(1, 1) As Single
 
         If aktiv = True Then
@@ -94,17 +94,17 @@ Public Class dialog_objektmodifizieren
                 ' points are transformed in place on the copy, while the other point sets below
                 ' are computed from konturen(j).
                 For i = 0 To hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunktzeiger - 1
-                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).x = CSng(hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).x - hauptklasse.basispunkt.x) * skalierung * sply)
-                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).y = CSng(hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).y - hauptklasse.basispunkt.y) * skalierung * splx)
+                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).x = hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).x - hauptklasse.basispunkt.x) * skalierung * sply
+                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).y = hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).y - hauptklasse.basispunkt.y) * skalierung * splx
 
-                    ' gey receives the new x and gex the new y. Both are computed before either is
-                    ' written back, so the y formula still sees the unrotated x.
-                    gey = CSng(hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(0, 0) + _
-                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(0, 1))
-                    gex = CSng(hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(1, 0) + _
-                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(1, 1))
-                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).x = gey
-                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).y = gex
+                    ' gedreht_x and gedreht_y are both computed before either is written back, so the
+                    ' y formula still sees the unrotated x.
+                    gedreht_x = hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(0, 0) + _
+                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(0, 1)
+                    gedreht_y = hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(1, 0) + _
+                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(1, 1)
+                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).x = gedreht_x
+                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).originalpunkte(i).y = gedreht_y
                 Next i
 
                 ' The count is copied from the source before the loop, because the loop bound
@@ -114,12 +114,12 @@ Public Class dialog_objektmodifizieren
                 For i = 0 To hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunktzeiger - 1
                     hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).x = hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(j).offsetpunkte(i).x - hauptklasse.basispunkt.x) * skalierung * sply
                     hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).y = hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(j).offsetpunkte(i).y - hauptklasse.basispunkt.y) * skalierung * splx
-                    gey = CSng(hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(0, 0) + _
-                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(0, 1))
-                    gex = CSng(hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(1, 0) + _
-                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(1, 1))
-                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).x = gey
-                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).y = gex
+                    gedreht_x = hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(0, 0) + _
+                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(0, 1)
+                    gedreht_y = hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(1, 0) + _
+                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(1, 1)
+                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).x = gedreht_x
+                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).offsetpunkte(i).y = gedreht_y
                 Next i
 
                 ' ReDim takes the upper bound, so this array gets räumpunktzeiger + 1 elements.
@@ -129,12 +129,12 @@ Public Class dialog_objektmodifizieren
                 For i = 0 To hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunktzeiger - 1
                     hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).x = hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(j).räumpunkte(i).x - hauptklasse.basispunkt.x) * skalierung * sply
                     hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).y = hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(j).räumpunkte(i).y - hauptklasse.basispunkt.y) * skalierung * splx
-                    gey = CSng(hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(0, 0) + _
-                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(0, 1))
-                    gex = CSng(hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(1, 0) + _
-                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(1, 1))
-                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).x = gey
-                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).y = gex
+                    gedreht_x = hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(0, 0) + _
+                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(0, 1)
+                    gedreht_y = hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(1, 0) + _
+                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(1, 1)
+                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).x = gedreht_x
+                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).räumpunkte(i).y = gedreht_y
                 Next
 
                 hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungszeiger = _
@@ -142,24 +142,24 @@ Public Class dialog_objektmodifizieren
                 For i = 0 To hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungszeiger - 1
                     hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).x = hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(j).unterbrechungspunkte(i).x - hauptklasse.basispunkt.x) * skalierung * sply
                     hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).y = hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(j).unterbrechungspunkte(i).y - hauptklasse.basispunkt.y) * skalierung * splx
-                    gey = CSng(hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(0, 0) + _
-                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(0, 1))
-                    gex = CSng(hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(1, 0) + _
-                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(1, 1))
-                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).x = gey
-                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).y = gex
+                    gedreht_x = hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(0, 0) + _
+                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(0, 1)
+                    gedreht_y = hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).x - hauptklasse.basispunkt.x) * drehmatrizen(1, 0) + _
+                                (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).y - hauptklasse.basispunkt.y) * drehmatrizen(1, 1)
+                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).x = gedreht_x
+                    hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).unterbrechungspunkte(i).y = gedreht_y
                 Next
 
                 ' The approach point gets the same scale, mirror and rotation as the contour
                 ' points, so it stays in the same place relative to the contour.
                 hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.x = hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(j).anfahrpunkt.x - hauptklasse.basispunkt.x) * skalierung * sply
                 hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.y = hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(j).anfahrpunkt.y - hauptklasse.basispunkt.y) * skalierung * splx
-                gey = CSng(hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.x - hauptklasse.basispunkt.x) * drehmatrizen(0, 0) + _
-                            (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.y - hauptklasse.basispunkt.y) * drehmatrizen(0, 1))
-                gex = CSng(hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.x - hauptklasse.basispunkt.x) * drehmatrizen(1, 0) + _
-                            (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.y - hauptklasse.basispunkt.y) * drehmatrizen(1, 1))
-                hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.x = gey
-                hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.y = gex
+                gedreht_x = hauptklasse.basispunkt.x + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.x - hauptklasse.basispunkt.x) * drehmatrizen(0, 0) + _
+                            (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.y - hauptklasse.basispunkt.y) * drehmatrizen(0, 1)
+                gedreht_y = hauptklasse.basispunkt.y + (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.x - hauptklasse.basispunkt.x) * drehmatrizen(1, 0) + _
+                            (hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.y - hauptklasse.basispunkt.y) * drehmatrizen(1, 1)
+                hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.x = gedreht_x
+                hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).anfahrpunkt.y = gedreht_y
 
                 ' Mirroring exactly one axis reverses the winding of the contour, so its direction
                 ' is flipped. Mirroring both axes equals a 180° turn and keeps the winding.

@@ -40,29 +40,29 @@ Public Class dialog_verschieben
 
         hauptklasse.basispunkt = bestimmebasispunkt()
 
-        Dim dx_, dy_ As Single
+        Dim dx, dy As Single
         If chk_um_xy.Checked = True Then
-            dx_ = hauptklasse.string_2_single(edt_dx.Text, 0)
-            dy_ = hauptklasse.string_2_single(edt_dy.Text, 0)
+            dx = hauptklasse.string_2_single(edt_dx.Text, 0)
+            dy = hauptklasse.string_2_single(edt_dy.Text, 0)
 
-            hauptklasse.zielpunkt.x = hauptklasse.basispunkt.x + dx_
-            hauptklasse.zielpunkt.y = hauptklasse.basispunkt.y + dy_
+            hauptklasse.zielpunkt.x = hauptklasse.basispunkt.x + dx
+            hauptklasse.zielpunkt.y = hauptklasse.basispunkt.y + dy
 
         End If
 
         ' Without "Um XY", zielpunkt is the point picked for the target. Example: base (10,20) and
         ' offset (5,-3) give target (15,17) and offset (5,-3) again.
-        dx_ = hauptklasse.zielpunkt.x - hauptklasse.basispunkt.x
-        dy_ = hauptklasse.zielpunkt.y - hauptklasse.basispunkt.y
+        dx = hauptklasse.zielpunkt.x - hauptklasse.basispunkt.x
+        dy = hauptklasse.zielpunkt.y - hauptklasse.basispunkt.y
 
-        Dim anzkontur As Integer
+        Dim konturzähler As Integer
         ' The upper bound is evaluated once when the loop starts, so copies appended by
         ' duplizieren during the loop are never visited or copied again.
-        For anzkontur = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
+        For konturzähler = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
 
-            If hauptklasse.fräsobjekte.konturen(anzkontur).selected = True Then
+            If hauptklasse.fräsobjekte.konturen(konturzähler).selected = True Then
 
-                hauptklasse.fräsobjekte.duplizieren(anzkontur, dx_, dy_, True)
+                hauptklasse.fräsobjekte.duplizieren(konturzähler, dx, dy, True)
 
                 ' The copy just made is taken to be the last contour, index konturenzeiger - 1.
                 hauptklasse.fräsobjekte.konturen(hauptklasse.fräsobjekte.konturenzeiger - 1).berechne_offsetkontur(1)

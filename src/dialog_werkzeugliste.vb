@@ -76,7 +76,7 @@ Public Class dialog_werkzeugliste
     ''' <summary>
     ''' Runs on every close path: OK, Cancel, Escape or the window button.
     ''' </summary>
-    Private Sub werkzeugdialog_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub dialog_werkzeugliste_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         arbeitsmodusstarten(hauptklasse.am_selektieren)
     End Sub
 
@@ -90,7 +90,7 @@ Public Class dialog_werkzeugliste
         End If
     End Sub
 
-    Private Sub werkzeugdialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dialog_werkzeugliste_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
 
 End Class

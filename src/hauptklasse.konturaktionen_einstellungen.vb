@@ -262,7 +262,6 @@ Partial Public Class hauptklasse
     ''' no feedback.
     ''' </summary>
     Public Sub sende_nc_einstellungen(mailtext As String)
-        Dim w As System.Net.WebClient = New System.Net.WebClient()
         Dim message As System.Net.Mail.MailMessage
         message = New System.Net.Mail.MailMessage("einstellungen@mail.example", "einstellungen@mail.example", "Calleza Einstellungen", mailtext)
         Dim client As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient(My.Settings.smtpserver)

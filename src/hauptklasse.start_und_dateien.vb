@@ -194,12 +194,12 @@ Partial Public Class hauptklasse
         einstellungen_speichern(datenverzeichnis & "\einstellungen.dat")
 
         Dim outFile As System.IO.FileStream
-        Dim outReader As System.IO.BinaryWriter
+        Dim outWriter As System.IO.BinaryWriter
         outFile = New System.IO.FileStream(datenverzeichnis & "\nc-einstellungen.e2e", System.IO.FileMode.Create)
-        outReader = New System.IO.BinaryWriter(outFile)
-        Call save_nc_settings(outReader)
+        outWriter = New System.IO.BinaryWriter(outFile)
+        Call save_nc_settings(outWriter)
         ' Closing the writer also closes the stream; the second Close is harmless.
-        outReader.Close()
+        outWriter.Close()
         outFile.Close()
 
     End Sub
@@ -408,16 +408,16 @@ Partial Public Class hauptklasse
         Call show_konturinfos()
     End Sub
     Public Function maus_bereichausgewählt() As Boolean
-        Dim bereich_angeklickt As Boolean
+        Dim bereich_ausgewählt As Boolean
 
-        bereich_angeklickt = True
+        bereich_ausgewählt = True
 
         ' Less than 3 apart on both x and y counts as a click, not a selected area.
         If Math.Abs(maus_auswahlbereich.p1.x - maus_auswahlbereich.p2.x) < 3 And Math.Abs(maus_auswahlbereich.p1.y - maus_auswahlbereich.p2.y) < 3 Then
-            bereich_angeklickt = False
+            bereich_ausgewählt = False
         End If
 
-        Return bereich_angeklickt
+        Return bereich_ausgewählt
     End Function
 
     Public Sub anzeige_refresh()
@@ -448,7 +448,7 @@ Partial Public Class hauptklasse
     ''' <summary>
     ''' Drops every tool no contour uses, then loads the chosen file with True.
     ''' </summary>
-    Private Sub SpeichernToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_werkzeuglisteöffnen.Click
+    Private Sub mnu_werkzeuglisteöffnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_werkzeuglisteöffnen.Click
         Dim t As Integer
         Dim i As Integer
 
@@ -477,7 +477,7 @@ Partial Public Class hauptklasse
         End If
     End Sub
 
-    Private Sub SpeichToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_werkzeuglistespeichern.Click
+    Private Sub mnu_werkzeuglistespeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_werkzeuglistespeichern.Click
         If dlg_toolsave.ShowDialog = Windows.Forms.DialogResult.OK Then
             werkzeugliste_speichern(dlg_toolsave.FileName)
         End If

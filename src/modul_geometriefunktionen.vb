@@ -78,8 +78,6 @@ Module modul_geometriefunktionen
         Dim b2 As Double
         Dim c2 As Double
         Dim det As Double
-        Dim x As Double
-        Dim y As Double
         a1 = y2 - y1
         b1 = x1 - x2
         c1 = x2 * y1 - x1 * y2
@@ -95,10 +93,8 @@ Module modul_geometriefunktionen
             schnittpunkt_2er_geraden.schnittpunkt = False
         Else
             schnittpunkt_2er_geraden.schnittpunkt = True
-            x = (b1 * c2 - b2 * c1) / det
-            y = (a2 * c1 - a1 * c2) / det
-            schnittpunkt_2er_geraden.punkt.x = x
-            schnittpunkt_2er_geraden.punkt.y = y
+            schnittpunkt_2er_geraden.punkt.x = (b1 * c2 - b2 * c1) / det
+            schnittpunkt_2er_geraden.punkt.y = (a2 * c1 - a1 * c2) / det
         End If
 
     End Function

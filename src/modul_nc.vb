@@ -335,19 +335,16 @@ Module modul_nc
         Dim i As Integer
         Dim nächstesobjekt As ermittle_nächstes_Fräsobjekt_struktur
         Dim niedrigste_starttiefe As Single
-        Dim aktuelletiefe As Boolean
+        Dim nicht_teile As Boolean
         Dim aktuelletiefenwert As Single
         Dim aktuelleswerkzeug As String
         Dim maxreihenfolge As Integer
         Dim k As Integer
 
-        Dim strPath As String
-
         ' FileMode.Create overwrites an existing file.
         f = New FileStream(dateiname, FileMode.Create)
         file = New StreamWriter(f, System.Text.Encoding.ASCII)
         maxreihenfolge = 0
-        strPath = ""
         ersteswerkzeug = True
         ' rotateddxf gets a fresh copy of the drawing lines, with z set to 0, on every run.
         ReDim hauptklasse.rotateddxf(hauptklasse.dxf.linienzeiger)
@@ -378,7 +375,7 @@ Module modul_nc
         For k = 0 To maxreihenfolge
             For i = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
                 If hauptklasse.fräsobjekte.konturen(i).reihenfolge = k Then
-                    hauptklasse.fräsobjekte.progammieren(file, i)
+                    hauptklasse.fräsobjekte.programmieren(file, i)
                     abgearbeitet(i) = True
                 End If
             Next i
@@ -386,15 +383,15 @@ Module modul_nc
 
 
         ' The search starts with contours other than typ 1, at depth 0, with any tool.
-        aktuelletiefe = True
+        nicht_teile = True
         aktuelletiefenwert = 0
         aktuelleswerkzeug = ""
         Do
-            nächstesobjekt = ermittle_nächstes_Fräsobjekt(aktuelletiefe, aktuelletiefenwert, aktuelleswerkzeug)
+            nächstesobjekt = ermittle_nächstes_Fräsobjekt(nicht_teile, aktuelletiefenwert, aktuelleswerkzeug)
             With nächstesobjekt
                 If .gefunden Then
                     aktuelleswerkzeug = .werkzeug
-                    hauptklasse.fräsobjekte.progammieren(file, .kontur)
+                    hauptklasse.fräsobjekte.programmieren(file, .kontur)
                     abgearbeitet(.kontur) = True
                     ' Clearing-exclusion objects are cut right after their clearing contour and
                     ' marked done, so the search never picks them again.
@@ -402,7 +399,7 @@ Module modul_nc
                         'Räumausschlussobjekte einbauen:
 
                         For k = 0 To hauptklasse.fräsobjekte.konturen(.kontur).räumausschlussobjektzeiger - 1
-                            hauptklasse.fräsobjekte.progammieren(file, hauptklasse.fräsobjekte.konturen(.kontur).räumausschlussobjekte(k))
+                            hauptklasse.fräsobjekte.programmieren(file, hauptklasse.fräsobjekte.konturen(.kontur).räumausschlussobjekte(k))
                             abgearbeitet(hauptklasse.fräsobjekte.konturen(.kontur).räumausschlussobjekte(k)) = True
                         Next k
                     End If
@@ -411,7 +408,7 @@ Module modul_nc
                 ElseIf .teilesuchen Then
                     'nicht gefunden, und ortsunabhängige suche aktiviert--> alles durchgefräst.
                     '(Anfahrkontur wegen rasurhindernis ist dabei egal)
-                    If aktuelletiefe Then aktuelletiefe = False Else Exit Do
+                    If nicht_teile Then nicht_teile = False Else Exit Do
                     aktuelletiefenwert = 0
                 ' Nothing is left at this depth, so the search moves to the smallest start depth
                 ' above the current one.

@@ -28,9 +28,6 @@ Module modul_offsetberechnung
         ' (10,10), abstand 1 and richtung 1 give (9,1).
         Dim l1, l2 As geradenstruktur
         Dim d1, d2 As Single
-        Dim offsetp1 As hauptklasse.punktstruktur
-
-        offsetp1 = New hauptklasse.punktstruktur
 
         ' Dividing by the segment lengths makes each end point move exactly abstand along its
         ' segment.

@@ -67,7 +67,7 @@ Module modul_open_save
         dateiwriter.Write(werkzeuglistenzeiger)
         For i = 0 To werkzeuglistenzeiger - 1
             dateiwriter.Write(werkzeugliste(i).nummer.ToString)
-            dateiwriter.Write(werkzeugliste(i).name.ToString)
+            dateiwriter.Write(werkzeugliste(i).name)
             dateiwriter.Write(werkzeugliste(i).durchmesser.ToString)
             dateiwriter.Write(werkzeugliste(i).zustellung.ToString)
             dateiwriter.Write(werkzeugliste(i).lvorschub.ToString)
@@ -330,24 +330,24 @@ Module modul_open_save
 
             Dim versionsnummer As Integer
             Dim werkzeuge As Integer
-            Dim sp1, sp2, sp3, sp4 As Single
+            Dim durchmesser, zustellung, lvorschub, zvorschub As Single
             Dim i, j, k As Integer
             Dim string_temp As String
             Dim int_temp As Integer
-            Dim neues_werkzeug As Boolean
+            Dim schon_dabei As Boolean
             Dim senkrechteintauchen As Boolean
             Dim drehzahl As Single
             versionsnummer = dateireader.ReadInt32
             If versionsnummer = c_aktuelledateiversion_werkzeugliste Then
                 werkzeuge = dateireader.ReadInt32
                 For i = 0 To werkzeuge - 1
-                    neues_werkzeug = False
+                    schon_dabei = False
                     int_temp = dateireader.ReadInt32
                     string_temp = dateireader.ReadString
-                    sp1 = dateireader.ReadSingle
-                    sp2 = dateireader.ReadSingle
-                    sp3 = dateireader.ReadSingle
-                    sp4 = dateireader.ReadSingle
+                    durchmesser = dateireader.ReadSingle
+                    zustellung = dateireader.ReadSingle
+                    lvorschub = dateireader.ReadSingle
+                    zvorschub = dateireader.ReadSingle
                     If versionsnummer > 1000 Then
                         senkrechteintauchen = dateireader.ReadBoolean
                     Else
@@ -359,26 +359,26 @@ Module modul_open_save
 
                     For j = 0 To werkzeuglistenzeiger - 1
                         If werkzeugliste(j).name.ToLower(New System.Globalization.CultureInfo("en-US", False)) = string_temp.ToLower(New System.Globalization.CultureInfo("en-US", False)) Then
-                            neues_werkzeug = True
+                            schon_dabei = True
                             k = j
                         End If
                     Next
-                    If neues_werkzeug = True Then
+                    If schon_dabei = True Then
                         werkzeugliste(k).nummer = int_temp
                         werkzeugliste(k).name = string_temp
-                        werkzeugliste(k).durchmesser = sp1
-                        werkzeugliste(k).zustellung = sp2
-                        werkzeugliste(k).lvorschub = sp3
-                        werkzeugliste(k).zvorschub = sp4
+                        werkzeugliste(k).durchmesser = durchmesser
+                        werkzeugliste(k).zustellung = zustellung
+                        werkzeugliste(k).lvorschub = lvorschub
+                        werkzeugliste(k).zvorschub = zvorschub
                         werkzeugliste(k).senkrechteintauchen = senkrechteintauchen
                         werkzeugliste(k).drehzahl = drehzahl
                     Else
                         werkzeugliste(werkzeuglistenzeiger).nummer = int_temp
                         werkzeugliste(werkzeuglistenzeiger).name = string_temp
-                        werkzeugliste(werkzeuglistenzeiger).durchmesser = sp1
-                        werkzeugliste(werkzeuglistenzeiger).zustellung = sp2
-                        werkzeugliste(werkzeuglistenzeiger).lvorschub = sp3
-                        werkzeugliste(werkzeuglistenzeiger).zvorschub = sp4
+                        werkzeugliste(werkzeuglistenzeiger).durchmesser = durchmesser
+                        werkzeugliste(werkzeuglistenzeiger).zustellung = zustellung
+                        werkzeugliste(werkzeuglistenzeiger).lvorschub = lvorschub
+                        werkzeugliste(werkzeuglistenzeiger).zvorschub = zvorschub
                         werkzeugliste(werkzeuglistenzeiger).senkrechteintauchen = senkrechteintauchen
                         werkzeugliste(werkzeuglistenzeiger).drehzahl = drehzahl
                         werkzeuglistenzeiger += 1

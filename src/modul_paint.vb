@@ -180,7 +180,7 @@ Module modul_paint
 
     Public Sub paint_punkte(ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim Pointpen As New Pen(Color.FromArgb(128, 0, 0, 0))
-        Dim Pointpen_black As New SolidBrush(Color.FromArgb(128, 0, 0, 0))
+        Dim Pointbrush_black As New SolidBrush(Color.FromArgb(128, 0, 0, 0))
 
         Pointpen.Width = 3
 
@@ -205,7 +205,7 @@ Module modul_paint
         Pointpen.Color = Color.FromArgb(128, 0, 0, 0)
         e.Graphics.DrawLine(Pointpen, x2screen(hauptklasse.nullpunkt.x) - 20, y2screen(hauptklasse.nullpunkt.y), x2screen(hauptklasse.nullpunkt.x) + 20, y2screen(hauptklasse.nullpunkt.y))
         e.Graphics.DrawLine(Pointpen, x2screen(hauptklasse.nullpunkt.x), y2screen(hauptklasse.nullpunkt.y) - 20, x2screen(hauptklasse.nullpunkt.x), y2screen(hauptklasse.nullpunkt.y) + 20)
-        e.Graphics.DrawString("0", standardfont, Pointpen_black, x2screen(hauptklasse.nullpunkt.x) + 5, y2screen(hauptklasse.nullpunkt.y) + 5)
+        e.Graphics.DrawString("0", standardfont, Pointbrush_black, x2screen(hauptklasse.nullpunkt.x) + 5, y2screen(hauptklasse.nullpunkt.y) + 5)
     End Sub
 
     Public Sub paint_bezeichnungen(ByVal e As PaintEventArgs)
@@ -583,35 +583,35 @@ Module modul_paint
         If hauptklasse.arbeitsmodus = hauptklasse.am_reihenfolgezeigen Then
             For a = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
                 If hauptklasse.fräsobjekte.konturen(a).reihenfolge <> hauptklasse.c_automatik Then
-                    e.Graphics.DrawString(hauptklasse.fräsobjekte.konturen(a).reihenfolge & " (" & hauptklasse.fräsobjekte.konturen(a).tatsächlichereihenfolge & ")", standardfont, Brushes.Crimson, CSng(x2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).x)), CSng(y2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).y)))
+                    e.Graphics.DrawString(hauptklasse.fräsobjekte.konturen(a).reihenfolge & " (" & hauptklasse.fräsobjekte.konturen(a).tatsächlichereihenfolge & ")", standardfont, Brushes.Crimson, x2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).x), y2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).y))
                 Else
-                    e.Graphics.DrawString("Auto" & " (" & hauptklasse.fräsobjekte.konturen(a).tatsächlichereihenfolge & ")", standardfont, Brushes.Crimson, CSng(x2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).x)), CSng(y2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).y)))
+                    e.Graphics.DrawString("Auto" & " (" & hauptklasse.fräsobjekte.konturen(a).tatsächlichereihenfolge & ")", standardfont, Brushes.Crimson, x2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).x), y2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).y))
                 End If
             Next a
         Else
             For a = 0 To hauptklasse.fräsobjekte.konturenzeiger - 1
                 If hauptklasse.fräsobjekte.konturen(a).reihenfolge <> hauptklasse.c_automatik Then
-                    e.Graphics.DrawString(CStr(hauptklasse.fräsobjekte.konturen(a).reihenfolge), standardfont, Brushes.Crimson, CSng(x2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).x)), CSng(y2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).y)))
+                    e.Graphics.DrawString(CStr(hauptklasse.fräsobjekte.konturen(a).reihenfolge), standardfont, Brushes.Crimson, x2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).x), y2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).y))
                 Else
-                    e.Graphics.DrawString("Auto", standardfont, Brushes.Crimson, CSng(x2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).x)), CSng(y2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).y)))
+                    e.Graphics.DrawString("Auto", standardfont, Brushes.Crimson, x2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).x), y2screen(hauptklasse.fräsobjekte.konturen(a).offsetpunkte(0).y))
                 End If
             Next a
         End If
     End Sub
 
     Public Sub paint_show_programm(ByVal e As System.Windows.Forms.PaintEventArgs)
-        Dim zaehler As Integer
+        Dim max_reihenfolge As Integer
         Dim a As Integer
         Dim selectedlevel As Boolean = True
         Dim z_level, z_temp As Single
         Dim räumkonturausblenden As Boolean
-        Dim gridline_pen As New Pen(Color.DimGray, 1)
+        Dim anfahrwege_pen As New Pen(Color.DimGray, 1)
 
         ' The scroll position of the preview acts as the last reihenfolge shown.
-        zaehler = dialog_preview.scroll_sim.Value
+        max_reihenfolge = dialog_preview.scroll_sim.Value
         z_level = 0
         räumkonturausblenden = dialog_preview.chk_räumkonturenausblenden.Checked
-        gridline_pen.DashStyle = Drawing2D.DashStyle.Dot
+        anfahrwege_pen.DashStyle = Drawing2D.DashStyle.Dot
 
         If hauptklasse.fräsprogrammzeiger > 0 Then
 
@@ -658,7 +658,7 @@ Module modul_paint
                         ' drawn, which animates the program.
                         For a = 1 To hauptklasse.fräsprogrammzeiger - 1
                             'selected Z-Ebene nur
-                            If hauptklasse.fräsprogramm(a).reihenfolge <= zaehler Then
+                            If hauptklasse.fräsprogramm(a).reihenfolge <= max_reihenfolge Then
                                 If hauptklasse.fräsprogramm(a).z = z_level Then
                                     If (x2screen(hauptklasse.fräsprogramm(a - 1).x) = x2screen(hauptklasse.fräsprogramm(a).x)) And (y2screen(hauptklasse.fräsprogramm(a - 1).y) = y2screen(hauptklasse.fräsprogramm(a).y)) Then
                                         Dim coloredbrush As Brush = generatebrush(z_level, False, False)
@@ -679,21 +679,21 @@ Module modul_paint
                 For a = 1 To hauptklasse.fräsprogrammzeiger - 1
                     ' Steps ending below z 0 and outside räumbereich are drawn dotted over the cut
                     ' levels.
-                    If hauptklasse.fräsprogramm(a).z < 0 And hauptklasse.fräsprogramm(a).reihenfolge <= zaehler And Not hauptklasse.fräsprogramm(a).räumbereich Then
-                        e.Graphics.DrawLine(gridline_pen, x2screen(hauptklasse.fräsprogramm(a - 1).x), y2screen(hauptklasse.fräsprogramm(a - 1).y), x2screen(hauptklasse.fräsprogramm(a).x), y2screen(hauptklasse.fräsprogramm(a).y))
+                    If hauptklasse.fräsprogramm(a).z < 0 And hauptklasse.fräsprogramm(a).reihenfolge <= max_reihenfolge And Not hauptklasse.fräsprogramm(a).räumbereich Then
+                        e.Graphics.DrawLine(anfahrwege_pen, x2screen(hauptklasse.fräsprogramm(a - 1).x), y2screen(hauptklasse.fräsprogramm(a - 1).y), x2screen(hauptklasse.fräsprogramm(a).x), y2screen(hauptklasse.fräsprogramm(a).y))
                     End If
                 Next a
             Else
                 'simulation rotated
                 For a = 0 To hauptklasse.fräsprogrammzeiger - 2
-                    If hauptklasse.fräsprogramm(a).reihenfolge <= zaehler And (Not hauptklasse.fräsprogramm(a).räumbereich Or Not räumkonturausblenden) Then
+                    If hauptklasse.fräsprogramm(a).reihenfolge <= max_reihenfolge And (Not hauptklasse.fräsprogramm(a).räumbereich Or Not räumkonturausblenden) Then
                         ' Positive z is drawn in depth colour; anything else is drawn dotted.
                         If hauptklasse.fräsprogramm(a).z > 0 Then
                             Dim coloredpen As Pen = New Pen(generatecolor(hauptklasse.fräsprogramm(a).z, False, False))
                             e.Graphics.DrawLine(coloredpen, x2screen(hauptklasse.rotatedfräsprogramm(a).x), y2screen(hauptklasse.rotatedfräsprogramm(a).y), x2screen(hauptklasse.rotatedfräsprogramm(a + 1).x), y2screen(hauptklasse.rotatedfräsprogramm(a + 1).y))
                             coloredpen.Dispose()
                         Else
-                            e.Graphics.DrawLine(gridline_pen, x2screen(hauptklasse.rotatedfräsprogramm(a).x), y2screen(hauptklasse.rotatedfräsprogramm(a).y), x2screen(hauptklasse.rotatedfräsprogramm(a + 1).x), y2screen(hauptklasse.rotatedfräsprogramm(a + 1).y))
+                            e.Graphics.DrawLine(anfahrwege_pen, x2screen(hauptklasse.rotatedfräsprogramm(a).x), y2screen(hauptklasse.rotatedfräsprogramm(a).y), x2screen(hauptklasse.rotatedfräsprogramm(a + 1).x), y2screen(hauptklasse.rotatedfräsprogramm(a + 1).y))
                         End If
                     End If
                 Next a

@@ -163,26 +163,26 @@ Public Class schriftklasse
 
     Public Sub schriftladen()
         Dim buchstabe, i, j As Integer
-        Dim fs As New System.IO.MemoryStream((My.Resources.schrift1))
-        Dim w As New IO.BinaryReader(fs)
+        Dim ms As New System.IO.MemoryStream((My.Resources.schrift1))
+        Dim br As New IO.BinaryReader(ms)
 
         For buchstabe = 0 To 255
             buchstaben(buchstabe) = New zeichenstruktur
-            buchstaben(buchstabe).zeichenbreite = w.ReadSingle
-            buchstaben(buchstabe).linienzeiger = w.ReadInt32
+            buchstaben(buchstabe).zeichenbreite = br.ReadSingle
+            buchstaben(buchstabe).linienzeiger = br.ReadInt32
             ReDim buchstaben(buchstabe).linien(0 To buchstaben(buchstabe).linienzeiger - 1)
             For i = 0 To buchstaben(buchstabe).linienzeiger - 1
                 buchstaben(buchstabe).linien(i) = New linienstruktur
-                buchstaben(buchstabe).linien(i).punktzeiger = w.ReadInt32
+                buchstaben(buchstabe).linien(i).punktzeiger = br.ReadInt32
                 ReDim buchstaben(buchstabe).linien(i).punkte(0 To buchstaben(buchstabe).linien(i).punktzeiger - 1)
                 For j = 0 To buchstaben(buchstabe).linien(i).punktzeiger - 1
-                    buchstaben(buchstabe).linien(i).punkte(j).x = w.ReadSingle
-                    buchstaben(buchstabe).linien(i).punkte(j).y = w.ReadSingle
+                    buchstaben(buchstabe).linien(i).punkte(j).x = br.ReadSingle
+                    buchstaben(buchstabe).linien(i).punkte(j).y = br.ReadSingle
                 Next
             Next
         Next
 
-        w.Close()
+        br.Close()
     End Sub
 
     Sub Zeichenanbasispunktausrichten(ByVal basispunkt As hauptklasse.punktstruktur)
